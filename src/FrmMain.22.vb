@@ -1,0 +1,502 @@
+Imports GalmeVel.modInit1
+Imports System.Management
+Imports System.IO
+Imports System.Runtime.InteropServices
+Imports System.Timers
+Imports System.Security.Permissions
+Imports Microsoft.Win32
+Imports Microsoft.VisualBasic.FileIO
+Imports System.Math
+Imports System.Data.OleDb
+
+Partial Public Class FrmMain
+    Inherits System.Windows.Forms.Form
+#Region "Probe"
+
+    ''' <summary>
+    ''' Reads every Win32_Processor instance from the scope in wmprobe. It leaves sen_diag as "CPU
+    ''' \&lt;last index&gt;;" followed by one record per processor, and fills the four dia arrays
+    ''' with one colour code per processor at the same index.
+    ''' </summary>
+    Private Sub probe_cpu()
+        ''CPU''
+        Dim path As String
+        path = wmprobe
+
+        ' Clearing the report first means a failed connection or query, which reaches the caller,
+        ' leaves sen_diag empty instead of showing the previous probe's result.
+        sen_diag = ""
+        fno = 0
+        tmnwmi = ""
+        tglwmi = ""
+        sntem = 0
+
+        Dim server2 As ManagementScope
+        server2 = New ManagementScope(path)
+        ' Connect and the query run before the error handler is switched on inside the loop, so
+        ' failures here go to the caller.
+        server2.Connect()
+
+        ' Wadah sementara untuk melihat setiap nilai yang
+        ' dikembalikan dari kueri Win32_Processor.
+        Dim pfm As ManagementObject
+        ' Wadah sementara untuk iterasi objek ManagementObjectSearcher.
+        Dim searcher As ManagementObjectSearcher
+        ' Wadah sementara untuk iterasi objek ManagementObjectCollection.
+        Dim queryCollection As ManagementObjectCollection
+        ' Performs the query.
+        Dim myAvailability As Integer
+        Dim myConfigManagerErrorCode As Integer
+        Dim myLastErrorCode As Integer
+        Dim myStatusInfo As Integer
+
+        Dim ErrorDescription As String
+
+        ' The searcher is built from the connected scope's path, so the query runs against the
+        ' same namespace that Connect opened.
+        searcher = New ManagementObjectSearcher(server2.Path.ToString(),
+            "Select Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo, Name  From Win32_Processor")
+        queryCollection = searcher.Get()
+
+        For Each pfm In queryCollection
+            ' From here on, a failing statement is skipped. A property that cannot be read leaves
+            ' its variable holding the previous device's value, and a write past the end of an
+            ' array is silently dropped.
+            On Error Resume Next
+            myAvailability = pfm.GetPropertyValue("Availability")
+            ' Only 2, 6 and 12 appear in the four code tables. A code with no matching case leaves
+            ' tmpcolr unchanged, so it takes the value left by the previous step.
+            Select Case myAvailability
+                Case 1
+                    tmpcolr = 2
+                Case 2
+                    tmpcolr = 2
+                Case 3
+                    tmpcolr = 2
+                Case 4
+                    tmpcolr = 6
+                Case 5
+                    tmpcolr = 2
+                Case 6
+                    tmpcolr = 2
+                Case 7
+                    tmpcolr = 12
+                Case 8
+                    tmpcolr = 6
+                Case 9
+                    tmpcolr = 6
+                Case 10
+                    tmpcolr = 12
+                Case 11
+                    tmpcolr = 12
+                Case 12
+                    tmpcolr = 12
+                Case 13
+                    tmpcolr = 2
+                Case 14
+                    tmpcolr = 6
+                Case 15
+                    tmpcolr = 2
+                Case 16
+                    tmpcolr = 2
+                Case 17
+                    tmpcolr = 6
+                Case 18
+                    tmpcolr = 2
+                Case 19
+                    tmpcolr = 2
+                Case 20
+                    tmpcolr = 6
+                Case 21
+                    tmpcolr = 2
+            End Select
+            ' Each record is
+            ' Availability;ConfigManagerErrorCode;ErrorDescription;LastErrorCode;Status;StatusInfo;Name|
+            ' and fields are always in this order, for example "3;0;null;0;OK;3;CPU0|".
+            diaAvailability(fno) = tmpcolr
+
+            tmnwmi = tmnwmi & myAvailability & ";"
+            myConfigManagerErrorCode = pfm.GetPropertyValue("ConfigManagerErrorCode")
+
+            Select Case myConfigManagerErrorCode
+                Case 0
+                    tmpcolr = 2
+                Case 1
+                    tmpcolr = 6
+                Case 2
+                    tmpcolr = 6
+                Case 3
+                    tmpcolr = 6
+                Case 4
+                    tmpcolr = 6
+                Case 5
+                    tmpcolr = 6
+                Case 6
+                    tmpcolr = 6
+                Case 7
+                    tmpcolr = 6
+                Case 8
+                    tmpcolr = 6
+                Case 9
+                    tmpcolr = 6
+                Case 10
+                    tmpcolr = 6
+                Case 11
+                    tmpcolr = 12
+                Case 12
+                    tmpcolr = 6
+                Case 13
+                    tmpcolr = 6
+                Case 14
+                    tmpcolr = 6
+                Case 15
+                    tmpcolr = 12
+                Case 16
+                    tmpcolr = 6
+                Case 17
+                    tmpcolr = 6
+                Case 18
+                    tmpcolr = 6
+                Case 19
+                    tmpcolr = 12
+                Case 20
+                    tmpcolr = 12
+                Case 21
+                    tmpcolr = 12
+                Case 22
+                    tmpcolr = 12
+                Case 23
+                    tmpcolr = 12
+                Case 24
+                    tmpcolr = 12
+                Case 25
+                    tmpcolr = 6
+                Case 26
+                    tmpcolr = 6
+                Case 27
+                    tmpcolr = 6
+                Case 28
+                    tmpcolr = 12
+                Case 29
+                    tmpcolr = 12
+                Case 30
+                    tmpcolr = 12
+                Case 31
+                    tmpcolr = 12
+            End Select
+            diaConfigManagerErrorCode(fno) = tmpcolr
+
+            tmnwmi = tmnwmi & myConfigManagerErrorCode & ";"
+            ErrorDescription = pfm.GetPropertyValue("ErrorDescription")
+
+            ' In Visual Basic, Nothing compares equal to "", so a missing value is also written as
+            ' "null" and a field is never empty.
+            If ErrorDescription = "" Then ErrorDescription = "null"
+            tmnwmi = tmnwmi & ErrorDescription & ";"
+            ErrorDescription = ""
+            myLastErrorCode = pfm.GetPropertyValue("LastErrorCode")
+            tmnwmi = tmnwmi & myLastErrorCode & ";"
+            ' ErrorDescription is reused to hold the Status text, which is both colour-coded and
+            ' written into the record.
+            ErrorDescription = pfm.GetPropertyValue("Status")
+            tmpstatus = ErrorDescription
+
+            ' Status is lowercased so the match does not depend on the case of the returned text.
+            Select Case tmpstatus.ToLower()
+                Case "ok"
+                    tmpcolr = 2
+                Case "error"
+                    tmpcolr = 12
+                Case "degraded"
+                    tmpcolr = 12
+                Case "unknown"
+                    tmpcolr = 2
+                Case "pred fail"
+                    tmpcolr = 12
+                Case "starting"
+                    tmpcolr = 2
+                Case "stopping"
+                    tmpcolr = 6
+                Case "service"
+                    tmpcolr = 2
+                Case "stressed"
+                    tmpcolr = 12
+                Case "nonrecover"
+                    tmpcolr = 12
+                Case "no contact"
+                    tmpcolr = 6
+                Case "lost comm"
+                    tmpcolr = 6
+            End Select
+            diastatus(fno) = tmpcolr
+
+            If ErrorDescription = "" Then ErrorDescription = "null"
+            tmnwmi = tmnwmi & ErrorDescription & ";"
+            ErrorDescription = ""
+            myStatusInfo = pfm.GetPropertyValue("StatusInfo")
+            Select Case myStatusInfo
+                Case 1
+                    tmpcolr = 2
+                Case 2
+                    tmpcolr = 2
+                Case 3
+                    tmpcolr = 2
+                Case 4
+                    tmpcolr = 6
+                Case 5
+                    tmpcolr = 2
+            End Select
+            diaStatusInfo(fno) = tmpcolr
+            ' Resetting to vbBlack means an unmatched Availability code on the next device gets
+            ' vbBlack rather than this device's StatusInfo colour.
+            tmpcolr = vbBlack
+            tmnwmi = tmnwmi & myStatusInfo & ";"
+            ErrorDescription = ""
+            ErrorDescription = pfm.GetPropertyValue("Name")
+            If ErrorDescription = "" Then ErrorDescription = "null"
+            tmnwmi = tmnwmi & ErrorDescription & "|"
+            ErrorDescription = ""
+            fno = fno + 1
+        Next pfm
+
+        ' After the loop, fno is the last index, not the count. Two processors give "CPU \1;" and
+        ' none gives "CPU \-1;".
+        fno = fno - 1
+
+        sen_diag = "CPU \" & fno & ";" & tmnwmi
+    End Sub
+    ''' <summary>
+    ''' Works the same way as probe_cpu but reads Win32_CurrentProbe, with the same record layout
+    ''' and colour tables. The report prefix is "CURRENTPROBE \".
+    ''' </summary>
+    Private Sub probe_currentprobe()
+        ''CURRENTPROBE''
+        Dim path As String
+        path = wmprobe
+
+        sen_diag = ""
+        fno = 0
+        tmnwmi = ""
+        tglwmi = ""
+        sntem = 0
+
+        Dim server2 As ManagementScope
+        server2 = New ManagementScope(path)
+        server2.Connect()
+
+        ' Wadah sementara untuk melihat setiap nilai yang
+        ' dikembalikan dari kueri Win32_CurrentProbe.
+        Dim pfm As ManagementObject
+
+        ' Wadah sementara untuk iterasi objek ManagementObjectSearcher.
+        Dim searcher As ManagementObjectSearcher
+
+        ' Wadah sementara untuk iterasi objek ManagementObjectCollection.
+        Dim queryCollection As ManagementObjectCollection
+
+        ' Performs the query.
+        Dim myAvailability As Integer
+        Dim myConfigManagerErrorCode As Integer
+        Dim myLastErrorCode As Integer
+        Dim myStatusInfo As Integer
+        Dim ErrorDescription As String
+
+        searcher = New ManagementObjectSearcher(server2.Path.ToString(),
+            "Select Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo, Name  From Win32_CurrentProbe")
+        queryCollection = searcher.Get()
+
+        For Each pfm In queryCollection
+            On Error Resume Next
+            myAvailability = pfm.GetPropertyValue("Availability")
+            Select Case myAvailability
+                Case 1
+                    tmpcolr = 2
+                Case 2
+                    tmpcolr = 2
+                Case 3
+                    tmpcolr = 2
+                Case 4
+                    tmpcolr = 6
+                Case 5
+                    tmpcolr = 2
+                Case 6
+                    tmpcolr = 2
+                Case 7
+                    tmpcolr = 12
+                Case 8
+                    tmpcolr = 6
+                Case 9
+                    tmpcolr = 6
+                Case 10
+                    tmpcolr = 12
+                Case 11
+                    tmpcolr = 12
+                Case 12
+                    tmpcolr = 12
+                Case 13
+                    tmpcolr = 2
+                Case 14
+                    tmpcolr = 6
+                Case 15
+                    tmpcolr = 2
+                Case 16
+                    tmpcolr = 2
+                Case 17
+                    tmpcolr = 6
+                Case 18
+                    tmpcolr = 2
+                Case 19
+                    tmpcolr = 2
+                Case 20
+                    tmpcolr = 6
+                Case 21
+                    tmpcolr = 2
+            End Select
+            diaAvailability(fno) = tmpcolr
+
+            tmnwmi = tmnwmi & myAvailability & ";"
+            myConfigManagerErrorCode = pfm.GetPropertyValue("ConfigManagerErrorCode")
+
+            Select Case myConfigManagerErrorCode
+                Case 0
+                    tmpcolr = 2
+                Case 1
+                    tmpcolr = 6
+                Case 2
+                    tmpcolr = 6
+                Case 3
+                    tmpcolr = 6
+                Case 4
+                    tmpcolr = 6
+                Case 5
+                    tmpcolr = 6
+                Case 6
+                    tmpcolr = 6
+                Case 7
+                    tmpcolr = 6
+                Case 8
+                    tmpcolr = 6
+                Case 9
+                    tmpcolr = 6
+                Case 10
+                    tmpcolr = 6
+                Case 11
+                    tmpcolr = 12
+                Case 12
+                    tmpcolr = 6
+                Case 13
+                    tmpcolr = 6
+                Case 14
+                    tmpcolr = 6
+                Case 15
+                    tmpcolr = 12
+                Case 16
+                    tmpcolr = 6
+                Case 17
+                    tmpcolr = 6
+                Case 18
+                    tmpcolr = 6
+                Case 19
+                    tmpcolr = 12
+                Case 20
+                    tmpcolr = 12
+                Case 21
+                    tmpcolr = 12
+                Case 22
+                    tmpcolr = 12
+                Case 23
+                    tmpcolr = 12
+                Case 24
+                    tmpcolr = 12
+                Case 25
+                    tmpcolr = 6
+                Case 26
+                    tmpcolr = 6
+                Case 27
+                    tmpcolr = 6
+                Case 28
+                    tmpcolr = 12
+                Case 29
+                    tmpcolr = 12
+                Case 30
+                    tmpcolr = 12
+                Case 31
+                    tmpcolr = 12
+            End Select
+            diaConfigManagerErrorCode(fno) = tmpcolr
+
+            tmnwmi = tmnwmi & myConfigManagerErrorCode & ";"
+            ErrorDescription = pfm.GetPropertyValue("ErrorDescription")
+
+            If ErrorDescription = "" Then ErrorDescription = "null"
+            tmnwmi = tmnwmi & ErrorDescription & ";"
+            ErrorDescription = ""
+            myLastErrorCode = pfm.GetPropertyValue("LastErrorCode")
+            tmnwmi = tmnwmi & myLastErrorCode & ";"
+            ErrorDescription = pfm.GetPropertyValue("Status")
+            tmpstatus = ErrorDescription
+
+            Select Case tmpstatus.ToLower()
+                Case "ok"
+                    tmpcolr = 2
+                Case "error"
+                    tmpcolr = 12
+                Case "degraded"
+                    tmpcolr = 12
+                Case "unknown"
+                    tmpcolr = 2
+                Case "pred fail"
+                    tmpcolr = 12
+                Case "starting"
+                    tmpcolr = 2
+                Case "stopping"
+                    tmpcolr = 6
+                Case "service"
+                    tmpcolr = 2
+                Case "stressed"
+                    tmpcolr = 12
+                Case "nonrecover"
+                    tmpcolr = 12
+                Case "no contact"
+                    tmpcolr = 6
+                Case "lost comm"
+                    tmpcolr = 6
+            End Select
+            diastatus(fno) = tmpcolr
+
+            If ErrorDescription = "" Then ErrorDescription = "null"
+            tmnwmi = tmnwmi & ErrorDescription & ";"
+            ErrorDescription = ""
+            myStatusInfo = pfm.GetPropertyValue("StatusInfo")
+            Select Case myStatusInfo
+                Case 1
+                    tmpcolr = 2
+                Case 2
+                    tmpcolr = 2
+                Case 3
+                    tmpcolr = 2
+                Case 4
+                    tmpcolr = 6
+                Case 5
+                    tmpcolr = 2
+            End Select
+            diaStatusInfo(fno) = tmpcolr
+            tmpcolr = vbBlack
+            tmnwmi = tmnwmi & myStatusInfo & ";"
+            ErrorDescription = ""
+            ErrorDescription = pfm.GetPropertyValue("Name")
+            If ErrorDescription = "" Then ErrorDescription = "null"
+            tmnwmi = tmnwmi & ErrorDescription & "|"
+            ErrorDescription = ""
+            fno = fno + 1
+        Next pfm
+
+        ' Here too, fno becomes the last index, so one probe gives 0 and none gives -1.
+        fno = fno - 1
+
+        sen_diag = "CURRENTPROBE \" & fno & ";" & tmnwmi
+    End Sub
+
+#End Region
+
+End Class
