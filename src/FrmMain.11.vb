@@ -142,7 +142,7 @@ Partial Public Class FrmMain
                     End If
                 Case 135
                     If CheckBox16.Checked = True Then
-                        pr_os(f)
+                        pr_monitor(f)
                         itno = itno + 1
                         lblitemno.Text = itno
                         lblscan.Text = "PC Desktop Monitor Diagnostics"

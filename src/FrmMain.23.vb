@@ -249,9 +249,9 @@ Partial Public Class FrmMain
             ' Only matching adapters are appended to cntr and advance fno.
             If ldep Then
                 cntr += tmnwmi
-                tmnwmi = ""
                 fno = fno + 1
             End If
+            tmnwmi = ""
         Loop
         If (Not objcollectionenn Is Nothing) Then
             objcollectionenn.Dispose()

@@ -9,7 +9,7 @@ Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Fills sen_diag with one summary record per desktop monitor and fills the four dia colour
+    ''' Fills sen_diag with one summary record per desktop monitor and fills the four dia rating
     ''' arrays at the same index as each record.
     ''' </summary>
     Private Sub probe_monitor()
@@ -59,47 +59,47 @@ Partial Public Class FrmMain
             ' the first one.
             Select Case Availability
                 Case 1
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 2
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 3
-                    tmpcolr = QBColor(2)    'Green
+                    tmpcolr = 2
                 Case 4
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 5
-                    tmpcolr = QBColor(14)    'yellow
+                    tmpcolr = 6
                 Case 6
-                    tmpcolr = QBColor(14)    'yellow
+                    tmpcolr = 6
                 Case 7
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case 8
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 9
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 10
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case 11
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case 12
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case 13
-                    tmpcolr = QBColor(2)    'Green
+                    tmpcolr = 2
                 Case 14
-                    tmpcolr = QBColor(14)    'yellow
+                    tmpcolr = 6
                 Case 15
-                    tmpcolr = QBColor(2)    'Green
+                    tmpcolr = 2
                 Case 16
-                    tmpcolr = QBColor(2)    'Green
+                    tmpcolr = 2
                 Case 17
-                    tmpcolr = QBColor(14)    'yellow
+                    tmpcolr = 6
                 Case 18
-                    tmpcolr = QBColor(14)    'yellow
+                    tmpcolr = 6
                 Case 19
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case 20
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 21
-                    tmpcolr = QBColor(2)    'Green
+                    tmpcolr = 2
             End Select
             ' The dia arrays are indexed by fno, and each probe restarts it at 0. A probe
             ' therefore overwrites entries from index 0, and slots beyond its own device count
@@ -114,73 +114,73 @@ Partial Public Class FrmMain
 
             '-------ConfigManagerErrorCode----------
             ConfigManagerErrorCode = m.GetPropertyValue("ConfigManagerErrorCode")
-            ' A null ConfigManagerErrorCode reads as 0 and so is coloured green. A code above 31
-            ' matches no Case and keeps the Availability colour.
+            ' A null ConfigManagerErrorCode reads as 0 and so is rated 2. A code above 31
+            ' matches no Case and keeps the Availability rating.
             Select Case ConfigManagerErrorCode
                 Case 0
-                    tmpcolr = QBColor(2)    'Green
+                    tmpcolr = 2
                 Case 1
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 2
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 3
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 4
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 5
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 6
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 7
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 8
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 9
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 10
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 11
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case 12
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 13
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 14
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 15
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case 16
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 17
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 18
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 19
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case 20
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case 21
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case 22
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case 23
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case 24
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case 25
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 26
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 27
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 28
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case 29
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case 30
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case 31
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
 
@@ -204,32 +204,32 @@ Partial Public Class FrmMain
             tmpstr = m.GetPropertyValue("Status")
             tmpstatus = tmpstr
             ' ToLower makes the match case-insensitive. An unlisted status keeps the
-            ' ConfigManagerErrorCode colour.
+            ' ConfigManagerErrorCode rating.
             Select Case tmpstatus.ToLower
                 Case "ok"
-                    tmpcolr = QBColor(2)    'Green
+                    tmpcolr = 2
                 Case "error"
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case "degraded"
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case "unknown"
-                    tmpcolr = QBColor(2)    'Green
+                    tmpcolr = 2
                 Case "pred fail"
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case "starting"
-                    tmpcolr = QBColor(2)    'Green
+                    tmpcolr = 2
                 Case "stopping"
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case "service"
-                    tmpcolr = QBColor(2)    'Green
+                    tmpcolr = 2
                 Case "stressed"
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case "nonrecover"
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case "no contact"
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case "lost comm"
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
 
@@ -244,23 +244,23 @@ Partial Public Class FrmMain
             '------StatusInfo1-------------
             statinfo = m.GetPropertyValue("StatusInfo")
             ' Only 1 to 5 are listed. Any other StatusInfo, including a null read as 0, keeps the
-            ' Status colour.
+            ' Status rating.
             Select Case statinfo
                 Case 1
-                    tmpcolr = QBColor(2)    'Green
+                    tmpcolr = 2
                 Case 2
-                    tmpcolr = QBColor(2)    'Green
+                    tmpcolr = 2
                 Case 3
-                    tmpcolr = QBColor(2)    'Green
+                    tmpcolr = 2
                 Case 4
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case 5
-                    tmpcolr = QBColor(2)    'Green
+                    tmpcolr = 2
             End Select
             diaStatusInfo(fno) = tmpcolr
 
             ' This reset makes an unmatched Availability on the next device store 0 rather than
-            ' this device's StatusInfo colour.
+            ' this device's StatusInfo rating.
             tmpcolr = 0
             tmnwmi += CStr(statinfo) + ";"
 
@@ -531,7 +531,7 @@ Partial Public Class FrmMain
 
     ''' <summary>
     ''' Produces two fields per system slot, Status;Name|, under the tag "PCI". Only diastatus is
-    ''' filled here; the other colour arrays are left as the last probe set them.
+    ''' filled here; the other rating arrays are left as the last probe set them.
     ''' </summary>
     Sub probe_pci()
         Dim tmp As String
@@ -566,7 +566,7 @@ Partial Public Class FrmMain
         Dim m As ManagementObject
         For Each m In queryCollection
             On Error Resume Next
-            ' PoweredOn is read but does not feed the colour or the summary.
+            ' PoweredOn is read but does not feed the rating or the summary.
             PCIpowered = m.GetPropertyValue("PoweredOn")
             statstr = m.GetPropertyValue("Status")
             tmpstatus = statstr
@@ -575,33 +575,33 @@ Partial Public Class FrmMain
             tmpstatus = tmpstatus.ToLower
             Select Case tmpstatus
                 Case "ok"
-                    tmpcolr = QBColor(2)    'Green
+                    tmpcolr = 2
                 Case "error"
-                    tmpcolr = QBColor(12)   'red
+                    tmpcolr = 12
                 Case "degraded"
-                    tmpcolr = QBColor(12)   'red
+                    tmpcolr = 12
                 Case "unknown"
-                    tmpcolr = QBColor(2)    'Green
+                    tmpcolr = 2
                 Case "pred fail"
-                    tmpcolr = QBColor(12)   'red
+                    tmpcolr = 12
                 Case "starting"
-                    tmpcolr = QBColor(2)    'Green
+                    tmpcolr = 2
                 Case "stopping"
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case "service"
-                    tmpcolr = QBColor(2)    'Green
+                    tmpcolr = 2
                 Case "stressed"
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case "nonrecover"
-                    tmpcolr = QBColor(12)    'red
+                    tmpcolr = 12
                 Case "no contact"
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
                 Case "lost comm"
-                    tmpcolr = QBColor(6)    'orange
+                    tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
             ' This reset means an unlisted status on the next slot stores 0 instead of this slot's
-            ' colour.
+            ' rating.
             tmpcolr = 0
             If statstr = "" Then
                 statstr = "null"

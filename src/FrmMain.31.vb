@@ -5,7 +5,7 @@ Partial Public Class FrmMain
 
     ''' <summary>
     ''' Reads every Win32_Refrigeration instance from the local root\CIMV2 namespace. It builds
-    ''' sen_diag as "REFR \\", the highest device index, ";" and one record per device, and stores
+    ''' sen_diag as "REFR \", the highest device index, ";" and one record per device, and stores
     ''' four grades per device. Errors from Connect or the query reach the caller, because the error
     ''' handler is only switched on inside the loop.
     ''' </summary>
@@ -311,17 +311,16 @@ Partial Public Class FrmMain
         search.Dispose()
 
         ' fno ends equal to the device count, so this turns it into the highest index used. Two
-        ' devices give "REFR \\1;..." and none gives "REFR \\-1;". VB strings have no escapes, so
-        ' "\\" is two backslash characters.
+        ' devices give "REFR \1;..." and none gives "REFR \-1;".
         fno = fno - 1
-        sen_diag = "REFR \\" + CStr(fno) + ";" + tmnwmi
+        sen_diag = "REFR \" + CStr(fno) + ";" + tmnwmi
 
 
     End Sub
 
     ''' <summary>
     ''' This runs the same steps as probe_refrigeration over Win32_SCSIController, with the prefix
-    ''' "SCSI \\". The record layout and grade tables are identical in both, so a change to one
+    ''' "SCSI \". The record layout and grade tables are identical in both, so a change to one
     ''' needs the same change in the other.
     ''' </summary>
     Private Sub probe_scsi()
@@ -613,10 +612,10 @@ Partial Public Class FrmMain
         Next
         search.Dispose()
 
-        ' This gives the highest index, not the count: three controllers give "SCSI \\2;", and
-        ' none gives "SCSI \\-1;".
+        ' This gives the highest index, not the count: three controllers give "SCSI \2;", and
+        ' none gives "SCSI \-1;".
         fno = fno - 1
-        sen_diag = "SCSI \\" + CStr(fno) + ";" + tmnwmi
+        sen_diag = "SCSI \" + CStr(fno) + ";" + tmnwmi
 
 
     End Sub

@@ -24,7 +24,7 @@ Partial Public Class FrmMain
                 If senname = "PC Voltage Probe Diagnostics" Then Picbocerr.Image = ImageList2.Images.Item(45)
                 If senname = "PC Refrigeration Diagnostics" Then Picbocerr.Image = ImageList2.Images.Item(43)
                 If senname = "PC SCSI Diagnostics" Then Picbocerr.Image = ImageList2.Images.Item(18)
-                If senname = "PC Infra Red Diagnostics" Then Picbocerr.Image = ImageList2.Images.Item(27)
+                If senname = "PC InfraRed Diagnostics" Then Picbocerr.Image = ImageList2.Images.Item(27)
                 If senname = "PC Battery Diagnostics" Then Picbocerr.Image = ImageList2.Images.Item(22)
                 If senname = "PC BIOS Diagnostics" Then Picbocerr.Image = ImageList2.Images.Item(0)
                 If senname = "PC DVD Diagnostics" Then Picbocerr.Image = ImageList2.Images.Item(31)
@@ -62,7 +62,7 @@ Partial Public Class FrmMain
                 If senname = "PC Voltage Probe Diagnostics" Then Picbocerr.Image = ImageList3.Images.Item(45)
                 If senname = "PC Refrigeration Diagnostics" Then Picbocerr.Image = ImageList3.Images.Item(43)
                 If senname = "PC SCSI Diagnostics" Then Picbocerr.Image = ImageList3.Images.Item(18)
-                If senname = "PC Infra Red Diagnostics" Then Picbocerr.Image = ImageList3.Images.Item(27)
+                If senname = "PC InfraRed Diagnostics" Then Picbocerr.Image = ImageList3.Images.Item(27)
                 If senname = "PC Battery Diagnostics" Then Picbocerr.Image = ImageList3.Images.Item(22)
                 If senname = "PC BIOS Diagnostics" Then Picbocerr.Image = ImageList3.Images.Item(0)
                 If senname = "PC DVD Diagnostics" Then Picbocerr.Image = ImageList3.Images.Item(31)
@@ -238,8 +238,6 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub ImageButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImageButton1.Click
-        ' For ETHERNET, buttons 1 to 4 count down: 3, 2, 1, 0.
-        If label1132.Text = "ETHERNET" Then ci = 3 : updatestatus(ci)
         If label1132.Text = "USB" Then ci = 6 : updatestatus(ci)
         If label1132.Text = "PCI" Then ci = 1 : updatestatus(ci)
         If label1132.Text = "CMEM" Then ci = 1 : updatestatus(ci)

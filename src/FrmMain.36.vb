@@ -45,6 +45,10 @@ Partial Public Class FrmMain
 
         End If
 
+        If Me.label1132.Text = "ETHERNET" Then
+            ci = 3
+            updatestatus(ci)
+        End If
         If Me.label1132.Text = "1394" Then
             ci = 3
             updatestatus(ci)

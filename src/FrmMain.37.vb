@@ -356,7 +356,7 @@ Partial Public Class FrmMain
 
         End Select
 
-        ' The literal "null" means no last error code. Label1142 then stays empty from the reset
+        ' The literal "null" means no error description. Label1142 then stays empty from the reset
         ' above and label1151 stays hidden.
         If lb3(ci) <> "null" Then
             Label1142.Text = lb3(ci)
@@ -476,9 +476,7 @@ Partial Public Class FrmMain
                 Label1145.ForeColor = lblyellow.BackColor
                 Imga2.Image = ImageListdiag.Images(1)
                 Imga2.Visible = True
-            ' This key ends in a space and is compared after lowercasing. Only "not applicable "
-            ' with that space turns green; "not applicable" without it matches nothing.
-            Case "not applicable "
+            Case "not applicable"
                 Label1145.ForeColor = lblgreen.BackColor
                 Imga2.Image = ImageListdiag.Images(2)
                 Imga2.Visible = True
@@ -494,8 +492,8 @@ Partial Public Class FrmMain
 
         ' The summary is read back from the labels, so it must stay after every label is set. It
         ' carries the reset and placeholder texts rather than the raw values. The error
-        ' description line comes from Label1143 (lb4) and the last error code line from Label1142
-        ' (lb3).
+        ' description line comes from Label1142 (lb3) and the last error code line from Label1143
+        ' (lb4).
         Dim crlf As String = vbCrLf
         Dim tmp3 As String = Label1135.Text & " : "
         tmp3 = tmp3 + Label1136.Text & crlf
@@ -509,8 +507,8 @@ Partial Public Class FrmMain
         tmp3 = tmp3 & "Status Info: " & Label1145.Text & crlf
         tmp3 = tmp3 & "Availability: " & Label1140.Text & crlf
         tmp3 = tmp3 & "Config Manager Error Code: " & Label1141.Text & crlf
-        tmp3 = tmp3 & "Error Description: " & Label1143.Text & crlf
-        tmp3 = tmp3 & "Last Error Code: " & Label1142.Text & crlf
+        tmp3 = tmp3 & "Error Description: " & Label1142.Text & crlf
+        tmp3 = tmp3 & "Last Error Code: " & Label1143.Text & crlf
         TextBox2.Text = tmp3
 
     End Sub

@@ -5,7 +5,7 @@ Partial Public Class FrmMain
 
     End Sub
     Private Sub picmemu_Click(sender As Object, e As EventArgs) Handles picmemu.Click
-
+        ContextMenuStrip1.Show(picmemu, 0, picmemu.Height)
     End Sub
 
     ''' <summary>

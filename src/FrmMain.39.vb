@@ -515,6 +515,10 @@ Partial Public Class FrmMain
                 Exit Sub
             End If
             barreset()
+            hd_alarm()
+            c_perc = 0
+            itno = 0
+            erwarmsg = 0
             lblpercent.Text = "0 %"
             lbl_warn.Text = "0"
             lbl_down.Text = "0"

@@ -11,8 +11,7 @@ Partial Class FrmMain
     ''' </summary>
     Private Sub ld_log()
         Try
-            ' Reset here so lblfirst reflects only this pass. ld_logtotal relies on the value left
-            ' behind.
+            ' Reset here so lblfirst reflects only this pass.
             lgrectot = 0
             Dim stringa As String
             Dim sueltaa As StreamReader = My.Computer.FileSystem.OpenTextFileReader(dpath & "\pcdlog.ini")
@@ -328,12 +327,12 @@ Partial Class FrmMain
     End Sub
 
     ''' <summary>
-    ''' Counts every record in pcdlog.ini and shows the column headings. lgrectot is not reset
-    ''' first. If ld_log has just run on a non-empty file, the count starts at 16. A 40-line file
-    ''' then shows 16 + 10 = 26.
+    ''' Counts every record in pcdlog.ini and shows the column headings. lgrectot is reset
+    ''' first, so the count covers only this file.
     ''' </summary>
     Private Sub ld_logtotal()
         Try
+            lgrectot = 0
             Dim stringa As String
             ' Opened a second time and read from the start. It shares no position with the reader
             ' in ld_log.

@@ -1122,7 +1122,7 @@ Partial Public Class FrmMain
         If prname = "USB" Then
 
             If fn = 0 Then
-                Panel11.BackgroundImage = My.Resources.scr_2_usb1d
+                Panel11.BackgroundImage = My.Resources.scr_2_usb1b
                 ImageButton4.Image = ImageListdiag.Images(3)
                 If ststate = 10 Then ImageButton4.Image = ImageListdiag.Images(0)
                 If ststate = 2 Then ImageButton4.Image = ImageListdiag.Images(2)

@@ -313,6 +313,7 @@ Partial Public Class FrmMain
     Private wtmpwmi As String
     Private sen_date As Date
     Private i As Integer
+    Private mad As Integer
     Private dlog_lmsg As String
     Private dlog_parent As String
     Private dlog_status As String

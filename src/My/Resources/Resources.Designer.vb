@@ -445,6 +445,16 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
+        Friend ReadOnly Property scr_2_fand() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("scr_2_fand", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
         Friend ReadOnly Property scr_2_fan2d() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("scr_2_fan2d", resourceCulture)

@@ -1,0 +1,46 @@
+' Drives FrmMain as the program does: the form is created and shown, its controls are reached
+' through reflection and clicked as a user would click them.
+Module Ui
+    Public ReadOnly DataDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "Zenvetix PCD")
+    Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    ' A new FrmMain, shown; fresh empties the data folder first, as on a first run.
+    Function Start(Optional fresh As Boolean = True) As Form
+        If fresh AndAlso Directory.Exists(DataDir) Then Directory.Delete(DataDir, True)
+        Dim f As New GalmeVel.FrmMain()
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ' A plain field, or a WithEvents control (which Visual Basic compiles to a property).
+    Function Field(f As Form, name As String) As Object
+        Dim fi = GetType(GalmeVel.FrmMain).GetField(name, Flags)
+        If fi Is Nothing Then Return GetType(GalmeVel.FrmMain).GetProperty(name, Flags).GetValue(f)
+        Return fi.GetValue(f)
+    End Function
+
+    Sub SetField(f As Form, name As String, value As Object)
+        GetType(GalmeVel.FrmMain).GetField(name, Flags).SetValue(f, value)
+    End Sub
+
+    Function Ctl(f As Form, name As String) As Control
+        Return CType(Field(f, name), Control)
+    End Function
+
+    Function Text(f As Form, name As String) As String
+        Return Ctl(f, name).Text
+    End Function
+
+    Sub Click(f As Form, ParamArray names() As String)
+        For Each name In names
+            Dim c = Field(f, name)
+            If TypeOf c Is ToolStripItem Then
+                CType(c, ToolStripItem).PerformClick()
+            Else
+                GetType(Control).GetMethod("OnClick", Flags).Invoke(c, {EventArgs.Empty})
+            End If
+            Application.DoEvents()
+        Next
+    End Sub
+End Module
