@@ -1,5 +1,7 @@
 ' Drives FrmMain as the program does: the form is created and shown, its controls are reached
 ' through reflection and clicked as a user would click them.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Module Ui
     Public ReadOnly DataDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "Zenvetix PCD")
     Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
@@ -42,5 +44,34 @@ Module Ui
             End If
             Application.DoEvents()
         Next
+    End Sub
+
+    ' Premium as the test's own call: prw is set only by a sign-in the account service accepts.
+    Sub SetPremium(f As Form)
+        SetField(f, "prw", True)
+    End Sub
+
+    ' The WMI stand-in reads its devices from this repository text for the scans that follow.
+    Sub UseRepository(text As String)
+        Dim file = Path.Combine(Path.GetTempPath(), "galmevel-repository.ini")
+        IO.File.WriteAllText(file, text)
+        Environment.SetEnvironmentVariable("WMI_REPOSITORY", file)
+    End Sub
+
+    Function LogLines() As String()
+        Dim file = Path.Combine(DataDir, "pcdlog.ini")
+        If Not IO.File.Exists(file) Then Return New String() {}
+        Return IO.File.ReadAllLines(file)
+    End Function
+
+    Private service As Process
+
+    ' The account service stand-in on localhost:8731, where the program's setting points.
+    Sub StartAccountService()
+        If service IsNot Nothing Then Return
+        Dim exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AccountService.exe")
+        service = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 8731") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        service.StandardOutput.ReadLine()
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() service.Kill()
     End Sub
 End Module
