@@ -710,6 +710,7 @@ Partial Class FrmMain
         Me.Label20.Size = New System.Drawing.Size(300, 16)
         Me.Label20.TabIndex = 4
         Me.Label20.Text = "Computer name:"
+        Me.Label20.Visible = False
         '
         'lblsystem
         '
@@ -1399,6 +1400,7 @@ Partial Class FrmMain
         '
         'PictureBox10
         '
+        Me.PictureBox10.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox10.Location = New System.Drawing.Point(40, 130)
         Me.PictureBox10.Name = "PictureBox10"
         Me.PictureBox10.Size = New System.Drawing.Size(40, 40)
@@ -1409,6 +1411,7 @@ Partial Class FrmMain
         '
         'PictureBox16
         '
+        Me.PictureBox16.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox16.Location = New System.Drawing.Point(130, 130)
         Me.PictureBox16.Name = "PictureBox16"
         Me.PictureBox16.Size = New System.Drawing.Size(40, 40)
@@ -1419,6 +1422,7 @@ Partial Class FrmMain
         '
         'PictureBox17
         '
+        Me.PictureBox17.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox17.Location = New System.Drawing.Point(220, 130)
         Me.PictureBox17.Name = "PictureBox17"
         Me.PictureBox17.Size = New System.Drawing.Size(40, 40)
@@ -1429,6 +1433,7 @@ Partial Class FrmMain
         '
         'PictureBox18
         '
+        Me.PictureBox18.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox18.Location = New System.Drawing.Point(310, 130)
         Me.PictureBox18.Name = "PictureBox18"
         Me.PictureBox18.Size = New System.Drawing.Size(40, 40)
@@ -1439,6 +1444,7 @@ Partial Class FrmMain
         '
         'PictureBox19
         '
+        Me.PictureBox19.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox19.Location = New System.Drawing.Point(400, 130)
         Me.PictureBox19.Name = "PictureBox19"
         Me.PictureBox19.Size = New System.Drawing.Size(40, 40)
@@ -1449,6 +1455,7 @@ Partial Class FrmMain
         '
         'PictureBox20
         '
+        Me.PictureBox20.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox20.Location = New System.Drawing.Point(490, 130)
         Me.PictureBox20.Name = "PictureBox20"
         Me.PictureBox20.Size = New System.Drawing.Size(40, 40)
@@ -1459,6 +1466,7 @@ Partial Class FrmMain
         '
         'PictureBox21
         '
+        Me.PictureBox21.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox21.Location = New System.Drawing.Point(580, 130)
         Me.PictureBox21.Name = "PictureBox21"
         Me.PictureBox21.Size = New System.Drawing.Size(40, 40)
@@ -1469,6 +1477,7 @@ Partial Class FrmMain
         '
         'PictureBox22
         '
+        Me.PictureBox22.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox22.Location = New System.Drawing.Point(670, 130)
         Me.PictureBox22.Name = "PictureBox22"
         Me.PictureBox22.Size = New System.Drawing.Size(40, 40)
@@ -1479,6 +1488,7 @@ Partial Class FrmMain
         '
         'PictureBox31
         '
+        Me.PictureBox31.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox31.Location = New System.Drawing.Point(40, 182)
         Me.PictureBox31.Name = "PictureBox31"
         Me.PictureBox31.Size = New System.Drawing.Size(40, 40)
@@ -1489,6 +1499,7 @@ Partial Class FrmMain
         '
         'PictureBox24
         '
+        Me.PictureBox24.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox24.Location = New System.Drawing.Point(130, 182)
         Me.PictureBox24.Name = "PictureBox24"
         Me.PictureBox24.Size = New System.Drawing.Size(40, 40)
@@ -1499,6 +1510,7 @@ Partial Class FrmMain
         '
         'PictureBox25
         '
+        Me.PictureBox25.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox25.Location = New System.Drawing.Point(220, 182)
         Me.PictureBox25.Name = "PictureBox25"
         Me.PictureBox25.Size = New System.Drawing.Size(40, 40)
@@ -1509,6 +1521,7 @@ Partial Class FrmMain
         '
         'PictureBox26
         '
+        Me.PictureBox26.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox26.Location = New System.Drawing.Point(310, 182)
         Me.PictureBox26.Name = "PictureBox26"
         Me.PictureBox26.Size = New System.Drawing.Size(40, 40)
@@ -1519,6 +1532,7 @@ Partial Class FrmMain
         '
         'PictureBox27
         '
+        Me.PictureBox27.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox27.Location = New System.Drawing.Point(400, 182)
         Me.PictureBox27.Name = "PictureBox27"
         Me.PictureBox27.Size = New System.Drawing.Size(40, 40)
@@ -1529,6 +1543,7 @@ Partial Class FrmMain
         '
         'PictureBox28
         '
+        Me.PictureBox28.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox28.Location = New System.Drawing.Point(490, 182)
         Me.PictureBox28.Name = "PictureBox28"
         Me.PictureBox28.Size = New System.Drawing.Size(40, 40)
@@ -1539,6 +1554,7 @@ Partial Class FrmMain
         '
         'PictureBox29
         '
+        Me.PictureBox29.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox29.Location = New System.Drawing.Point(580, 182)
         Me.PictureBox29.Name = "PictureBox29"
         Me.PictureBox29.Size = New System.Drawing.Size(40, 40)
@@ -1549,6 +1565,7 @@ Partial Class FrmMain
         '
         'PictureBox43
         '
+        Me.PictureBox43.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox43.Location = New System.Drawing.Point(670, 182)
         Me.PictureBox43.Name = "PictureBox43"
         Me.PictureBox43.Size = New System.Drawing.Size(40, 40)
@@ -1559,6 +1576,7 @@ Partial Class FrmMain
         '
         'PictureBox37
         '
+        Me.PictureBox37.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox37.Location = New System.Drawing.Point(40, 234)
         Me.PictureBox37.Name = "PictureBox37"
         Me.PictureBox37.Size = New System.Drawing.Size(40, 40)
@@ -1569,6 +1587,7 @@ Partial Class FrmMain
         '
         'PictureBox32
         '
+        Me.PictureBox32.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox32.Location = New System.Drawing.Point(130, 234)
         Me.PictureBox32.Name = "PictureBox32"
         Me.PictureBox32.Size = New System.Drawing.Size(40, 40)
@@ -1579,6 +1598,7 @@ Partial Class FrmMain
         '
         'PictureBox33
         '
+        Me.PictureBox33.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox33.Location = New System.Drawing.Point(220, 234)
         Me.PictureBox33.Name = "PictureBox33"
         Me.PictureBox33.Size = New System.Drawing.Size(40, 40)
@@ -1589,6 +1609,7 @@ Partial Class FrmMain
         '
         'PictureBox36
         '
+        Me.PictureBox36.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox36.Location = New System.Drawing.Point(310, 234)
         Me.PictureBox36.Name = "PictureBox36"
         Me.PictureBox36.Size = New System.Drawing.Size(40, 40)
@@ -1599,6 +1620,7 @@ Partial Class FrmMain
         '
         'PictureBox34
         '
+        Me.PictureBox34.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox34.Location = New System.Drawing.Point(400, 234)
         Me.PictureBox34.Name = "PictureBox34"
         Me.PictureBox34.Size = New System.Drawing.Size(40, 40)
@@ -1609,6 +1631,7 @@ Partial Class FrmMain
         '
         'PictureBox35
         '
+        Me.PictureBox35.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox35.Location = New System.Drawing.Point(490, 234)
         Me.PictureBox35.Name = "PictureBox35"
         Me.PictureBox35.Size = New System.Drawing.Size(40, 40)
@@ -1619,6 +1642,7 @@ Partial Class FrmMain
         '
         'PictureBox23
         '
+        Me.PictureBox23.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox23.Location = New System.Drawing.Point(580, 234)
         Me.PictureBox23.Name = "PictureBox23"
         Me.PictureBox23.Size = New System.Drawing.Size(40, 40)
@@ -1629,6 +1653,7 @@ Partial Class FrmMain
         '
         'PictureBox8
         '
+        Me.PictureBox8.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox8.Location = New System.Drawing.Point(670, 234)
         Me.PictureBox8.Name = "PictureBox8"
         Me.PictureBox8.Size = New System.Drawing.Size(40, 40)
@@ -1639,6 +1664,7 @@ Partial Class FrmMain
         '
         'PictureBox9
         '
+        Me.PictureBox9.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox9.Location = New System.Drawing.Point(40, 286)
         Me.PictureBox9.Name = "PictureBox9"
         Me.PictureBox9.Size = New System.Drawing.Size(40, 40)
@@ -1649,6 +1675,7 @@ Partial Class FrmMain
         '
         'PictureBox15
         '
+        Me.PictureBox15.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox15.Location = New System.Drawing.Point(130, 286)
         Me.PictureBox15.Name = "PictureBox15"
         Me.PictureBox15.Size = New System.Drawing.Size(40, 40)
@@ -1659,6 +1686,7 @@ Partial Class FrmMain
         '
         'PictureBox30
         '
+        Me.PictureBox30.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox30.Location = New System.Drawing.Point(220, 286)
         Me.PictureBox30.Name = "PictureBox30"
         Me.PictureBox30.Size = New System.Drawing.Size(40, 40)
@@ -1669,6 +1697,7 @@ Partial Class FrmMain
         '
         'PictureBox41
         '
+        Me.PictureBox41.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox41.Location = New System.Drawing.Point(310, 286)
         Me.PictureBox41.Name = "PictureBox41"
         Me.PictureBox41.Size = New System.Drawing.Size(40, 40)
@@ -1679,6 +1708,7 @@ Partial Class FrmMain
         '
         'PictureBox42
         '
+        Me.PictureBox42.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox42.Location = New System.Drawing.Point(400, 286)
         Me.PictureBox42.Name = "PictureBox42"
         Me.PictureBox42.Size = New System.Drawing.Size(40, 40)
@@ -1689,6 +1719,7 @@ Partial Class FrmMain
         '
         'PictureBox44
         '
+        Me.PictureBox44.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox44.Location = New System.Drawing.Point(490, 286)
         Me.PictureBox44.Name = "PictureBox44"
         Me.PictureBox44.Size = New System.Drawing.Size(40, 40)
@@ -1699,6 +1730,7 @@ Partial Class FrmMain
         '
         'PictureBox45
         '
+        Me.PictureBox45.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox45.Location = New System.Drawing.Point(580, 286)
         Me.PictureBox45.Name = "PictureBox45"
         Me.PictureBox45.Size = New System.Drawing.Size(40, 40)
@@ -1709,6 +1741,7 @@ Partial Class FrmMain
         '
         'PictureBox40
         '
+        Me.PictureBox40.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox40.Location = New System.Drawing.Point(670, 286)
         Me.PictureBox40.Name = "PictureBox40"
         Me.PictureBox40.Size = New System.Drawing.Size(40, 40)
