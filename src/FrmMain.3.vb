@@ -210,6 +210,9 @@ Partial Public Class FrmMain
         If Alg Is Nothing Then Throw New ArgumentNullException("Alg")
         If KeyName Is Nothing Then Throw New ArgumentNullException("KeyName")
 
+        ' Mono's CryptoConfig lacks the XML Encryption names, so the AES-256 name Encrypt writes is
+        ' mapped to the class the .NET Framework maps it to; without it DecryptDocument throws.
+        CryptoConfig.AddAlgorithm(GetType(RijndaelManaged), EncryptedXml.XmlEncAES256Url)
         Dim exml As New EncryptedXml(Doc)
         exml.AddKeyNameMapping(KeyName, Alg)
         exml.DecryptDocument()

@@ -13,6 +13,8 @@ Partial Class FrmMain
         Try
             ' Reset here so lblfirst reflects only this pass.
             lgrectot = 0
+            ' No record is skipped before this page; Button5 reads it.
+            srtrec = 0
             Dim stringa As String
             Dim sueltaa As StreamReader = My.Computer.FileSystem.OpenTextFileReader(dpath & "\pcdlog.ini")
             ' Only decides whether the file is empty. Exit While at the bottom means the body runs

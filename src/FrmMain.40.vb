@@ -107,6 +107,7 @@ Partial Public Class FrmMain
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         ' Ld_plog starts from the position in lblfirst, so the typed value is copied there first.
         lblfirst.Text = TextBox1.Text
+        lgpos = 1
         Ld_plog()
     End Sub
 
@@ -160,14 +161,15 @@ Partial Public Class FrmMain
 
         If shttyp = 2 Then
             Dim tpos As Integer
-            lgpos = 2
-            ' Val gives 0 for empty or non-numeric text as well as for position 0, so all of these
-            ' stop here without a reload.
-            tpos = Val(lblfirst.Text)
+            ' Ld_plog counts the page it loads on from the records it skips.
+            lgpos = 1
+            ' srtrec holds the records before the page shown; on the first page it is 0 and
+            ' nothing is reloaded.
+            tpos = srtrec
             If tpos = 0 Then
                 Exit Sub
             End If
-            ' Steps back one page of 16 entries, e.g. 48 becomes 32.
+            ' Steps back one page of 16 entries, e.g. from records 33-40 (32 skipped) to 17-32.
             tpos = tpos - 16
             lblfirst.Text = tpos
             Ld_plog()

@@ -11,6 +11,9 @@ Partial Public Class FrmMain
             ' Val gives 0 for text that does not start with a number, so a blank or non-numeric
             ' lblfirst starts from the first record.
             srtrec = Val(lblfirst.Text)
+            ' Counted on from the records skipped, so lblfirst ends as the number of the last
+            ' record shown, whichever button asked for the page.
+            lgrectot = srtrec
             Dim ln As String
             Dim myOpenFile As System.IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(dpath & "\pcdlog.ini")
             ' The loop body runs at most once because of the Exit While at the end. An empty file

@@ -34,9 +34,8 @@ Partial Public Class FrmMain
         lbld15.Visible = False
         lbld16.Visible = False
 
-        ' Icons start hidden so that a slot with no matching sensor shows nothing. Only the picu
-        ' and lbld controls are reset here. The lbla and lblm labels keep whatever text and
-        ' visibility they had until a matching id overwrites them.
+        ' Icons and labels start hidden so that a slot with no matching sensor shows nothing,
+        ' neither a log record nor a row a group scan or the other page left behind.
         picu1.Visible = False
         picu2.Visible = False
         picu3.Visible = False
@@ -53,6 +52,38 @@ Partial Public Class FrmMain
         picu14.Visible = False
         picu15.Visible = False
         picu16.Visible = False
+        lbla1.Visible = False
+        lblm1.Visible = False
+        lbla2.Visible = False
+        lblm2.Visible = False
+        lbla3.Visible = False
+        lblm3.Visible = False
+        lbla4.Visible = False
+        lblm4.Visible = False
+        lbla5.Visible = False
+        lblm5.Visible = False
+        lbla6.Visible = False
+        lblm6.Visible = False
+        lbla7.Visible = False
+        lblm7.Visible = False
+        lbla8.Visible = False
+        lblm8.Visible = False
+        lbla9.Visible = False
+        lblm9.Visible = False
+        lbla10.Visible = False
+        lblm10.Visible = False
+        lbla11.Visible = False
+        lblm11.Visible = False
+        lbla12.Visible = False
+        lblm12.Visible = False
+        lbla13.Visible = False
+        lblm13.Visible = False
+        lbla14.Visible = False
+        lblm14.Visible = False
+        lbla15.Visible = False
+        lblm15.Visible = False
+        lbla16.Visible = False
+        lblm16.Visible = False
 
         ' Column headers are set again on every redraw, so any other caption put on these labels
         ' elsewhere is replaced.
@@ -255,13 +286,12 @@ Partial Public Class FrmMain
         ' The second page reuses the same sixteen slots with a different set of ids, so the sheet
         ' never holds more than sixteen rows at once.
         If pagno = 2 Then
-            ' The scan starts at index 16, which assumes page-two sensors are stored from the
-            ' seventeenth entry onward. A page-two id stored at index 0 to 15 is not drawn on
-            ' either page. When sens_total is 16 or less the loop does not run.
-            For i As Single = 16 To sens_total - 1
+            ' Every entry is scanned, as on page 1: a group scan stores its page-two ids from
+            ' index 0 (scan_bios puts the CPU at 2).
+            For i As Single = 0 To sens_total - 1
                 ' As on page 1, errors are swallowed for the rest of the procedure.
                 On Error Resume Next
-                ' Page-one ids that sit at index 16 or later match no Case here and are skipped.
+                ' Page-one ids match no Case here and are skipped.
                 Select Case sen_id(i)
                     Case 154
                         lblm1.Text = sen_lmsg(i)

@@ -7,11 +7,12 @@ Namespace Global.System.Management
 
     Friend Module Repository
 
-        ' The file that WMI_REPOSITORY names, else repository.ini beside this assembly.
+        ' The file that WMI_REPOSITORY names, else repository.ini beside this assembly (where it was
+        ' loaded from: under a shadow-copying host, such as the test runner, Location is the copy).
         Friend Function FileName() As String
             Dim named As String = Environment.GetEnvironmentVariable("WMI_REPOSITORY")
             If Not String.IsNullOrEmpty(named) Then Return named
-            Dim folder As String = Path.GetDirectoryName(GetType(ManagementScope).Assembly.Location)
+            Dim folder As String = Path.GetDirectoryName(New Uri(GetType(ManagementScope).Assembly.CodeBase).LocalPath)
             Return Path.Combine(folder, "repository.ini")
         End Function
 
