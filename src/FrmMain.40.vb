@@ -220,17 +220,18 @@ Partial Public Class FrmMain
         pica5.Image = PictureBox51.Image
     End Sub
     Private Sub PurchasePremiumVersionToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PurchasePremiumVersionToolStripMenuItem.Click
-        ' On .NET Framework Process.Start opens a URL in the default browser through the shell.
-        Process.Start("https://www.pcd-vendor.example/pc_diagnostics.aspx")
+        ' Mono does not hand a URL to the shell, so the desktop's opener (xdg-open) opens it in the
+        ' default browser.
+        Process.Start("xdg-open", "https://www.pcd-vendor.example/pc_diagnostics.aspx")
 
 
     End Sub
     Private Sub HelpToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HelpToolStripMenuItem.Click
-        Process.Start("https://www.pcd-vendor.example/support/pcd/default.aspx")
+        Process.Start("xdg-open", "https://www.pcd-vendor.example/support/pcd/default.aspx")
 
     End Sub
     Private Sub ViewYourAccountToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ViewYourAccountToolStripMenuItem.Click
-        Process.Start("https://www.pcd-service.example/Login.aspx")
+        Process.Start("xdg-open", "https://www.pcd-service.example/Login.aspx")
 
     End Sub
     Private Sub DeleteLogToolStripMenuItem_Click(sender As Object, e As EventArgs)

@@ -1,5 +1,5 @@
-' Jobs 11 and 12: About and Settings from the menu. The links (job 13) open a browser through
-' xdg-open and Exit (job 14) ends the process, so neither is run here.
+' Jobs 11 to 13: About, Settings and the links from the menu. Exit (job 14) ends the process, so it
+' is not run here.
 Public Class MenuTests
 
     <Fact>
@@ -38,5 +38,29 @@ Public Class MenuTests
         Using f = Start(fresh:=False)
             Assert.Equal("\root\cimv2", Text(f, "TextBox3"))
         End Using
+    End Sub
+
+    ' The links go to the desktop's opener; a recording xdg-open first in PATH takes their URLs.
+    <Fact>
+    Sub LinksHandTheirPagesToXdgOpen()
+        Dim bin = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "galmevel-opener")).FullName
+        Dim record = Path.Combine(bin, "urls")
+        File.Delete(record)
+        File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & record & """" & vbLf)
+        Process.Start("chmod", "+x """ & Path.Combine(bin, "xdg-open") & """").WaitForExit()
+        Dim path0 = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", bin & ":" & path0)
+        Try
+            Using f = Start()
+                Click(f, "HelpToolStripMenuItem", "PurchasePremiumVersionToolStripMenuItem")
+                Dim deadline = Date.Now.AddSeconds(10)
+                While (Not File.Exists(record) OrElse File.ReadAllLines(record).Length < 2) AndAlso Date.Now < deadline
+                    Threading.Thread.Sleep(100)
+                End While
+                Assert.Equal({"https://www.pcd-vendor.example/pc_diagnostics.aspx", "https://www.pcd-vendor.example/support/pcd/default.aspx"}, File.ReadAllLines(record).OrderBy(Function(u) u))
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path0)
+        End Try
     End Sub
 End Class
