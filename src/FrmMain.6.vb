@@ -118,6 +118,8 @@ Partial Public Class FrmMain
             If str2 = "True" Then Me.CheckBox32.Checked = True
             If str2 = "False" Then Me.CheckBox32.Checked = False
             rd.Close()
+            ' Under Mono a box's save while rd still held the file emptied it; this puts it back.
+            save_custom()
         Catch : End Try
     End Sub
     ''' <summary>
