@@ -72,6 +72,6 @@ Module Ui
         Dim exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AccountService.exe")
         service = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 8731") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         service.StandardOutput.ReadLine()
-        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() service.Kill()
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() service.Kill()
     End Sub
 End Module
