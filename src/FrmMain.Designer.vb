@@ -2807,7 +2807,7 @@ Partial Class FrmMain
         '
         'lblyellow
         '
-        Me.lblyellow.BackColor = System.Drawing.Color.Orange
+        Me.lblyellow.BackColor = System.Drawing.Color.Gold
         Me.lblyellow.Location = New System.Drawing.Point(544, 4)
         Me.lblyellow.Name = "lblyellow"
         Me.lblyellow.Size = New System.Drawing.Size(10, 10)
