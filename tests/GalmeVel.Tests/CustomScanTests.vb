@@ -1,7 +1,7 @@
 ' Job 6: the custom scan settings (Panel7, pica5, CheckBox1-32 on panelcustom) kept in
 ' csettings.ini, and the custom scan (Panel15, picStart) that probes only the ticked components.
 Public Class CustomScanTests
-    Implements IDisposable
+    Inherits RepositoryTests
 
     Shared Function Ticked(f As Form) As String()
         Return Enumerable.Range(1, 32).Select(Function(k) "CheckBox" & k).Where(Function(n) CType(Ctl(f, n), CheckBox).Checked).ToArray()
@@ -14,9 +14,6 @@ Public Class CustomScanTests
         Return f
     End Function
 
-    Sub Dispose() Implements IDisposable.Dispose
-        Environment.SetEnvironmentVariable("WMI_REPOSITORY", Nothing)
-    End Sub
 
     ' Restoring the boxes left csettings.ini empty (each box's save met the open reader), so the
     ' start after that lost them all.

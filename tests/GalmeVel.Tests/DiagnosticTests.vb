@@ -1,7 +1,7 @@
 ' Job 5: the diagnostic scan (Panel13, pica5) over a repository the test writes, then the drill-down
 ' from a TreeView1 node to its channels on Panel11 and a channel's properties on Panel2.
 Public Class DiagnosticTests
-    Implements IDisposable
+    Inherits RepositoryTests
 
     ' A healthy device's repository section; extra Property=Value lines override the defaults.
     Shared Function Device(wmiClass As String, name As String, ParamArray extra() As String) As String
@@ -31,9 +31,6 @@ Public Class DiagnosticTests
         Return f
     End Function
 
-    Sub Dispose() Implements IDisposable.Dispose
-        Environment.SetEnvironmentVariable("WMI_REPOSITORY", Nothing)
-    End Sub
 
     ' Two SCSI controllers (a doubled header backslash listed only the first), the failing one's
     ' properties and summary lines (description and code were swapped), StatusInfo 5 coloured; four

@@ -1,7 +1,7 @@
 ' Jobs 3 and 4: the group scans on PanelB/Panel1 over a repository the test writes, and the
 ' error browser on Panel3.
 Public Class GroupScanTests
-    Implements IDisposable
+    Inherits RepositoryTests
 
     ' A repository section with the six fields that the device probes read.
     Shared Function Device(wmiClass As String, name As String, status As String, Optional code As Integer = 0) As String
@@ -34,10 +34,6 @@ Public Class GroupScanTests
         Return Enumerable.Range(log.Length \ 4 - count, count).Select(Function(r) String.Join("/", log, r * 4, 3)).ToArray()
     End Function
 
-    ' Later classes get the stand-in's own repository back.
-    Sub Dispose() Implements IDisposable.Dispose
-        Environment.SetEnvironmentVariable("WMI_REPOSITORY", Nothing)
-    End Sub
 
     ' A memory module of form factor 0 is skipped; a failing device after a healthy one still counts.
     <Fact>

@@ -1,11 +1,7 @@
 ' Jobs 7 and 8 on panelsheet: the log (menu Log) and the hardware sheet (menu Hardware), both
 ' premium, paged with Button2 (next), Button5 (back) and, for the log, TextBox1 + Button6.
 Public Class SheetTests
-    Implements IDisposable
-
-    Sub Dispose() Implements IDisposable.Dispose
-        Environment.SetEnvironmentVariable("WMI_REPOSITORY", Nothing)
-    End Sub
+    Inherits RepositoryTests
 
     ' What panelsheet shows: "lblfirst of lbllast", then each row that shows as
     ' "N name|message", with "|date" where the date shows and " *" where the icon shows.

@@ -75,3 +75,12 @@ Module Ui
         AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() service.Kill()
     End Sub
 End Module
+
+' Tests that write their own WMI repository; later classes get the stand-in's own back.
+Public MustInherit Class RepositoryTests
+    Implements IDisposable
+
+    Sub Dispose() Implements IDisposable.Dispose
+        Environment.SetEnvironmentVariable("WMI_REPOSITORY", Nothing)
+    End Sub
+End Class
