@@ -285,7 +285,7 @@ Partial Public Class FrmMain
                     itno += 1
                     lblitemno.Text = CStr(itno)
                     lblscan.Text = "PC USB Diagnostics"
-                    picpercent.Width = 448
+                    picpercent.Width = 487
                 Case 152
                     pr_infra(CInt(i))
                     itno += 1
@@ -307,7 +307,7 @@ Partial Public Class FrmMain
                     itno += 1
                     lblitemno.Text = CStr(itno)
                     lblscan.Text = "PC CPU Diagnostics"
-                    picpercent.Width = 353
+                    picpercent.Width = 578
                 Case 159
                     pr_power(CInt(i))
                     itno += 1

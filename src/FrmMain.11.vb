@@ -76,8 +76,8 @@ Partial Public Class FrmMain
                         lblitemno.Text = itno
                         lblscan.Text = "PC Fixed Drive Diagnostics"
                         ' The bar gets a fixed width per component, and only in some branches, so
-                        ' it does not track c_perc. It can also shrink: the CPU branch sets 353
-                        ' while the battery branch sets 533.
+                        ' it does not track c_perc. It grows by 45 pixels every second component in
+                        ' the scan order.
                         picpercent.Width = 38
                     End If
                 Case 126
@@ -228,7 +228,7 @@ Partial Public Class FrmMain
                         itno = itno + 1
                         lblitemno.Text = itno
                         lblscan.Text = "PC USB Diagnostics"
-                        picpercent.Width = 448
+                        picpercent.Width = 487
                     End If
                 Case 152
                     If CheckBox14.Checked = True Then
@@ -258,7 +258,7 @@ Partial Public Class FrmMain
                         itno = itno + 1
                         lblitemno.Text = itno
                         lblscan.Text = "PC CPU Diagnostics"
-                        picpercent.Width = 353
+                        picpercent.Width = 578
                     End If
                 Case 159
                     If CheckBox21.Checked = True Then

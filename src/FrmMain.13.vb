@@ -512,12 +512,12 @@ Partial Public Class FrmMain
 
                     ' ststate is not reset per device, so a 2 from an earlier device carries
                     ' forward. Example: device 0 Availability 2, device 1 StatusInfo 6 gives
-                    ' ststate 1, gtwa True, and the loop stops at device 1.
+                    ' ststate 1 and gtwa True. The loop goes on, and stops only at a down device.
                     If ststate = 1 Then gtwa = True
                     If ststate = 10 Then gtdn = True
 
+                    If gtdn = True Then gtwa = False
                     If gtdn = True Then Exit For
-                    If gtwa = True Then Exit For
                 Next cry
 
                 ' Assignment order gives priority: "UP" is the default, then "ND", then "WARNING",
@@ -636,8 +636,8 @@ Partial Public Class FrmMain
                     If ststate = 1 Then gtwa = True
                     If ststate = 10 Then gtdn = True
 
+                    If gtdn = True Then gtwa = False
                     If gtdn = True Then Exit For
-                    If gtwa = True Then Exit For
                 Next cry
 
                 ' "UP" is the default and is overwritten by "ND", "WARNING" or "DOWN" in that

@@ -45,8 +45,8 @@ Partial Public Class FrmMain
                     If diaStatusInfo(p1) = 12 Then ststate = 10
                     If diastatus(p1) = 12 Then ststate = 10
 
-                    ' The loop stops at the first row that ends in warning or down. Later rows are
-                    ' not examined, and at most one of gtwa and gtdn is set.
+                    ' The loop stops at the first row that ends in down, which clears gtwa, so a
+                    ' warning row does not hide a later down row. At most one of gtwa and gtdn is set.
                     If ststate = 1 Then
                         gtwa = True
                     End If
@@ -54,9 +54,7 @@ Partial Public Class FrmMain
                         gtdn = True
                     End If
                     If gtdn = True Then
-                        Exit For
-                    End If
-                    If gtwa = True Then
+                        gtwa = False
                         Exit For
                     End If
                 Next p1
@@ -177,11 +175,9 @@ Partial Public Class FrmMain
                     If ststate = 10 Then
                         gtdn = True
                     End If
-                    ' Stops at the first warning or down row, so later channels are not examined.
+                    ' Stops at the first down row; a down clears an earlier warning.
                     If gtdn = True Then
-                        Exit For
-                    End If
-                    If gtwa = True Then
+                        gtwa = False
                         Exit For
                     End If
                 Next p1
@@ -294,11 +290,9 @@ Partial Public Class FrmMain
                     If ststate = 10 Then
                         gtdn = True
                     End If
-                    ' Stops at the first warning or down row.
+                    ' Stops at the first down row; a down clears an earlier warning.
                     If gtdn = True Then
-                        Exit For
-                    End If
-                    If gtwa = True Then
+                        gtwa = False
                         Exit For
                     End If
                 Next p1
@@ -420,11 +414,9 @@ Partial Public Class FrmMain
                     If ststate = 10 Then
                         gtdn = True
                     End If
-                    ' Stops at the first warning or down drive, so later drives are not examined.
+                    ' Stops at the first down drive; a down clears an earlier warning.
                     If gtdn = True Then
-                        Exit For
-                    End If
-                    If gtwa = True Then
+                        gtwa = False
                         Exit For
                     End If
                 Next p1
@@ -547,11 +539,9 @@ Partial Public Class FrmMain
                     If ststate = 10 Then
                         gtdn = True
                     End If
-                    ' Stops at the first warning or down row.
+                    ' Stops at the first down row; a down clears an earlier warning.
                     If gtdn = True Then
-                        Exit For
-                    End If
-                    If gtwa = True Then
+                        gtwa = False
                         Exit For
                     End If
                 Next p1
@@ -672,11 +662,9 @@ Partial Public Class FrmMain
                     If ststate = 10 Then
                         gtdn = True
                     End If
-                    ' Stops at the first warning or down drive, so later drives are not examined.
+                    ' Stops at the first down drive; a down clears an earlier warning.
                     If gtdn = True Then
-                        Exit For
-                    End If
-                    If gtwa = True Then
+                        gtwa = False
                         Exit For
                     End If
                 Next p1

@@ -25,8 +25,8 @@ Partial Public Class FrmMain
             If fno >= 0 Then
                 ' fno is the last index, not a count, so fno = 0 means one device. ststate is not
                 ' reset between devices, so an earlier device reading 2 keeps the sensor UP even
-                ' if later devices match nothing. The loop stops at the first device in warning or
-                ' down, and later devices are not examined.
+                ' if later devices match nothing. The loop stops at the first device that is down;
+                ' a warning device does not stop it.
                 For rt = 0 To fno
 
                     ' Within one device the checks run in the order 2, 6, 12 across all four
@@ -50,10 +50,10 @@ Partial Public Class FrmMain
 
                     If ststate = 1 Then gtwa = True
                     If ststate = 10 Then gtdn = True
-                    ' At most one of gtdn and gtwa is set per call, because the loop exits as soon
-                    ' as either one is set.
+                    ' At most one of gtdn and gtwa is set per call, because a down clears the warning
+                    ' and ends the loop.
+                    If gtdn = True Then gtwa = False
                     If gtdn = True Then Exit For
-                    If gtwa = True Then Exit For
 
                 Next
 
@@ -192,8 +192,8 @@ Partial Public Class FrmMain
 
                     If ststate = 1 Then gtwa = True
                     If ststate = 10 Then gtdn = True
+                    If gtdn = True Then gtwa = False
                     If gtdn = True Then Exit For
-                    If gtwa = True Then Exit For
 
                 Next
 
@@ -315,8 +315,8 @@ Partial Public Class FrmMain
 
                     If ststate = 1 Then gtwa = True
                     If ststate = 10 Then gtdn = True
+                    If gtdn = True Then gtwa = False
                     If gtdn = True Then Exit For
-                    If gtwa = True Then Exit For
 
                 Next
 
@@ -419,8 +419,8 @@ Partial Public Class FrmMain
 
                     If ststate = 1 Then gtwa = True
                     If ststate = 10 Then gtdn = True
+                    If gtdn = True Then gtwa = False
                     If gtdn = True Then Exit For
-                    If gtwa = True Then Exit For
 
                 Next
 
@@ -542,8 +542,8 @@ Partial Public Class FrmMain
 
                     If ststate = 1 Then gtwa = True
                     If ststate = 10 Then gtdn = True
+                    If gtdn = True Then gtwa = False
                     If gtdn = True Then Exit For
-                    If gtwa = True Then Exit For
 
                 Next
 
@@ -666,8 +666,8 @@ Partial Public Class FrmMain
 
                     If ststate = 1 Then gtwa = True
                     If ststate = 10 Then gtdn = True
+                    If gtdn = True Then gtwa = False
                     If gtdn = True Then Exit For
-                    If gtwa = True Then Exit For
 
                 Next
 

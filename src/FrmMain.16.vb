@@ -71,9 +71,8 @@ Partial Public Class FrmMain
                     End If
 
                     ' ststate is not reset between items, so a 2 from an earlier item carries over
-                    ' any item with no matching code. The loop stops at the first warning or down
-                    ' item and never looks at the items after it. For example, item 0 with a 6 and
-                    ' item 1 with a 12 ends as WARNING, not DOWN.
+                    ' any item with no matching code. The loop stops at the first down item, which
+                    ' clears gtwa. For example, item 0 with a 6 and item 1 with a 12 ends as DOWN.
                     If ststate = 1 Then
                         gtwa = True
                     End If
@@ -81,9 +80,7 @@ Partial Public Class FrmMain
                         gtdn = True
                     End If
                     If gtdn = True Then
-                        Exit For
-                    End If
-                    If gtwa = True Then
+                        gtwa = False
                         Exit For
                     End If
 
@@ -99,8 +96,8 @@ Partial Public Class FrmMain
                     ToolTip1.SetToolTip(PictureBox21, "Keyboard is not detected.")
 
                 End If
-                ' At most one of gtwa and gtdn can be set here. The loop ends on the first of
-                ' them, and both are cleared at the end of every call.
+                ' At most one of gtwa and gtdn can be set here, because a down clears gtwa, and
+                ' both are cleared at the end of every call.
                 If gtwa = True Then
                     sen_status(csens) = "WARNING"
                     sen_lmsg(csens) = "Keyboard WARNING"
@@ -202,7 +199,7 @@ Partial Public Class FrmMain
             If fno >= 0 Then
                 For ix = 0 To fno
                     ' Same ranking as pr_key: 12 beats 6, which beats 2, across all four
-                    ' properties, and the loop stops at the first warning or down item.
+                    ' properties, and the loop stops at the first down item.
                     If diaConfigManagerErrorCode(ix) = 2 Then
                         ststate = 2
                     End If
@@ -256,9 +253,7 @@ Partial Public Class FrmMain
                         gtdn = True
                     End If
                     If gtdn = True Then
-                        Exit For
-                    End If
-                    If gtwa = True Then
+                        gtwa = False
                         Exit For
                     End If
 
@@ -384,9 +379,7 @@ Partial Public Class FrmMain
                         gtdn = True
                     End If
                     If gtdn = True Then
-                        Exit For
-                    End If
-                    If gtwa = True Then
+                        gtwa = False
                         Exit For
                     End If
 
@@ -539,9 +532,7 @@ Partial Public Class FrmMain
                         gtdn = True
                     End If
                     If gtdn = True Then
-                        Exit For
-                    End If
-                    If gtwa = True Then
+                        gtwa = False
                         Exit For
                     End If
 
@@ -696,9 +687,7 @@ Partial Public Class FrmMain
                         gtdn = True
                     End If
                     If gtdn = True Then
-                        Exit For
-                    End If
-                    If gtwa = True Then
+                        gtwa = False
                         Exit For
                     End If
 
@@ -800,7 +789,7 @@ Partial Public Class FrmMain
             If fno >= 0 Then
                 For ix = 0 To fno
                     ' One diastatus value can match only one of 2, 6 or 12. The loop still stops
-                    ' at the first warning or down item.
+                    ' at the first down item.
                     If diastatus(ix) = 2 Then
                         ststate = 2
 
@@ -820,13 +809,7 @@ Partial Public Class FrmMain
                         gtdn = True
                     End If
                     If gtdn = True Then
-                        Exit For
-                    End If
-                    If gtwa = True Then
-                        Exit For
-                    End If
-
-                    If gtwa = True Then
+                        gtwa = False
                         Exit For
                     End If
                 Next

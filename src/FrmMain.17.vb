@@ -45,15 +45,12 @@ Partial Public Class FrmMain
                 If ststate = 10 Then
                     gtdn = True
                 End If
-                ' The loop stops at the first device that gives a warning or a down, and later
-                ' devices are never read. With fno = 2, device 0 all codes 2 and device 1
-                ' StatusInfo 12, the loop ends at i = 1 with DOWN and device 2 is skipped. If
-                ' device 1 had shown a 6 instead, a 12 on device 2 would not be seen and the
-                ' result would be WARNING.
+                ' The loop stops at the first device that gives a down, and later devices are
+                ' never read. With fno = 2, device 0 all codes 2 and device 1 StatusInfo 12, the
+                ' loop ends at i = 1 with DOWN and device 2 is skipped. If device 1 had shown a 6
+                ' instead, a 12 on device 2 would still give DOWN.
                 If gtdn Then
-                    Exit For
-                End If
-                If gtwa Then
+                    gtwa = False
                     Exit For
                 End If
 
@@ -100,8 +97,8 @@ Partial Public Class FrmMain
                 ToolTip1.ToolTipIcon = ToolTipIcon.Info
                 ToolTip1.SetToolTip(PictureBox28, sen_lmsg(no_sens))
             End If
-            ' At most one of gtwa and gtdn can be True, because the loop exits as soon as either
-            ' is set.
+            ' At most one of gtwa and gtdn can be True, because a down clears gtwa and ends the
+            ' loop.
             If gtwa Or gtdn Then
                 st_alarm(csens)
             End If
@@ -182,9 +179,7 @@ noddata:
                     gtdn = True
                 End If
                 If gtdn Then
-                    Exit For
-                End If
-                If gtwa Then
+                    gtwa = False
                     Exit For
                 End If
 
@@ -291,9 +286,7 @@ noddata:
                     gtdn = True
                 End If
                 If gtdn Then
-                    Exit For
-                End If
-                If gtwa Then
+                    gtwa = False
                     Exit For
                 End If
 
@@ -403,9 +396,7 @@ noddata:
                     gtdn = True
                 End If
                 If gtdn Then
-                    Exit For
-                End If
-                If gtwa Then
+                    gtwa = False
                     Exit For
                 End If
 
@@ -519,9 +510,7 @@ noddata:
                     gtdn = True
                 End If
                 If gtdn Then
-                    Exit For
-                End If
-                If gtwa Then
+                    gtwa = False
                     Exit For
                 End If
             Next
@@ -622,9 +611,7 @@ noddata:
                     gtdn = True
                 End If
                 If gtdn Then
-                    Exit For
-                End If
-                If gtwa Then
+                    gtwa = False
                     Exit For
                 End If
             Next

@@ -83,13 +83,10 @@ Partial Public Class FrmMain
 
                     End If
 
-                    ' The scan stops at the first row that warns or is down, so later rows are not
-                    ' examined. With row 0 at 6 and row 1 at 12 the result is WARNING, not DOWN.
+                    ' The scan stops at the first row that is down, which clears gtwa. With row 0 at
+                    ' 6 and row 1 at 12 the result is DOWN.
                     If gtdn = True Then
-                        Exit For
-                    End If
-
-                    If gtwa = True Then
+                        gtwa = False
                         Exit For
                     End If
                 Next
@@ -251,10 +248,7 @@ Partial Public Class FrmMain
                     End If
 
                     If gtdn = True Then
-                        Exit For
-                    End If
-
-                    If gtwa = True Then
+                        gtwa = False
                         Exit For
                     End If
                 Next
@@ -393,10 +387,7 @@ Partial Public Class FrmMain
                     End If
 
                     If gtdn = True Then
-                        Exit For
-                    End If
-
-                    If gtwa = True Then
+                        gtwa = False
                         Exit For
                     End If
                 Next
@@ -521,10 +512,7 @@ Partial Public Class FrmMain
                     End If
 
                     If gtdn = True Then
-                        Exit For
-                    End If
-
-                    If gtwa = True Then
+                        gtwa = False
                         Exit For
                     End If
                 Next
@@ -662,10 +650,7 @@ Partial Public Class FrmMain
                     End If
 
                     If gtdn = True Then
-                        Exit For
-                    End If
-
-                    If gtwa = True Then
+                        gtwa = False
                         Exit For
                     End If
                 Next
@@ -801,10 +786,7 @@ Partial Public Class FrmMain
                     End If
 
                     If gtdn = True Then
-                        Exit For
-                    End If
-
-                    If gtwa = True Then
+                        gtwa = False
                         Exit For
                     End If
                 Next

@@ -36,12 +36,12 @@ Partial Public Class FrmMain
                     If diaAvailability(c1) = 12 Then ststate = 10
                     If diaStatusInfo(c1) = 12 Then ststate = 10
                     If diastatus(c1) = 12 Then ststate = 10
-                    ' The loop stops at the first device rated warning or down, so devices after
-                    ' it are not examined. At most one of gtwa and gtdn ends up True.
+                    ' The loop stops at the first device rated down, which clears gtwa, so at most
+                    ' one of gtwa and gtdn ends up True.
                     If ststate = 1 Then gtwa = True
                     If ststate = 10 Then gtdn = True
+                    If gtdn = True Then gtwa = False
                     If gtdn = True Then Exit For
-                    If gtwa = True Then Exit For
                 Next
 
                 ' UP is the default. ststate 0 means no property had rating 2, 6 or 12, and that
@@ -147,8 +147,8 @@ Partial Public Class FrmMain
                     If diastatus(c1) = 12 Then ststate = 10
                     If ststate = 1 Then gtwa = True
                     If ststate = 10 Then gtdn = True
+                    If gtdn = True Then gtwa = False
                     If gtdn = True Then Exit For
-                    If gtwa = True Then Exit For
                 Next
 
                 sen_status(csens) = "UP" ' Type 1.
@@ -248,13 +248,12 @@ Partial Public Class FrmMain
         For Each i As ManagementObject In w
             With i
                 ' From here on, a failing statement is skipped. For example, a null Status makes
-                ' ToLower throw, the Select is skipped, and diastatus takes the previous rating.
+                ' ToLower throw, the Select is skipped, and diastatus gets 0.
                 On Error Resume Next
                 Dim Dt As String
                 Dim tmpava As Integer = i.GetPropertyValue("Availability") ' Type 1.
                 ' A code with no Case, including the 0 a null value converts to, leaves tmpcolr
-                ' unchanged. That property then inherits the rating of the one before it. tmpcolr
-                ' is reset to 0 only after StatusInfo.
+                ' at 0, as it is reset after every store, so that property is rated 0.
                 Select Case (tmpava)
                     Case 1 ' Other.
                         tmpcolr = 2
@@ -302,6 +301,7 @@ Partial Public Class FrmMain
                 ' The arrays need a slot for every controller. Under Resume Next an out-of-range
                 ' index silently skips the assignment.
                 diaAvailability(fno) = tmpcolr
+                tmpcolr = 0
                 ' Raw values are appended in a fixed order: Availability, ConfigManagerErrorCode,
                 ' ErrorDescription, LastErrorCode, Status, StatusInfo, Name. They are separated by
                 ' ";" and each device ends with "|", e.g. "3;0;null;0;OK;3;Name|".
@@ -375,6 +375,7 @@ Partial Public Class FrmMain
                         tmpcolr = 12
                 End Select
                 diaConfigManagerErrorCode(fno) = tmpcolr
+                tmpcolr = 0
                 tmnwmi = tmnwmi & CStr(tmpcmec) & ";"
 
                 Dt = i.GetPropertyValue("ErrorDescription") ' String type 1.
@@ -384,7 +385,7 @@ Partial Public Class FrmMain
                 tmnwmi = tmnwmi & Dt & ";"
                 Dt = ""
 
-                Dim tmpecod As Integer = i.GetPropertyValue("LastErrorCode") ' Unsigned Integer type 1.
+                Dim tmpecod As Long = i.GetPropertyValue("LastErrorCode") ' Unsigned Integer type 1.
                 tmnwmi = tmnwmi & CStr(tmpecod) & ";"
 
                 Dt = i.GetPropertyValue("Status") ' String type 1.
@@ -417,6 +418,7 @@ Partial Public Class FrmMain
                         tmpcolr = 6
                 End Select
                 diastatus(fno) = tmpcolr
+                tmpcolr = 0
                 If Dt = "" Then Dt = "null" Else Dt = Dt
                 tmnwmi = tmnwmi & Dt & ";"
                 Dt = ""
@@ -446,7 +448,10 @@ Partial Public Class FrmMain
 
                 fno = fno + 1
             End With
+            i.Dispose()
         Next
+        w.Dispose()
+        ob.Dispose()
 
         ' Turns the count into the last index. Two controllers give fno 1 and a sen_diag starting
         ' "1394 \1;". No controllers give -1, which the callers read as nothing found.

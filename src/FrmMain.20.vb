@@ -30,7 +30,7 @@ Partial Public Class FrmMain
         Dim mob As ManagementObject
         Dim availResult As Integer
         Dim cmecode As Integer
-        Dim lasterrc As Integer
+        Dim lasterrc As Long
         Dim statusinfo As Integer
 
         For Each mob In queryCollectiona
@@ -40,8 +40,8 @@ Partial Public Class FrmMain
 
             ' A null Availability converts to 0, which matches no Case.
             availResult = mob.GetPropertyValue("Availability")
-            ' A value with no Case leaves tmpcolr unchanged. The stored index then comes from
-            ' whatever was mapped last.
+            ' A value with no Case leaves tmpcolr at 0, as it is reset after every store, so the
+            ' stored index is 0.
             Select Case (availResult)
 
                 Case 1    'Available
@@ -89,6 +89,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2 '0x00008000
             End Select
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
 
             ' Each instance adds seven fields separated by ";", in the order of the query, and
             ' ends with "|". Values are not escaped, so a ";" or "|" inside a description or name
@@ -97,7 +98,7 @@ Partial Public Class FrmMain
 
             cmecode = mob.GetPropertyValue("ConfigManagerErrorCode")
 
-            ' Codes above 31 match no Case and keep the Availability index.
+            ' Codes above 31 match no Case and store 0.
             Select Case (cmecode)
                 '0 - This device is working properly.
                 Case 0
@@ -211,6 +212,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12  '0x00000080 'Error'
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
 
             tmnwmi = tmnwmi & CStr(cmecode) & ";"
 
@@ -233,7 +235,7 @@ Partial Public Class FrmMain
             tmpstatus = rdsc
 
             ' If Status is null, ToLower fails and the whole Select is skipped. diastatus then
-            ' receives the ConfigManagerErrorCode index.
+            ' receives 0.
             Select Case tmpstatus.ToLower
 
                 'OK
@@ -283,6 +285,7 @@ Partial Public Class FrmMain
 
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
 
             ' rdsc still holds the Status text here, so an empty status is written as "null".
             If rdsc = "" Then
@@ -308,6 +311,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2 '0x00008000
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             ' This reset means an unmatched Availability on the next instance stores 0 instead of
             ' this instance's StatusInfo index.
             tmpcolr = 0 '0x00000000
@@ -324,7 +328,10 @@ Partial Public Class FrmMain
             rdsc = ""
 
             fno = fno + 1
+            mob.Dispose()
         Next
+        queryCollectiona.Dispose()
+        prober.Dispose()
 
         ' The header number is the index of the last instance, one less than the count. No
         ' instances gives -1.
@@ -367,8 +374,7 @@ Partial Public Class FrmMain
             rdsc = CStr(mob.GetPropertyValue("Status"))
             tmpstatus = rdsc
             tmpstatus = tmpstatus.ToLower
-            ' An unmatched or unreadable status keeps tmpcolr from the previous instance or the
-            ' previous probe.
+            ' An unmatched or unreadable status leaves tmpcolr at 0, so diastatus gets 0.
             Select Case tmpstatus
 
                 'OK
@@ -420,6 +426,7 @@ Partial Public Class FrmMain
             ' diastatus is shared with the other probes and is overwritten from index 0. Entries
             ' past this probe's count keep older values.
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
 
 
             If rdsc = "" Then
@@ -438,7 +445,10 @@ Partial Public Class FrmMain
             rdsc = ""
 
             fno = fno + 1
+            mob.Dispose()
         Next
+        queryCollectiona.Dispose()
+        prober.Dispose()
 
         ' As in probe_battery, the header number is the count minus one, and -1 when no channel is
         ' returned.
@@ -530,6 +540,7 @@ Partial Public Class FrmMain
             ' This overwrites the diastatus entries written by an earlier battery or DMA probe,
             ' starting at index 0.
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
 
 
             If rdsc = "" Then
@@ -548,7 +559,10 @@ Partial Public Class FrmMain
             rdsc = ""
 
             fno = fno + 1
+            mob.Dispose()
         Next
+        queryCollectiona.Dispose()
+        prober.Dispose()
 
         ' A machine normally reports a single BIOS, which gives "BIOS \0;" followed by its one
         ' record.

@@ -13,7 +13,7 @@ Partial Public Class FrmMain
     ''' read one probe's results before running the other.
     ''' </summary>
     Sub probe_cd()
-        Dim tmpavail, tmpcfgerr, tmplasterr, tmpstatinfo As Integer
+        Dim tmpavail, tmpcfgerr, tmpstatinfo As Integer, tmplasterr As Long
         Dim tmpwmi As String
         Dim scope As ManagementScope
         Dim sentwmi As String = wmprobe
@@ -88,9 +88,9 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi + CStr(tmpavail) + ";"
-            ' A null code reads as 0 and is rated good. A code outside 0 to 31 keeps the
-            ' Availability rating just stored.
+            ' A null code reads as 0 and is rated good. A code outside 0 to 31 is stored as 0.
             tmpcfgerr = CInt(m.GetPropertyValue("ConfigManagerErrorCode"))
             Select Case tmpcfgerr
                 Case 0
@@ -163,6 +163,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi + CStr(tmpcfgerr) + ";"
             tmpwmi = CStr(m.GetPropertyValue("ErrorDescription"))
             ' CStr of a null value gives an empty string, so missing text is written as the word
@@ -170,12 +171,11 @@ Partial Public Class FrmMain
             If tmpwmi = "" Then tmpwmi = "null"
             tmnwmi = tmnwmi + tmpwmi + ";"
             tmpwmi = ""
-            tmplasterr = CInt(m.GetPropertyValue("LastErrorCode"))
+            tmplasterr = CLng(m.GetPropertyValue("LastErrorCode"))
             tmnwmi = tmnwmi + CStr(tmplasterr) + ";"
             tmpwmi = CStr(m.GetPropertyValue("Status"))
             tmpstatus = tmpwmi
-            ' Lowercasing makes the match ignore case. An empty or unlisted status keeps the
-            ' previous rating.
+            ' Lowercasing makes the match ignore case. An empty or unlisted status is rated 0.
             Select Case tmpstatus.ToLower
                 Case Is = "ok"
                     tmpcolr = 2
@@ -203,6 +203,7 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If tmpwmi = "" Then tmpwmi = "null"
             tmnwmi = tmnwmi + tmpwmi + ";"
             tmpwmi = ""
@@ -220,6 +221,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             ' Reset so that an unmatched Availability code on the next drive stores 0 rather than
             ' this drive's rating.
             tmpcolr = 0
@@ -233,7 +235,10 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi + tmpwmi + "|"
             tmpwmi = ""
             fno = fno + 1
+            m.Dispose()
         Next
+        queryCollection.Dispose()
+        searcher.Dispose()
         ' The number written is the last index, not the drive count. Two drives give "CD \1;"
         ' followed by both records, and no drives give "CD \-1;" with nothing after it.
         fno = fno - 1
@@ -248,7 +253,7 @@ Partial Public Class FrmMain
     ''' CONFLOPPY. It overwrites the same fields and rating arrays.
     ''' </summary>
     Sub probe_confloppy()
-        Dim tmpavail, tmpcfgerr, tmplasterr, tmpstatinfo As Integer
+        Dim tmpavail, tmpcfgerr, tmpstatinfo As Integer, tmplasterr As Long
         Dim tmpwmi As String
         Dim scope As ManagementScope
         Dim sentwmi As String = wmprobe
@@ -267,7 +272,7 @@ Partial Public Class FrmMain
         Dim m As ManagementObject
         For Each m In queryCollection
             ' As in probe_cd, failing lines are skipped, null numbers read as 0, and unmatched
-            ' codes keep the earlier rating.
+            ' codes are rated 0.
             On Error Resume Next
             tmpavail = CInt(m.GetPropertyValue("Availability"))
             Select Case tmpavail
@@ -315,6 +320,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi + CStr(tmpavail) + ";"
             tmpcfgerr = CInt(m.GetPropertyValue("ConfigManagerErrorCode"))
             Select Case tmpcfgerr
@@ -388,12 +394,13 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi + CStr(tmpcfgerr) + ";"
             tmpwmi = CStr(m.GetPropertyValue("ErrorDescription"))
             If tmpwmi = "" Then tmpwmi = "null"
             tmnwmi = tmnwmi + tmpwmi + ";"
             tmpwmi = ""
-            tmplasterr = CInt(m.GetPropertyValue("LastErrorCode"))
+            tmplasterr = CLng(m.GetPropertyValue("LastErrorCode"))
             tmnwmi = tmnwmi + CStr(tmplasterr) + ";"
             tmpwmi = CStr(m.GetPropertyValue("Status"))
             tmpstatus = tmpwmi
@@ -424,6 +431,7 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If tmpwmi = "" Then tmpwmi = "null"
             tmnwmi = tmnwmi + tmpwmi + ";"
             tmpwmi = ""
@@ -449,7 +457,10 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi + tmpwmi + "|"
             tmpwmi = ""
             fno = fno + 1
+            m.Dispose()
         Next
+        queryCollection.Dispose()
+        searcher.Dispose()
         ' Last index again: one floppy drive gives "CONFLOPPY \0;" followed by its record.
         fno = fno - 1
         sen_diag = "CONFLOPPY" + " \" + CStr(fno) + ";" + tmnwmi

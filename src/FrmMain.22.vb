@@ -47,7 +47,7 @@ Partial Public Class FrmMain
         ' Performs the query.
         Dim myAvailability As Integer
         Dim myConfigManagerErrorCode As Integer
-        Dim myLastErrorCode As Integer
+        Dim myLastErrorCode As Long
         Dim myStatusInfo As Integer
 
         Dim ErrorDescription As String
@@ -65,7 +65,7 @@ Partial Public Class FrmMain
             On Error Resume Next
             myAvailability = pfm.GetPropertyValue("Availability")
             ' Only 2, 6 and 12 appear in the four code tables. A code with no matching case leaves
-            ' tmpcolr unchanged, so it takes the value left by the previous step.
+            ' tmpcolr at 0, as it is reset after every store.
             Select Case myAvailability
                 Case 1
                     tmpcolr = 2
@@ -114,6 +114,7 @@ Partial Public Class FrmMain
             ' Availability;ConfigManagerErrorCode;ErrorDescription;LastErrorCode;Status;StatusInfo;Name|
             ' and fields are always in this order, for example "3;0;null;0;OK;3;CPU0|".
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
 
             tmnwmi = tmnwmi & myAvailability & ";"
             myConfigManagerErrorCode = pfm.GetPropertyValue("ConfigManagerErrorCode")
@@ -185,6 +186,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
 
             tmnwmi = tmnwmi & myConfigManagerErrorCode & ";"
             ErrorDescription = pfm.GetPropertyValue("ErrorDescription")
@@ -229,6 +231,7 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
 
             If ErrorDescription = "" Then ErrorDescription = "null"
             tmnwmi = tmnwmi & ErrorDescription & ";"
@@ -247,6 +250,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             ' Resetting to vbBlack means an unmatched Availability code on the next device gets
             ' vbBlack rather than this device's StatusInfo colour.
             tmpcolr = vbBlack
@@ -257,7 +261,10 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi & ErrorDescription & "|"
             ErrorDescription = ""
             fno = fno + 1
+            pfm.Dispose()
         Next pfm
+        queryCollection.Dispose()
+        searcher.Dispose()
 
         ' After the loop, fno is the last index, not the count. Two processors give "CPU \1;" and
         ' none gives "CPU \-1;".
@@ -297,7 +304,7 @@ Partial Public Class FrmMain
         ' Performs the query.
         Dim myAvailability As Integer
         Dim myConfigManagerErrorCode As Integer
-        Dim myLastErrorCode As Integer
+        Dim myLastErrorCode As Long
         Dim myStatusInfo As Integer
         Dim ErrorDescription As String
 
@@ -353,6 +360,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
 
             tmnwmi = tmnwmi & myAvailability & ";"
             myConfigManagerErrorCode = pfm.GetPropertyValue("ConfigManagerErrorCode")
@@ -424,6 +432,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
 
             tmnwmi = tmnwmi & myConfigManagerErrorCode & ";"
             ErrorDescription = pfm.GetPropertyValue("ErrorDescription")
@@ -463,6 +472,7 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
 
             If ErrorDescription = "" Then ErrorDescription = "null"
             tmnwmi = tmnwmi & ErrorDescription & ";"
@@ -481,6 +491,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             tmpcolr = vbBlack
             tmnwmi = tmnwmi & myStatusInfo & ";"
             ErrorDescription = ""
@@ -489,7 +500,10 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi & ErrorDescription & "|"
             ErrorDescription = ""
             fno = fno + 1
+            pfm.Dispose()
         Next pfm
+        queryCollection.Dispose()
+        searcher.Dispose()
 
         ' Here too, fno becomes the last index, so one probe gives 0 and none gives -1.
         fno = fno - 1

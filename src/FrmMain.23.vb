@@ -11,7 +11,7 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub probe_ethernet()
         Dim tmpwmi, tmptxt As String
-        Dim fep3, tmpx, tmpy, t1 As Integer
+        Dim fep3 As Long, tmpx, tmpy, t1 As Integer
         Dim cntr As String
         Dim ldep As Boolean
         tmpwmi = wmprobe
@@ -39,8 +39,8 @@ Partial Public Class FrmMain
             ldep = False
             tmptxt = objitemm.GetPropertyValue("AdapterType").ToString()
             On Error Resume Next
-            stmpwmi = objitemm.GetPropertyValue("Name").ToString()
-            rtmpwmi = objitemm.GetPropertyValue("Manufacturer").ToString()
+            stmpwmi = CStr(objitemm.GetPropertyValue("Name"))
+            rtmpwmi = CStr(objitemm.GetPropertyValue("Manufacturer"))
             ' The match is case-sensitive (Binary), so the adapter type must contain "Ethernet"
             ' exactly as written.
             ep0 = InStr(tmptxt, "Ethernet", CompareMethod.Binary)
@@ -110,6 +110,7 @@ Partial Public Class FrmMain
             ' fno is rewritten for every adapter but is kept only when the adapter matches and fno
             ' moves on.
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             ' Each record is
             ' Availability;ConfigManagerErrorCode;ErrorDescription;LastErrorCode;Status;StatusInfo;Name|,
             ' for example "3;0;null;0;OK;3;Adapter A|".
@@ -183,13 +184,14 @@ Partial Public Class FrmMain
             End Select
 
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi += CType(tmpy, String) + ";"
             tmptxt = CType(objitemm.GetPropertyValue("ErrorDescription"), String)
             ' In VB, Nothing = "" is True, so a missing description is written as "null" too.
             If tmptxt = "" Then tmptxt = "null"
             tmnwmi += CType(tmptxt, String) + ";"
             tmptxt = ""
-            fep3 = CType(objitemm.GetPropertyValue("LastErrorCode"), Integer)
+            fep3 = CType(objitemm.GetPropertyValue("LastErrorCode"), Long)
             tmnwmi += CType(fep3, String) + ";"
             tmptxt = CType(objitemm.GetPropertyValue("Status"), String)
             tmpstatus = tmptxt
@@ -222,6 +224,7 @@ Partial Public Class FrmMain
                     tmpcolr = 6 ' yellow
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If tmptxt = "" Then tmptxt = "null"
             tmnwmi += CType(tmptxt, String) + ";"
             tmptxt = ""
@@ -239,6 +242,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2 ' green
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi += CType(t1, String) + ";"
             tmptxt = ""
             ' If the adapter has no name, the record gets a readable placeholder, so the field is
@@ -252,10 +256,13 @@ Partial Public Class FrmMain
                 fno = fno + 1
             End If
             tmnwmi = ""
+            objitemm.Dispose()
         Loop
         If (Not objcollectionenn Is Nothing) Then
             objcollectionenn.Dispose()
         End If
+        objcollectionn.Dispose()
+        objsearcherr.Dispose()
         ' The header holds fno minus one, which is the index of the last record. For example,
         ' three matching adapters give "ETHERNET \2;" followed by three records. With no match it
         ' is -1.
@@ -270,7 +277,7 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub probe_cmem()
         Dim tmpwmi, tmptxt As String
-        Dim fep3, tmpx, tmpy, t1 As Integer
+        Dim fep3 As Long, tmpx, tmpy, t1 As Integer
         tmpwmi = wmprobe
         sen_diag = ""
         fno = 0
@@ -342,6 +349,7 @@ Partial Public Class FrmMain
             ' Because every instance advances fno, the dia arrays need a slot for each cache
             ' device returned.
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi += CType(tmpx, String) + ";"
             tmpy = CType(objitemm.GetPropertyValue("ConfigManagerErrorCode"), Integer)
             Select Case tmpy
@@ -412,12 +420,13 @@ Partial Public Class FrmMain
             End Select
 
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi += CType(tmpy, String) + ";"
             tmptxt = CType(objitemm.GetPropertyValue("ErrorDescription"), String)
             If tmptxt = "" Then tmptxt = "null"
             tmnwmi += CType(tmptxt, String) + ";"
             tmptxt = ""
-            fep3 = CType(objitemm.GetPropertyValue("LastErrorCode"), Integer)
+            fep3 = CType(objitemm.GetPropertyValue("LastErrorCode"), Long)
             tmnwmi += CType(fep3, String) + ";"
             tmptxt = CType(objitemm.GetPropertyValue("Status"), String)
             tmpstatus = tmptxt
@@ -449,6 +458,7 @@ Partial Public Class FrmMain
                     tmpcolr = 6 ' yellow
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If tmptxt = "" Then tmptxt = "null"
             tmnwmi += CType(tmptxt, String) + ";"
             tmptxt = ""
@@ -466,6 +476,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2 ' green
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             ' Resets the color, so the next device's first rating does not inherit this device's
             ' last one.
             tmpcolr = 0
@@ -478,10 +489,13 @@ Partial Public Class FrmMain
             tmnwmi += tmptxt + "|"
             tmptxt = ""
             fno = fno + 1
+            objitemm.Dispose()
         Loop
         If (Not objcollectionenn Is Nothing) Then
             objcollectionenn.Dispose()
         End If
+        objcollectionn.Dispose()
+        objsearcherr.Dispose()
         ' As in the adapter probe, the header is the index of the last record. Two cache devices
         ' give "CMEM \1;" followed by two records.
         fno = fno - 1

@@ -22,7 +22,7 @@ Partial Public Class FrmMain
         sntem = 0
 
         Dim namex, dscrpt As String
-        Dim accd, cmerd, lercd, stinf As Integer
+        Dim accd, cmerd As Integer, lercd As Long, stinf As Integer
 
 
         Dim mgtm As New ManagementScope(rbioseng)
@@ -40,7 +40,7 @@ Partial Public Class FrmMain
             ' written.
             On Error Resume Next
             accd = mobj.GetPropertyValue("Availability")
-            ' Codes outside 1 to 21 match no case and keep whatever grade tmpcolr already holds.
+            ' Codes outside 1 to 21 match no case and grade as 0, the value tmpcolr is reset to.
             Select Case accd
                 Case 1  '"Other"
                     tmpcolr = 2
@@ -86,11 +86,12 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & CStr(accd) & ";"
 
 
             cmerd = mobj.GetPropertyValue("ConfigManagerErrorCode")
-            ' Only 0 grades as fine. Codes outside 0 to 31 keep the prior grade.
+            ' Only 0 grades as fine. Codes outside 0 to 31 grade as 0.
             Select Case cmerd
                 Case 0  '"This device is working properly."
                     tmpcolr = 2
@@ -158,6 +159,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & CStr(cmerd) & ";"
 
             dscrpt = mobj.GetPropertyValue("ErrorDescription")
@@ -204,6 +206,7 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If (dscrpt = "") Then
                 dscrpt = "null"
             End If
@@ -226,6 +229,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             ' Clears the grade so an unmatched Availability code on the next object records 0
             ' rather than this object's StatusInfo grade.
             tmpcolr = 0
@@ -244,7 +248,10 @@ Partial Public Class FrmMain
 
             namex = ""
             fno = fno + 1
+            mobj.Dispose()
         Next
+        colm.Dispose()
+        query.Dispose()
 
         ' fno becomes the last index rather than the count: three probes give 2, and no probes
         ' give -1.
@@ -272,7 +279,7 @@ Partial Public Class FrmMain
         sntem = 0
 
         Dim namex, dscrpt As String
-        Dim accd, cmerd, lercd, stinf As Integer
+        Dim accd, cmerd As Integer, lercd As Long, stinf As Integer
 
 
         Dim mgtm As New ManagementScope(rbioseng)
@@ -332,6 +339,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & CStr(accd) & ";"
 
 
@@ -403,6 +411,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & CStr(cmerd) & ";"
 
             dscrpt = mobj.GetPropertyValue("ErrorDescription")
@@ -445,6 +454,7 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If (dscrpt = "") Then
                 dscrpt = "null"
             End If
@@ -466,6 +476,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             ' Same reset as in probe_volt, so an unmatched Availability code on the next record
             ' grades as 0.
             tmpcolr = 0
@@ -481,7 +492,10 @@ Partial Public Class FrmMain
 
             namex = ""
             fno = fno + 1
+            mobj.Dispose()
         Next
+        colm.Dispose()
+        query.Dispose()
 
         ' Last index, not count: one memory record gives 0, and none gives -1.
         fno = fno - 1

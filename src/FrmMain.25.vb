@@ -23,7 +23,7 @@ Partial Public Class FrmMain
         tmnwmi = ""
         tglwmi = ""
         sntem = 0
-        Dim nm_wmi As Int32
+        Dim nm_wmi As Int64
         Dim af_wmi As Int32
         Dim ecf_wmi As Int32
         Dim ste_wmi As Int32
@@ -93,6 +93,7 @@ Partial Public Class FrmMain
             ' The four severity arrays are indexed by fno, the fan's position in the query result.
             ' Each array needs a slot for every fan.
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             ' Fields within a record are separated by ";".
             tmnwmi = tmnwmi & af_wmi & ";"
             ecf_wmi = qMo.GetPropertyValue("ConfigManagerErrorCode")
@@ -163,6 +164,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & ecf_wmi & ";"
             frm_diadesc = qMo.GetPropertyValue("ErrorDescription")
             ' A Nothing value also compares equal to "" in Visual Basic. Writing "null" keeps
@@ -202,6 +204,7 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If frm_diadesc = "" Then frm_diadesc = "null"
             tmnwmi = tmnwmi + frm_diadesc + ";"
             frm_diadesc = ""
@@ -228,7 +231,10 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi + frm_diadesc + "|"
             frm_diadesc = ""
             fno = fno + 1
+            qMo.Dispose()
         Next
+        qMoc.Dispose()
+        qry.Dispose()
         ' The header carries the last index, not the count. For example, 3 fans give "FAN \2;". No
         ' fans give "FAN \-1;".
         fno = fno - 1
@@ -249,7 +255,7 @@ Partial Public Class FrmMain
         tmnwmi = ""
         tglwmi = ""
         sntem = 0
-        Dim nm_wmi As Int32
+        Dim nm_wmi As Int64
         Dim af_wmi As Int32
         Dim ecf_wmi As Int32
         Dim ste_wmi As Int32
@@ -315,6 +321,7 @@ Partial Public Class FrmMain
             ' Severities are stored before the interface filter runs. A rejected drive's values
             ' stay at slot fno until the next drive overwrites them.
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & af_wmi & ";"
             ecf_wmi = qMo.GetPropertyValue("ConfigManagerErrorCode")
             Select Case ecf_wmi
@@ -384,6 +391,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & ecf_wmi & ";"
             frm_diadesc = qMo.GetPropertyValue("ErrorDescription")
             If frm_diadesc = "" Then frm_diadesc = "null"
@@ -420,6 +428,7 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If frm_diadesc = "" Then frm_diadesc = "null"
             tmnwmi = tmnwmi + frm_diadesc + ";"
             frm_diadesc = ""
@@ -437,6 +446,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & ste_wmi & ";"
             frm_diadesc = ""
             frm_diadesc = qMo.GetPropertyValue("Name")             'Device Name
@@ -444,7 +454,7 @@ Partial Public Class FrmMain
             ' Here tmnwmi holds only this drive's record. It is reset after every drive, whether
             ' the drive is kept or not.
             tmnwmi = tmnwmi + frm_diadesc + "|"
-            dftmpwmi = qMo.GetPropertyValue("InterfaceType").ToString
+            dftmpwmi = CStr(qMo.GetPropertyValue("InterfaceType"))
             ' Upper-casing and trimming let values such as "sata " match the filter.
             dftmpwmi = UCase(dftmpwmi)
             dftmpwmi = Trim(dftmpwmi)
@@ -457,7 +467,10 @@ Partial Public Class FrmMain
             Else
                 tmnwmi = ""
             End If
+            qMo.Dispose()
         Next
+        qMoc.Dispose()
+        qry.Dispose()
         ' For example, 4 drives of which 2 are USB leave 2 records and give "FIXEDDRIVE \1;".
         fno = fno - 1
         sen_diag = "FIXEDDRIVE \" & fno & ";" & fdlist

@@ -12,7 +12,7 @@ Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
     Private Sub probe_heatpipe()
         Dim itmp As Integer
-        Dim jtmp As Integer
+        Dim jtmp As Long
         Dim ktmp As Integer
         Dim ltmp As Integer
         Dim server As String = wmprobe
@@ -35,8 +35,7 @@ Partial Public Class FrmMain
             ' statement for the same device.
             On Error Resume Next
 
-            ' A null value converts to 0, which matches no case below, so the rating left over
-            ' from before is stored.
+            ' A null value converts to 0, which matches no case below, so 0 is stored.
             itmp = moItem.GetPropertyValue("Availability")
             Select Case itmp
                 Case 1 'Other 
@@ -83,10 +82,11 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & itmp & ";"
             ltmp = moItem.GetPropertyValue("ConfigManagerErrorCode")
             ' Codes 11, 15, 19 to 24 and 28 to 31 rate as failure, 0 rates as good, and the rest
-            ' rate as warning. A code above 31 keeps the Availability rating.
+            ' rate as warning. A code above 31 is stored as 0.
             Select Case ltmp
                 Case 0 'This device is working properly.
                     tmpcolr = 2
@@ -154,6 +154,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & ltmp & ";"
             strDisplay = moItem.GetPropertyValue("ErrorDescription")
             ' A null string compares equal to "", so both become "null" and the field is never
@@ -165,8 +166,7 @@ Partial Public Class FrmMain
             ' LastErrorCode gets no "null" substitute, so an absent value is written as 0.
             tmnwmi = tmnwmi & jtmp & ";"
             strDisplay = moItem.GetPropertyValue("Status")
-            ' If Status is null, ToLower fails and the error is skipped, so diastatus receives
-            ' whatever rating is already held.
+            ' If Status is null, ToLower fails and the error is skipped, so diastatus receives 0.
             tmpstatus = strDisplay
             ' Status is lowercased so that the case of the returned text does not affect the
             ' match.
@@ -197,6 +197,7 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If strDisplay = "" Then strDisplay = "null"
             tmnwmi = tmnwmi & strDisplay & ";"
             strDisplay = ""
@@ -215,9 +216,9 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             ' Clearing the rating here means an Availability outside 1 to 21 on the next device
-            ' stores 0. Within one device, an unmatched code keeps the rating from the check
-            ' before it.
+            ' stores 0.
             tmpcolr = 0
             tmnwmi = tmnwmi & ktmp & ";"
             strDisplay = ""
@@ -228,7 +229,10 @@ Partial Public Class FrmMain
             ' fno counts only devices whose loop body ran to the end; a skipped error still
             ' reaches this line.
             fno = fno + 1
+            moItem.Dispose()
         Next
+        Data.Dispose()
+        ocollection.Dispose()
         ' This turns the device count into the last index, so the header holds count minus one.
         ' Two devices give "HEATPIPE \1;", and none gives "HEATPIPE \-1;".
         fno = fno - 1
@@ -240,7 +244,7 @@ Partial Public Class FrmMain
     End Sub
     Private Sub probe_ideconn()
         Dim itmp As Integer
-        Dim jtmp As Integer
+        Dim jtmp As Long
         Dim ktmp As Integer
         Dim ltmp As Integer
         Dim server As String = wmprobe
@@ -310,10 +314,11 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & itmp & ";"
             ltmp = moItem.GetPropertyValue("ConfigManagerErrorCode")
             ' Codes 11, 15, 19 to 24 and 28 to 31 rate as failure, 0 rates as good, and the rest
-            ' rate as warning. An unmatched code keeps the previous rating.
+            ' rate as warning. An unmatched code is stored as 0.
             Select Case ltmp
                 Case 0 'This device is working properly.
                     tmpcolr = 2
@@ -381,6 +386,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & ltmp & ";"
             strDisplay = moItem.GetPropertyValue("ErrorDescription")
             If strDisplay = "" Then strDisplay = "null"
@@ -390,7 +396,7 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi & jtmp & ";"
             strDisplay = moItem.GetPropertyValue("Status")
             tmpstatus = strDisplay
-            ' The text is lowercased before matching. A null Status keeps the rating already held.
+            ' The text is lowercased before matching. A null Status is rated 0.
             Select Case tmpstatus.ToLower
                 Case "ok"
                     tmpcolr = 2
@@ -418,6 +424,7 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If strDisplay = "" Then strDisplay = "null"
             tmnwmi = tmnwmi & strDisplay & ";"
             strDisplay = ""
@@ -435,6 +442,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             ' After this reset, an Availability outside 1 to 21 on the next controller is stored
             ' as 0.
             tmpcolr = 0
@@ -445,7 +453,10 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi & strDisplay & "|"
             strDisplay = ""
             fno = fno + 1
+            moItem.Dispose()
         Next
+        Data.Dispose()
+        ocollection.Dispose()
         ' This converts the count to the last index, so one controller gives "IDECON \0;" and none
         ' gives "IDECON \-1;".
         fno = fno - 1

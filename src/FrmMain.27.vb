@@ -15,7 +15,7 @@ Partial Public Class FrmMain
         tglwmi = ""
         sntem = 0
         Dim status, col, errmsg As String
-        Dim errol As Integer
+        Dim errol As Long
         Dim scope As System.Management.ManagementScope = New System.Management.ManagementScope(scopePath)
         ' On Error Resume Next is not yet active here, so a failed connect or query raises to the
         ' caller.
@@ -34,9 +34,8 @@ Partial Public Class FrmMain
             ' the next line runs. A failed read then leaves earlier values in place.
             On Error Resume Next
             col1 = CInt(item.GetPropertyValue("Availability"))
-            ' A code with no Case leaves tmpcolr unchanged, so it keeps the previous grade. For
-            ' the first device that is its initial value; for later devices it is the 0 set after
-            ' the previous device.
+            ' A code with no Case stores 0: tmpcolr is cleared after every store (Nothing before
+            ' the first).
             Select Case col1
                 Case 1 ' Other
                     tmpcolr = 2
@@ -84,10 +83,11 @@ Partial Public Class FrmMain
             ' Each array needs a slot for every device. A write past the end is skipped by On
             ' Error Resume Next, so that grade is lost.
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi + CStr(col1) + ";"
 
             colCM = CInt(item.GetPropertyValue("ConfigManagerErrorCode"))
-            ' An unlisted code here keeps the Availability grade just stored.
+            ' An unlisted code here stores 0.
             Select Case colCM
                 Case 0 'Device is working properly. No Problem.
                     tmpcolr = 2
@@ -156,6 +156,7 @@ Partial Public Class FrmMain
 
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi + CStr(colCM) + ";"
 
             errmsg = CStr(item.GetPropertyValue("ErrorDescription"))
@@ -164,13 +165,13 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi + errmsg + ";"
             errmsg = ""
 
-            errol = CInt(item.GetPropertyValue("LastErrorCode"))
+            errol = CLng(item.GetPropertyValue("LastErrorCode"))
             tmnwmi = tmnwmi + CStr(errol) + ";"
 
             status = CStr(item.GetPropertyValue("Status"))
             tmpstatus = status
-            ' Status is compared in lower case, so "OK" and "ok" grade alike. A text not listed
-            ' keeps the ConfigManagerErrorCode grade.
+            ' Status is compared in lower case, so "OK" and "ok" grade alike. A text not listed,
+            ' or a null Status (ToLower fails), stores 0.
             Select Case tmpstatus.ToLower
                 Case "ok"
                     tmpcolr = 2
@@ -198,13 +199,14 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             ' This replacement comes after grading, so "null" never reaches the Select Case.
             If status = "" Then status = "null"
             tmnwmi = tmnwmi + status + ";"
             status = ""
 
             colSI = CInt(item.GetPropertyValue("StatusInfo"))
-            ' An unlisted StatusInfo keeps the Status grade.
+            ' An unlisted StatusInfo stores 0.
             Select Case colSI
                 Case 1 ' Other
                     tmpcolr = 2
@@ -218,6 +220,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             ' Clearing here means an unlisted Availability on the next device grades 0 instead of
             ' carrying this device's last grade.
             tmpcolr = 0
@@ -233,7 +236,10 @@ Partial Public Class FrmMain
             col = ""
 
             fno = fno + 1
+            item.Dispose()
         Next
+        queryCollection.Dispose()
+        searcher.Dispose()
         ' This turns the count into the last index. Two devices give 1, one device gives 0, and
         ' none give -1.
         fno = fno - 1
@@ -254,7 +260,7 @@ Partial Public Class FrmMain
         tglwmi = ""
         sntem = 0
         Dim status, col, errmsg As String
-        Dim errol As Integer
+        Dim errol As Long
         Dim scope As System.Management.ManagementScope = New System.Management.ManagementScope(scopePath)
         ' A failed connect or query raises to the caller, because error skipping starts inside the
         ' loop.
@@ -273,8 +279,8 @@ Partial Public Class FrmMain
             ' line.
             On Error Resume Next
             col1 = CInt(item.GetPropertyValue("Availability"))
-            ' An unlisted code keeps the previous tmpcolr value: 0 after an earlier device, or the
-            ' initial value for the first.
+            ' An unlisted code stores 0: tmpcolr is cleared after every store (Nothing before the
+            ' first).
             Select Case col1
                 Case 1 ' Other
                     tmpcolr = 2
@@ -321,6 +327,7 @@ Partial Public Class FrmMain
             End Select
             ' A write past the end of the array is skipped, and that grade is lost.
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi + CStr(col1) + ";"
 
             colCM = CInt(item.GetPropertyValue("ConfigManagerErrorCode"))
@@ -392,19 +399,19 @@ Partial Public Class FrmMain
 
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi + CStr(colCM) + ";"
             errmsg = CStr(item.GetPropertyValue("ErrorDescription"))
             If errmsg = "" Then errmsg = "null"
             tmnwmi = tmnwmi + errmsg + ";"
             errmsg = ""
 
-            errol = CInt(item.GetPropertyValue("LastErrorCode"))
+            errol = CLng(item.GetPropertyValue("LastErrorCode"))
             tmnwmi = tmnwmi + CStr(errol) + ";"
 
             status = CStr(item.GetPropertyValue("Status"))
             tmpstatus = status
-            ' Status is compared in lower case. An unlisted text keeps the ConfigManagerErrorCode
-            ' grade.
+            ' Status is compared in lower case. An unlisted text, or a null Status, stores 0.
             Select Case tmpstatus.ToLower
                 Case "ok"
                     tmpcolr = 2
@@ -432,6 +439,7 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             ' This replacement comes after grading, so "null" is never graded.
             If status = "" Then status = "null"
             tmnwmi = tmnwmi + status + ";"
@@ -451,6 +459,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             ' Clearing here keeps this device's grade from carrying over to an unlisted
             ' Availability on the next keyboard.
             tmpcolr = 0
@@ -465,7 +474,10 @@ Partial Public Class FrmMain
             col = ""
 
             fno = fno + 1
+            item.Dispose()
         Next
+        queryCollection.Dispose()
+        searcher.Dispose()
         ' This gives the last index, not the count. One keyboard gives "KEYBOARD \0;", and none
         ' give "KEYBOARD \-1;".
         fno = fno - 1

@@ -17,7 +17,7 @@ Partial Public Class FrmMain
         Dim idnws As String
         Dim miInfo_multi As Integer
         Dim viezls As Integer
-        Dim dIsP As Integer
+        Dim dIsP As Long
         ' The probes share these fields, so each call clears them first. sen_diag then holds only
         ' the last probe's line.
         sen_diag = ""
@@ -85,13 +85,13 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             ' Each device adds seven fields in query order:
             ' Availability;ConfigManagerErrorCode;ErrorDescription;LastErrorCode;Status;StatusInfo;Name.
             ' The "|" after Name ends the record.
             tmnwmi = tmnwmi & minfo_multi & ";"
             miInfo_multi = mo.GetPropertyValue("ConfigManagerErrorCode")
-            ' A code with no case here leaves tmpcolr at the Availability rating just set, so that
-            ' rating is stored again for this probe.
+            ' A code with no case here stores 0.
             Select Case miInfo_multi
                 Case 0
                     tmpcolr = 2
@@ -159,6 +159,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & miInfo_multi & ";"
             idnws = mo.GetPropertyValue("ErrorDescription")
             ' A null or empty text compares equal to "" here. "null" keeps the field in place so
@@ -168,14 +169,13 @@ Partial Public Class FrmMain
             End If
             tmnwmi = tmnwmi & idnws & ";"
             idnws = ""
-            ' LastErrorCode is converted to Integer. A value above Integer.MaxValue fails to
-            ' convert and, with errors skipped, dIsP keeps the previous device's code.
+            ' LastErrorCode is a UInt32, so dIsP is a Long that holds every code.
             dIsP = mo.GetPropertyValue("LastErrorCode")
             tmnwmi = tmnwmi & dIsP & ";"
             idnws = mo.GetPropertyValue("Status")
             tmpstatus = idnws
             ' A null Status makes ToLower fail. The error is skipped, the whole Select is passed
-            ' over, and diastatus gets whatever rating the previous Select left.
+            ' over, and diastatus gets 0.
             Select Case tmpstatus.ToLower
                 Case "ok"
                     tmpcolr = 2
@@ -203,14 +203,14 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If idnws = "" Then
                 idnws = "null"
             End If
             tmnwmi = tmnwmi & idnws & ";"
             idnws = ""
             viezls = mo.GetPropertyValue("StatusInfo")
-            ' StatusInfo values outside 1 to 5, including a null read as 0, leave tmpcolr at the
-            ' Status rating.
+            ' StatusInfo values outside 1 to 5, including a null read as 0, store 0.
             Select Case viezls
                 Case 1
                     tmpcolr = 2
@@ -224,6 +224,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             ' Cleared so that an Availability value with no case on the next device stores 0
             ' rather than this device's StatusInfo rating.
             tmpcolr = 0
@@ -236,7 +237,10 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi & idnws & "|"
             idnws = ""
             fno = fno + 1
+            mo.Dispose()
         Next
+        mc.Dispose()
+        search.Dispose()
         ' The count becomes the last index. Two devices give "MOTHERBOARD \1;" followed by two
         ' records, and none gives "MOTHERBOARD \-1;" with nothing after it. fno also stays as the
         ' last filled slot of the rating arrays.
@@ -255,7 +259,7 @@ Partial Public Class FrmMain
         Dim idnws As String
         Dim miInfo_multi As Integer
         Dim viezls As Integer
-        Dim dIsP As Integer
+        Dim dIsP As Long
         sen_diag = ""
         fno = 0
         tmnwmi = ""
@@ -315,6 +319,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & minfo_multi & ";"
             miInfo_multi = mo.GetPropertyValue("ConfigManagerErrorCode")
             Select Case miInfo_multi
@@ -384,6 +389,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & miInfo_multi & ";"
             idnws = mo.GetPropertyValue("ErrorDescription")
             If idnws = "" Then
@@ -422,6 +428,7 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If idnws = "" Then
                 idnws = "null"
             End If
@@ -451,7 +458,10 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi & idnws & "|"
             idnws = ""
             fno = fno + 1
+            mo.Dispose()
         Next
+        mc.Dispose()
+        search.Dispose()
         fno = fno - 1
         sen_diag = "PARALLEL \" & fno & ";" & tmnwmi
     End Sub
@@ -507,6 +517,7 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If idnws = "" Then
                 idnws = "null"
             End If
@@ -519,7 +530,10 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi & idnws & "|"
             idnws = ""
             fno = fno + 1
+            mo.Dispose()
         Next
+        mc.Dispose()
+        search.Dispose()
         fno = fno - 1
         sen_diag = "OS \" & fno & ";" & tmnwmi
     End Sub

@@ -34,7 +34,7 @@ Partial Public Class FrmMain
         Dim tmpstr As String
         Dim Availability As Integer
         Dim ConfigManagerErrorCode As Integer
-        Dim LastErrorCode As Integer
+        Dim LastErrorCode As Long
         Dim retval As Boolean
         Dim statstr As String
         Dim statinfo As Integer
@@ -54,9 +54,8 @@ Partial Public Class FrmMain
 
             '--------Availability---------------
             Availability = m.GetPropertyValue("Availability")
-            ' A null Availability reads as 0 and matches no Case. tmpcolr then keeps whatever it
-            ' held before: 0 after an earlier device, or the value left by a previous probe for
-            ' the first one.
+            ' A null Availability reads as 0 and matches no Case, so 0 is stored: tmpcolr is
+            ' cleared after every store (Nothing before the first).
             Select Case Availability
                 Case 1
                     tmpcolr = 6
@@ -105,6 +104,7 @@ Partial Public Class FrmMain
             ' therefore overwrites entries from index 0, and slots beyond its own device count
             ' keep values from an earlier probe.
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
 
             ' Each device adds seven fields in this fixed order:
             ' Availability;ConfigManagerErrorCode;ErrorDescription;LastErrorCode;Status;StatusInfo;Name|,
@@ -115,7 +115,7 @@ Partial Public Class FrmMain
             '-------ConfigManagerErrorCode----------
             ConfigManagerErrorCode = m.GetPropertyValue("ConfigManagerErrorCode")
             ' A null ConfigManagerErrorCode reads as 0 and so is rated 2. A code above 31
-            ' matches no Case and keeps the Availability rating.
+            ' matches no Case and stores 0.
             Select Case ConfigManagerErrorCode
                 Case 0
                     tmpcolr = 2
@@ -183,6 +183,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
 
             tmnwmi = tmnwmi + CStr(ConfigManagerErrorCode) + ";"
 
@@ -203,8 +204,7 @@ Partial Public Class FrmMain
             '-------Status------------------
             tmpstr = m.GetPropertyValue("Status")
             tmpstatus = tmpstr
-            ' ToLower makes the match case-insensitive. An unlisted status keeps the
-            ' ConfigManagerErrorCode rating.
+            ' ToLower makes the match case-insensitive. An unlisted or null status stores 0.
             Select Case tmpstatus.ToLower
                 Case "ok"
                     tmpcolr = 2
@@ -232,6 +232,7 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
 
             ' tmpstr still holds the raw Status text, so the summary keeps the original casing,
             ' not the lowered form.
@@ -243,8 +244,7 @@ Partial Public Class FrmMain
 
             '------StatusInfo1-------------
             statinfo = m.GetPropertyValue("StatusInfo")
-            ' Only 1 to 5 are listed. Any other StatusInfo, including a null read as 0, keeps the
-            ' Status rating.
+            ' Only 1 to 5 are listed. Any other StatusInfo, including a null read as 0, stores 0.
             Select Case statinfo
                 Case 1
                     tmpcolr = 2
@@ -258,6 +258,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
 
             ' This reset makes an unmatched Availability on the next device store 0 rather than
             ' this device's StatusInfo rating.
@@ -276,7 +277,10 @@ Partial Public Class FrmMain
             tmpstr = ""
 
             fno += 1
+            m.Dispose()
         Next
+        queryCollection.Dispose()
+        q.Dispose()
         ' After the loop fno equals the device count, so this turns it into the last index. With 3
         ' monitors the header is "MONITOR \2;", and with no monitors it is "MONITOR \-1;".
         fno -= 1
@@ -307,7 +311,7 @@ Partial Public Class FrmMain
         Dim tmpstr As String
         Dim Availability As Integer
         Dim ConfigManagerErrorCode As Integer
-        Dim LastErrorCode As Integer
+        Dim LastErrorCode As Long
         Dim retval As Boolean
         Dim statstr As String
         Dim statinfo As Integer
@@ -371,6 +375,7 @@ Partial Public Class FrmMain
                     tmpcolr = QBColor(2)    'Green
             End Select
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
 
             tmnwmi = tmnwmi + CStr(Availability) + ";"
 
@@ -443,6 +448,7 @@ Partial Public Class FrmMain
                     tmpcolr = QBColor(12)    'red
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
 
             tmnwmi = tmnwmi + CStr(ConfigManagerErrorCode) + ";"
 
@@ -488,6 +494,7 @@ Partial Public Class FrmMain
                     tmpcolr = QBColor(6)    'orange
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
 
             If tmpstr = "" Then
                 tmpstr = "null"
@@ -510,6 +517,7 @@ Partial Public Class FrmMain
                     tmpcolr = QBColor(2)    'Green
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
 
             tmpcolr = 0
             tmnwmi += CStr(statinfo) + ";"
@@ -524,7 +532,10 @@ Partial Public Class FrmMain
             tmpstr = ""
 
             fno += 1
+            m.Dispose()
         Next
+        queryCollection.Dispose()
+        q.Dispose()
         fno -= 1
         sen_diag = "PBATTERY \" + CStr(fno) + ";" + tmnwmi
     End Sub
@@ -600,6 +611,7 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             ' This reset means an unlisted status on the next slot stores 0 instead of this slot's
             ' rating.
             tmpcolr = 0
@@ -622,7 +634,10 @@ Partial Public Class FrmMain
 
             fno += 1
             tmnwmi = ""
+            m.Dispose()
         Next
+        queryCollection.Dispose()
+        q.Dispose()
         fno -= 1
         sen_diag = "PCI \" + CStr(fno) + ";" + tmnwmipci
     End Sub

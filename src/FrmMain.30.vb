@@ -11,7 +11,7 @@ Partial Public Class FrmMain
         Dim tmpAvailability As Integer
         Dim tmpConfig As Integer
         Dim tmpError As String
-        Dim tmpLastErrorCode As Integer
+        Dim tmpLastErrorCode As Long
         Dim tmpStatusInfo As Integer
         Dim aNames As String
         sen_diag = ""
@@ -34,8 +34,8 @@ Partial Public Class FrmMain
             ' locals then keep the previous device's value, or 0 for the first device.
             On Error Resume Next
             tmpAvailability = result.GetPropertyValue("Availability")
-            ' Values not listed, such as 0 or anything above 21, leave tmpcolr as it was. That is
-            ' 0 after a previous device, or Nothing for the first one.
+            ' Values not listed, such as 0 or anything above 21, store 0: tmpcolr is cleared
+            ' after every store (Nothing before the first).
             Select Case tmpAvailability
                 Case 1
                     tmpcolr = 2
@@ -81,10 +81,11 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & tmpAvailability & ";"
 
             tmpConfig = result.GetPropertyValue("ConfigManagerErrorCode")
-            ' An unlisted code keeps the Availability level that was just assigned.
+            ' An unlisted code stores 0.
             Select Case tmpConfig
                 Case 0
                     tmpcolr = 2
@@ -152,6 +153,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & tmpConfig & ";"
             tmpError = result.GetPropertyValue("ErrorDescription")
             ' In VB, Nothing compares equal to "", so a missing description also becomes "null".
@@ -169,8 +171,7 @@ Partial Public Class FrmMain
             tmpError = result.GetPropertyValue("Status")
             tmpstatus = tmpError
             ' Lowercased so that "OK" and "Degraded" match. If Status is Nothing, ToLower throws
-            ' and the Select is skipped, so diastatus gets the level left over from
-            ' ConfigManagerErrorCode.
+            ' and the Select is skipped, so diastatus gets 0.
             Select Case tmpstatus.ToLower()
                 Case "ok"
                     tmpcolr = 2
@@ -198,6 +199,7 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If tmpError = "" Then
                 tmpError = "null"
             End If
@@ -218,6 +220,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             ' Reset so that an unlisted Availability on the next device stores 0 instead of this
             ' device's StatusInfo level.
             tmpcolr = 0
@@ -235,7 +238,10 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi & aNames & "|"
             aNames = ""
             fno = fno + 1
+            result.Dispose()
         Next
+        results.Dispose()
+        searcher.Dispose()
 
         ' After this line, fno is the last index, not the count. Three devices give 2, and none
         ' give -1.
@@ -255,7 +261,7 @@ Partial Public Class FrmMain
         Dim tmpAvailability As Integer
         Dim tmpConfig As Integer
         Dim tmpError As String
-        Dim tmpLastErrorCode As Integer
+        Dim tmpLastErrorCode As Long
         Dim tmpStatusInfo As Integer
         Dim aNames As String
         sen_diag = ""
@@ -322,10 +328,11 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & tmpAvailability & ";"
 
             tmpConfig = result.GetPropertyValue("ConfigManagerErrorCode")
-            ' An unlisted code keeps the Availability level that was just assigned.
+            ' An unlisted code stores 0.
             Select Case tmpConfig
                 Case 0
                     tmpcolr = 2
@@ -393,6 +400,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & tmpConfig & ";"
             tmpError = result.GetPropertyValue("ErrorDescription")
             If tmpError = "" Then
@@ -405,8 +413,7 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi & tmpLastErrorCode & ";"
             tmpError = result.GetPropertyValue("Status")
             tmpstatus = tmpError
-            ' If Status is Nothing, the Select is skipped and diastatus gets the level left over
-            ' from ConfigManagerErrorCode.
+            ' If Status is Nothing, the Select is skipped and diastatus gets 0.
             Select Case tmpstatus.ToLower()
                 Case "ok"
                     tmpcolr = 2
@@ -434,6 +441,7 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If tmpError = "" Then
                 tmpError = "null"
             End If
@@ -466,7 +474,10 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi & aNames & "|"
             aNames = ""
             fno = fno + 1
+            result.Dispose()
         Next
+        results.Dispose()
+        searcher.Dispose()
 
         ' The last index, not the count. No pointing devices gives -1.
         fno = fno - 1

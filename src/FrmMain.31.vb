@@ -11,7 +11,7 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub probe_refrigeration()
 
-        wmprobe = "root\CIMV2"
+        Dim wmprobe As String = "root\CIMV2"
         sen_diag = ""
         fno = 0
         tmnwmi = ""
@@ -20,7 +20,7 @@ Partial Public Class FrmMain
         Dim tmpstrng As String
         Dim tmpAvailability As Integer
         Dim tmpConfigManagerErrorCode As Integer
-        Dim tmpLastErrorCode As Integer
+        Dim tmpLastErrorCode As Long
         Dim tmpStatusInfo As Integer
 
         Dim scope As New ManagementScope(wmprobe)
@@ -44,9 +44,8 @@ Partial Public Class FrmMain
 
 
             ' All four tables assign only the grades 2, 6 and 12, so grades from different
-            ' properties can be compared directly. tmpcolr is not reset before this Select. A code
-            ' outside 1 to 21 keeps its current value: 0 after a previous device, or Nothing for
-            ' the first device.
+            ' properties can be compared directly. A code outside 1 to 21 stores 0: tmpcolr is
+            ' cleared after every store (Nothing before the first).
             Select Case tmpAvailability
                 Case 1
                     tmpstrng = "Other"
@@ -114,10 +113,11 @@ Partial Public Class FrmMain
             End Select
 
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi + CStr(tmpAvailability) + ";"
             tmpConfigManagerErrorCode = go.GetPropertyValue("ConfigManagerErrorCode")
-            ' A code outside 0 to 31 matches nothing, so the Availability grade is stored again as
-            ' this device's error-code grade.
+            ' A code outside 0 to 31 matches nothing, so 0 is stored as this device's error-code
+            ' grade.
             Select Case tmpConfigManagerErrorCode
                 Case 0
                     tmpstrng = "This device is working properly"
@@ -217,6 +217,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi + CStr(tmpConfigManagerErrorCode) + ";"
 
             tmpstrng = go.GetPropertyValue("ErrorDescription")
@@ -233,7 +234,7 @@ Partial Public Class FrmMain
             tmpstatus = tmpstrng
             ' Matching is case-insensitive through ToLower. The report keeps Status in its
             ' original casing, because tmpstrng is appended rather than tmpstatus. A status not
-            ' listed here keeps the error-code grade.
+            ' listed here, or a null one, stores 0.
             Select Case tmpstatus.ToLower()
 
                 Case "ok"
@@ -264,13 +265,14 @@ Partial Public Class FrmMain
 
 
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
 
             If tmpstrng = "" Then tmpstrng = "null"
             tmnwmi = tmnwmi + tmpstrng + ";"
             tmpstrng = ""
             tmpStatusInfo = go.GetPropertyValue("StatusInfo")
 
-            ' A value outside 1 to 5 keeps the Status grade.
+            ' A value outside 1 to 5 stores 0.
             Select Case tmpStatusInfo
                 Case 1
                     tmpstrng = "Other"
@@ -290,8 +292,8 @@ Partial Public Class FrmMain
             End Select
 
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             ' Clearing here means an unmatched Availability on the next device is graded 0.
-            ' Without it, that device would inherit this device's StatusInfo grade.
             tmpcolr = 0
 
             tmnwmi = tmnwmi + CStr(tmpStatusInfo) + ";"
@@ -307,7 +309,9 @@ Partial Public Class FrmMain
             tmpstrng = ""
             fno = fno + 1
 
+            go.Dispose()
         Next
+        info.Dispose()
         search.Dispose()
 
         ' fno ends equal to the device count, so this turns it into the highest index used. Two
@@ -325,7 +329,7 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub probe_scsi()
 
-        wmprobe = "root\CIMV2"
+        Dim wmprobe As String = "root\CIMV2"
         sen_diag = ""
         fno = 0
         tmnwmi = ""
@@ -334,7 +338,7 @@ Partial Public Class FrmMain
         Dim tmpstrng As String
         Dim tmpAvailability As Integer
         Dim tmpConfigManagerErrorCode As Integer
-        Dim tmpLastErrorCode As Integer
+        Dim tmpLastErrorCode As Long
         Dim tmpStatusInfo As Integer
 
         Dim scope As New ManagementScope(wmprobe)
@@ -353,8 +357,8 @@ Partial Public Class FrmMain
             tmpAvailability = go.GetPropertyValue("Availability")
 
 
-            ' An unmatched code keeps tmpcolr as it is: 0 after an earlier device, Nothing for the
-            ' first.
+            ' An unmatched code stores 0: tmpcolr is cleared after every store (Nothing before the
+            ' first).
             Select Case tmpAvailability
                 Case 1
                     tmpstrng = "Other"
@@ -422,9 +426,10 @@ Partial Public Class FrmMain
             End Select
 
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi + CStr(tmpAvailability) + ";"
             tmpConfigManagerErrorCode = go.GetPropertyValue("ConfigManagerErrorCode")
-            ' A code outside 0 to 31 reuses the Availability grade.
+            ' A code outside 0 to 31 stores 0.
             Select Case tmpConfigManagerErrorCode
                 Case 0
                     tmpstrng = "This device is working properly"
@@ -524,6 +529,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi + CStr(tmpConfigManagerErrorCode) + ";"
 
             tmpstrng = go.GetPropertyValue("ErrorDescription")
@@ -536,8 +542,8 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi + CStr(tmpLastErrorCode) + ";"
             tmpstrng = go.GetPropertyValue("Status")
             tmpstatus = tmpstrng
-            ' Matching ignores case, but the report keeps the original text. An unlisted status
-            ' keeps the error-code grade.
+            ' Matching ignores case, but the report keeps the original text. An unlisted or null
+            ' status stores 0.
             Select Case tmpstatus.ToLower()
 
                 Case "ok"
@@ -568,6 +574,7 @@ Partial Public Class FrmMain
 
 
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
 
             If tmpstrng = "" Then tmpstrng = "null"
             tmnwmi = tmnwmi + tmpstrng + ";"
@@ -593,6 +600,7 @@ Partial Public Class FrmMain
             End Select
 
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             ' This reset stops the next device's unmatched Availability from inheriting this
             ' grade.
             tmpcolr = 0
@@ -609,7 +617,9 @@ Partial Public Class FrmMain
             tmpstrng = ""
             fno = fno + 1
 
+            go.Dispose()
         Next
+        info.Dispose()
         search.Dispose()
 
         ' This gives the highest index, not the count: three controllers give "SCSI \2;", and

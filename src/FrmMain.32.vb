@@ -31,7 +31,7 @@ Partial Public Class FrmMain
         Dim tmpdesc As String
         Dim tmpavail As Integer
         Dim tmpconfigcode As Integer
-        Dim tmplasterrocode As Integer
+        Dim tmplasterrocode As Long
         Dim tmpsinfo As Integer
         Dim scope As New ManagementScope(_wmprobe)
         ' Connect runs before On Error Resume Next is active, so an unreachable or invalid scope
@@ -47,9 +47,8 @@ Partial Public Class FrmMain
             ' from before.
             On Error Resume Next
             tmpavail = mo.GetPropertyValue("Availability")
-            ' Codes outside 1 to 21, including a null read as 0, match no case and leave tmpcolr
-            ' as it was. That is Nothing for the first device and the 0 set at the end of the
-            ' previous iteration after that.
+            ' Codes outside 1 to 21, including a null read as 0, match no case and store 0:
+            ' tmpcolr is cleared after every store (Nothing before the first).
             Select Case tmpavail
                 Case 1
                     tmpcolr = 2
@@ -97,12 +96,12 @@ Partial Public Class FrmMain
             ' Colour scale shared by all probes: 2 for ok and neutral states, 6 for in-between
             ' states such as stopping or no contact, 12 for failures.
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & CStr(tmpavail) & ";"
 
 
             tmpconfigcode = mo.GetPropertyValue("ConfigManagerErrorCode")
-            ' Codes above 31 match no case, so this device stores the colour from the Availability
-            ' step here as well.
+            ' Codes above 31 match no case and store 0.
             Select Case tmpconfigcode
                 Case 0
                     tmpcolr = 2
@@ -170,6 +169,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12    'This device is not working properly because Windows cannot load the drivers required for this device
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & CStr(tmpconfigcode) & ";"
 
 
@@ -186,9 +186,8 @@ Partial Public Class FrmMain
             tmpdesc = mo.GetPropertyValue("Status")
             tmpstatus = tmpdesc
 
-            ' If Status is null, ToLower throws and is skipped, so diastatus gets the colour left
-            ' from the Availability or ConfigManagerErrorCode step. The null check below still
-            ' writes "null", because VB compares Nothing as equal to "".
+            ' If Status is null, ToLower throws and is skipped, so diastatus gets 0. The null
+            ' check below still writes "null", because VB compares Nothing as equal to "".
             Select Case tmpstatus.ToLower()
                 Case "ok"
                     tmpcolr = 2
@@ -216,25 +215,27 @@ Partial Public Class FrmMain
                     tmpcolr = 6
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If tmpdesc = "" Then tmpdesc = "null"
             tmnwmi = tmnwmi & tmpdesc & ";"
             tmpdesc = ""
 
             tmpsinfo = mo.GetPropertyValue("StatusInfo")
-            ' Values outside 1 to 5 keep the colour from the Status step.
+            ' Values outside 1 to 5 store 0.
             Select Case tmpsinfo
                 Case 1
                     tmpcolr = 2
                 Case 2
-                    tmpcolr = 6
+                    tmpcolr = 2
                 Case 3
                     tmpcolr = 2
                 Case 4
                     tmpcolr = 6
                 Case 5
-                    tmpcolr = 6
+                    tmpcolr = 2
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             ' Reset so that an unmatched Availability code on the next device stores 0 rather than
             ' this device's StatusInfo colour.
             tmpcolr = 0
@@ -253,7 +254,10 @@ Partial Public Class FrmMain
             tmpdesc = ""
 
             fno = fno + 1
+            mo.Dispose()
         Next
+        moCollection.Dispose()
+        searcher.Dispose()
 
         ' fno now holds the index of the last device, not the count. Two ports give "SERIAL
         ' \1;3;0;null;0;OK;3;COM1|3;0;null;0;OK;3;COM2|", and no ports give "SERIAL \-1;".
@@ -287,8 +291,7 @@ Partial Public Class FrmMain
             On Error Resume Next
             tmppwr = mo.GetPropertyValue("PowerSupplyState")
             ' Values outside 1 to 6, including a null read as 0, leave tmpdesc empty or unset,
-            ' which is written as "null". tmpcolr is not reset in this probe, so it keeps whatever
-            ' it held before.
+            ' which is written as "null", and store 0 in diastatus.
             Select Case tmppwr
                 Case 1
                     tmpdesc = "other"
@@ -311,6 +314,7 @@ Partial Public Class FrmMain
             End Select
 
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If tmpdesc = "" Then tmpdesc = "null"
             tmnwmi = tmnwmi & tmpdesc & ";"
             tmpdesc = ""
@@ -322,7 +326,10 @@ Partial Public Class FrmMain
 
             fno = fno + 1
 
+            mo.Dispose()
         Next
+        moCollection.Dispose()
+        searcher.Dispose()
         fno = fno - 1
         ' Same index convention as probe_serial: one computer system gives "POWER \0;".
         sen_diag = "POWER \" & CStr(fno) & ";" & tmnwmi
@@ -346,7 +353,7 @@ Partial Public Class FrmMain
         Dim tmpdesc As String
         Dim tmpavail As Integer
         Dim tmpconfigcode As Integer
-        Dim tmplasterrocode As Integer
+        Dim tmplasterrocode As Long
         Dim tmpsinfo As Integer
         Dim scope As New ManagementScope(_wmprobe)
         scope.Connect()
@@ -401,6 +408,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & CStr(tmpavail) & ";"
 
 
@@ -473,6 +481,7 @@ Partial Public Class FrmMain
             End Select
 
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & CStr(tmpconfigcode) & ";"
 
             tmpdesc = mo.GetPropertyValue("ErrorDescription")
@@ -514,13 +523,14 @@ Partial Public Class FrmMain
             End Select
 
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If tmpdesc = "" Then tmpdesc = "null"
             tmnwmi = tmnwmi & tmpdesc & ";"
             tmpdesc = ""
 
 
             tmpsinfo = mo.GetPropertyValue("StatusInfo")
-            ' Here StatusInfo 2 and 5 map to 2, while probe_serial maps them to 6.
+            ' StatusInfo 2 and 5 map to 2, as in probe_serial.
             Select Case tmpsinfo
                 Case 1
                     tmpcolr = 2
@@ -548,7 +558,10 @@ Partial Public Class FrmMain
             tmpdesc = ""
 
             fno = fno + 1
+            mo.Dispose()
         Next
+        moCollection.Dispose()
+        searcher.Dispose()
 
         fno = fno - 1
         ' One sound device gives "SOUND \0;"; none gives "SOUND \-1;".
@@ -580,10 +593,8 @@ Partial Public Class FrmMain
         Dim moCollection As ManagementObjectCollection = searcher.Get()
         For Each mo As ManagementObject In moCollection
             On Error Resume Next
-            ' If FormFactor is null, ToString throws and is skipped. gtmpwmi then keeps the
-            ' previous module's value, or one from an earlier call since it is a field, and that
-            ' value decides whether this module is included.
-            gtmpwmi = mo.GetPropertyValue("FormFactor").ToString
+            ' A null FormFactor gives Nothing, which is not "0", so the module is included.
+            gtmpwmi = CStr(mo.GetPropertyValue("FormFactor"))
             tmpdesc = mo.GetPropertyValue("Status")
             If gtmpwmi <> "0" Then
                 tmpstatus = tmpdesc
@@ -618,6 +629,7 @@ Partial Public Class FrmMain
                 ' Only diastatus is written for memory. The other dia arrays keep whatever an
                 ' earlier probe left in them.
                 diastatus(fno) = tmpcolr
+                tmpcolr = 0
                 If tmpdesc = "" Then tmpdesc = "null"
                 tmnwmi = tmnwmi & tmpdesc & ";"
                 tmpdesc = ""
@@ -631,7 +643,10 @@ Partial Public Class FrmMain
                 fno = fno + 1
             End If
 
+            mo.Dispose()
         Next
+        moCollection.Dispose()
+        searcher.Dispose()
         ' The header holds the last index of the included modules: four modules with one
         ' FormFactor 0 give "MEMORY \2;".
         fno = fno - 1

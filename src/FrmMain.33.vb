@@ -20,7 +20,7 @@ Partial Public Class FrmMain
     ''' whatever the last probe left there.
     ''' </summary>
     Private Sub probe_tempprobe()
-        Dim j As Integer
+        Dim j As Long
         Dim i As Integer
         Dim tmpvar As String
         Dim oManagementScope As System.Management.ManagementScope
@@ -60,8 +60,8 @@ Partial Public Class FrmMain
             ' the loop goes on.
             On Error Resume Next
             i = oManagementObject.GetPropertyValue("Availability")
-            ' A code with no Case here, such as 0 from a null property, leaves tmpcolr unchanged.
-            ' The device then inherits the value from the previous field or device.
+            ' A code with no Case here, such as 0 from a null property, stores 0: tmpcolr is
+            ' cleared after every store (Nothing before the first).
             Select Case i
                 Case 1
                     tmpcolr = 2
@@ -109,6 +109,7 @@ Partial Public Class FrmMain
             ' The dia arrays must already be sized past the last device index, or these stores
             ' fail and are skipped with nothing reported.
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & CStr(i) & ";"
 
 
@@ -180,6 +181,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & CStr(i) & ";"
 
             tmpvar = oManagementObject.GetPropertyValue("ErrorDescription")
@@ -191,8 +193,7 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi & tmpvar & ";"
             tmpvar = ""
 
-            ' LastErrorCode is unsigned in WMI. A value above Integer.MaxValue fails conversion,
-            ' the error is skipped, and j keeps its earlier value.
+            ' LastErrorCode is unsigned in WMI, so j is a Long that holds every code.
             j = oManagementObject.GetPropertyValue("LastErrorCode")
             tmnwmi = tmnwmi & CStr(j) & ";"
 
@@ -225,11 +226,11 @@ Partial Public Class FrmMain
                     tmpcolr = 6
                 Case "lost comm"
                     tmpcolr = 6
-                ' An unmatched Status leaves tmpcolr holding the ConfigManagerErrorCode value, and
-                ' that is what diastatus gets.
+                ' An unmatched or null Status leaves tmpcolr at 0, and that is what diastatus gets.
                 Case Else
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If tmpvar = "" Then
                 tmpvar = "null"
             End If
@@ -251,6 +252,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             ' Reset so the next device's unmatched Availability records 0 rather than this
             ' device's StatusInfo value.
             tmpcolr = 0
@@ -269,7 +271,10 @@ Partial Public Class FrmMain
             tmpvar = ""
 
             fno = fno + 1
+            oManagementObject.Dispose()
         Next
+        oManagementObjectCollection.Dispose()
+        oManagementObjectSearch.Dispose()
         ' After this, fno holds the last device index, not the count. Two devices give 1, and no
         ' devices give -1.
         fno = fno - 1
@@ -283,7 +288,7 @@ Partial Public Class FrmMain
     ''' fields, so running it replaces the temperature probe's sen_diag and dia entries.
     ''' </summary>
     Private Sub probe_usb()
-        Dim j As Integer
+        Dim j As Long
         Dim i As Integer
         Dim tmpvar As String
         Dim oManagementScope As System.Management.ManagementScope
@@ -362,6 +367,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & CStr(i) & ";"
 
 
@@ -433,6 +439,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
             tmnwmi = tmnwmi & CStr(i) & ";"
 
             tmpvar = oManagementObject.GetPropertyValue("ErrorDescription")
@@ -475,6 +482,7 @@ Partial Public Class FrmMain
                 Case Else
             End Select
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
             If tmpvar = "" Then
                 tmpvar = "null"
             End If
@@ -508,7 +516,10 @@ Partial Public Class FrmMain
             tmpvar = ""
 
             fno = fno + 1
+            oManagementObject.Dispose()
         Next
+        oManagementObjectCollection.Dispose()
+        oManagementObjectSearch.Dispose()
         fno = fno - 1
         ' For two hubs this gives, for example, USB \1;...|...|. Readers must add one to the
         ' number to get the device count.

@@ -16,7 +16,7 @@ Partial Public Class FrmMain
         Dim objsearchwmi As ManagementObjectSearcher
         Dim objenumerator As ManagementObjectCollection.ManagementObjectEnumerator
         Dim tmpwmi As String
-        Dim twmi1 As Integer, twmi2 As Integer, twmi3 As Integer
+        Dim twmi1 As Integer, twmi2 As Integer, twmi3 As Long
 
         pwmi = wmprobe
         sen_diag = ""
@@ -44,8 +44,8 @@ Partial Public Class FrmMain
             ' one runs. A failed conversion leaves the variable with its earlier value.
             On Error Resume Next
 
-            ' A null property converts to 0. Codes with no Case keep the 0 stored at the end of
-            ' the previous device. The first device can instead see whatever tmpcolr held before.
+            ' A null property converts to 0. Codes with no Case store 0: tmpcolr is cleared after
+            ' every store (Nothing before the first).
             twmi1 = objwmi.GetPropertyValue("Availability")
             Select Case twmi1
                 Case 1
@@ -94,6 +94,7 @@ Partial Public Class FrmMain
             ' The four dia* arrays need a slot for every device. A store past the end is skipped
             ' without notice.
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
 
             ' One device yields a record such as "3;0;null;0;OK;3;Name|". Fields are split by ";"
             ' and devices are split by "|".
@@ -167,6 +168,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
 
             tmnwmi = tmnwmi & CStr(twmi2) & ";"
 
@@ -181,8 +183,7 @@ Partial Public Class FrmMain
 
             tmpwmi = ""
 
-            ' A LastErrorCode above Integer.MaxValue fails to convert. The error is skipped and
-            ' the earlier value is written.
+            ' LastErrorCode is unsigned in WMI, so twmi3 is a Long that holds every code.
             twmi3 = objwmi.GetPropertyValue("LastErrorCode")
             tmnwmi = tmnwmi & CStr(twmi3) & ";"
 
@@ -220,6 +221,7 @@ Partial Public Class FrmMain
             End Select
 
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
 
             If tmpwmi = "" Then
                 tmpwmi = "null"
@@ -244,6 +246,7 @@ Partial Public Class FrmMain
                     tmpcolr = 2
             End Select
             diaStatusInfo(fno) = tmpcolr
+            tmpcolr = 0
             ' This reset makes an unlisted Availability on the next device rate as 0.
             tmpcolr = 0
             tmnwmi = tmnwmi & CStr(twmi2) & ";"
@@ -261,12 +264,15 @@ Partial Public Class FrmMain
 
             fno = fno + 1
 
+            objwmi.Dispose()
         Loop
 
 
         If Not objenumerator Is Nothing Then
             objenumerator.Dispose()
         End If
+        colwmi.Dispose()
+        objsearchwmi.Dispose()
 
         ' fno becomes the last index, not the count. Two controllers give "VIDEO \1;", and none
         ' gives "VIDEO \-1;".
@@ -287,7 +293,7 @@ Partial Public Class FrmMain
         Dim objsearchwmi As ManagementObjectSearcher
         Dim objenumerator As ManagementObjectCollection.ManagementObjectEnumerator
         Dim tmpwmi As String
-        Dim twmi1 As Integer, twmi2 As Integer, twmi3 As Integer, sensordiag As String
+        Dim twmi1 As Integer, twmi2 As Integer, twmi3 As Long, sensordiag As String
 
         pwmi = wmprobe
         sen_diag = ""
@@ -361,6 +367,7 @@ Partial Public Class FrmMain
             ' ends up holding the ratings of the (k+1)th wireless adapter. The slot after the last
             ' wireless adapter may hold the ratings of a later non-wireless adapter.
             diaAvailability(fno) = tmpcolr
+            tmpcolr = 0
 
             tmnwmi = tmnwmi & CStr(twmi1) & ";"
 
@@ -432,6 +439,7 @@ Partial Public Class FrmMain
                     tmpcolr = 12
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
+            tmpcolr = 0
 
             tmnwmi = tmnwmi & CStr(twmi2) & ";"
 
@@ -479,6 +487,7 @@ Partial Public Class FrmMain
             End Select
 
             diastatus(fno) = tmpcolr
+            tmpcolr = 0
 
             If tmpwmi = "" Then
                 tmpwmi = "null"
@@ -530,12 +539,15 @@ Partial Public Class FrmMain
 
             ' Cleared for every adapter so that only matching records are appended.
             tmnwmi = ""
+            objwmi.Dispose()
         Loop
 
 
         If Not objenumerator Is Nothing Then
             objenumerator.Dispose()
         End If
+        colwmi.Dispose()
+        objsearchwmi.Dispose()
 
         fno = fno - 1
 

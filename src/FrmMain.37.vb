@@ -27,8 +27,8 @@ Partial Public Class FrmMain
         ' still filled.
         On Error Resume Next
 
-        ' Texts, icons and hint labels are cleared first, so values from the previously shown item
-        ' do not linger when this one lacks them.
+        ' Texts, colours, icons and hint labels are cleared first, so values from the previously
+        ' shown item do not linger when this one lacks them.
         Label58.Text = ""
 
         Label1140.Text = ""
@@ -37,6 +37,10 @@ Partial Public Class FrmMain
         Label1143.Text = ""
         Label1144.Text = ""
         Label1145.Text = ""
+        Label1140.ResetForeColor()
+        Label1141.ResetForeColor()
+        Label1144.ResetForeColor()
+        Label1145.ResetForeColor()
 
 
         imga1.Visible = False
@@ -59,7 +63,7 @@ Partial Public Class FrmMain
 
         ' Matching is on the lowercased text, so "Power Save - Standby." becomes "power save -
         ' standby." and turns green. The full stop ending several keys is part of the match. A
-        ' value matching no case leaves the colour as it was and the icon hidden.
+        ' value matching no case keeps the plain colour and the icon hidden.
         Select Case (lb1(ci)).ToLower
             ' An empty value shows the hint label label1149. The literal text "null" keeps it
             ' hidden. Every coloured lookup below uses the same pair of cases with its own hint

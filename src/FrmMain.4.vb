@@ -26,7 +26,8 @@ Partial Class FrmMain
                 lbla1.Text = stringa
                 stringa = sueltaa.ReadLine
                 ' Exact, case-sensitive match. Any other status, including Nothing, leaves the
-                ' image the PictureBox already had.
+                ' row without an icon.
+                picu1.Image = Nothing
                 If stringa = "UP" Then picu1.Image = ImageListdiag.Images(2)
                 If stringa = "WARNING" Then picu1.Image = ImageListdiag.Images(1)
                 If stringa = "DOWN" Then picu1.Image = ImageListdiag.Images(0)
@@ -48,6 +49,7 @@ Partial Class FrmMain
                 stringa = sueltaa.ReadLine
                 lbla2.Text = stringa
                 stringa = sueltaa.ReadLine
+                picu2.Image = Nothing
                 If stringa = "UP" Then picu2.Image = ImageListdiag.Images(2)
                 If stringa = "WARNING" Then picu2.Image = ImageListdiag.Images(1)
                 If stringa = "DOWN" Then picu2.Image = ImageListdiag.Images(0)
@@ -66,6 +68,7 @@ Partial Class FrmMain
                 stringa = sueltaa.ReadLine
                 lbla3.Text = stringa
                 stringa = sueltaa.ReadLine
+                picu3.Image = Nothing
                 If stringa = "UP" Then picu3.Image = ImageListdiag.Images(2)
                 If stringa = "WARNING" Then picu3.Image = ImageListdiag.Images(1)
                 If stringa = "DOWN" Then picu3.Image = ImageListdiag.Images(0)
@@ -84,6 +87,7 @@ Partial Class FrmMain
                 stringa = sueltaa.ReadLine
                 lbla4.Text = stringa
                 stringa = sueltaa.ReadLine
+                picu4.Image = Nothing
                 If stringa = "UP" Then picu4.Image = ImageListdiag.Images(2)
                 If stringa = "WARNING" Then picu4.Image = ImageListdiag.Images(1)
                 If stringa = "DOWN" Then picu4.Image = ImageListdiag.Images(0)
@@ -102,6 +106,7 @@ Partial Class FrmMain
                 stringa = sueltaa.ReadLine
                 lbla5.Text = stringa
                 stringa = sueltaa.ReadLine
+                picu5.Image = Nothing
                 If stringa = "UP" Then picu5.Image = ImageListdiag.Images(2)
                 If stringa = "WARNING" Then picu5.Image = ImageListdiag.Images(1)
                 If stringa = "DOWN" Then picu5.Image = ImageListdiag.Images(0)
@@ -120,6 +125,7 @@ Partial Class FrmMain
                 stringa = sueltaa.ReadLine
                 lbla6.Text = stringa
                 stringa = sueltaa.ReadLine
+                picu6.Image = Nothing
                 If stringa = "UP" Then picu6.Image = ImageListdiag.Images(2)
                 If stringa = "WARNING" Then picu6.Image = ImageListdiag.Images(1)
                 If stringa = "DOWN" Then picu6.Image = ImageListdiag.Images(0)
@@ -138,6 +144,7 @@ Partial Class FrmMain
                 stringa = sueltaa.ReadLine
                 lbla7.Text = stringa
                 stringa = sueltaa.ReadLine
+                picu7.Image = Nothing
                 If stringa = "UP" Then picu7.Image = ImageListdiag.Images(2)
                 If stringa = "WARNING" Then picu7.Image = ImageListdiag.Images(1)
                 If stringa = "DOWN" Then picu7.Image = ImageListdiag.Images(0)
@@ -156,6 +163,7 @@ Partial Class FrmMain
                 stringa = sueltaa.ReadLine
                 lbla8.Text = stringa
                 stringa = sueltaa.ReadLine
+                picu8.Image = Nothing
                 If stringa = "UP" Then picu8.Image = ImageListdiag.Images(2)
                 If stringa = "WARNING" Then picu8.Image = ImageListdiag.Images(1)
                 If stringa = "DOWN" Then picu8.Image = ImageListdiag.Images(0)
@@ -174,6 +182,7 @@ Partial Class FrmMain
                 stringa = sueltaa.ReadLine
                 lbla9.Text = stringa
                 stringa = sueltaa.ReadLine
+                picu9.Image = Nothing
                 If stringa = "UP" Then picu9.Image = ImageListdiag.Images(2)
                 If stringa = "WARNING" Then picu9.Image = ImageListdiag.Images(1)
                 If stringa = "DOWN" Then picu9.Image = ImageListdiag.Images(0)
@@ -192,6 +201,7 @@ Partial Class FrmMain
                 stringa = sueltaa.ReadLine
                 lbla10.Text = stringa
                 stringa = sueltaa.ReadLine
+                picu10.Image = Nothing
                 If stringa = "UP" Then picu10.Image = ImageListdiag.Images(2)
                 If stringa = "WARNING" Then picu10.Image = ImageListdiag.Images(1)
                 If stringa = "DOWN" Then picu10.Image = ImageListdiag.Images(0)
@@ -210,6 +220,7 @@ Partial Class FrmMain
                 stringa = sueltaa.ReadLine
                 lbla11.Text = stringa
                 stringa = sueltaa.ReadLine
+                picu11.Image = Nothing
                 If stringa = "UP" Then picu11.Image = ImageListdiag.Images(2)
                 If stringa = "WARNING" Then picu11.Image = ImageListdiag.Images(1)
                 If stringa = "DOWN" Then picu11.Image = ImageListdiag.Images(0)
@@ -228,6 +239,7 @@ Partial Class FrmMain
                 stringa = sueltaa.ReadLine
                 lbla12.Text = stringa
                 stringa = sueltaa.ReadLine
+                picu12.Image = Nothing
                 If stringa = "UP" Then picu12.Image = ImageListdiag.Images(2)
                 If stringa = "WARNING" Then picu12.Image = ImageListdiag.Images(1)
                 If stringa = "DOWN" Then picu12.Image = ImageListdiag.Images(0)
@@ -246,6 +258,7 @@ Partial Class FrmMain
                 stringa = sueltaa.ReadLine
                 lbla13.Text = stringa
                 stringa = sueltaa.ReadLine
+                picu13.Image = Nothing
                 If stringa = "UP" Then picu13.Image = ImageListdiag.Images(2)
                 If stringa = "WARNING" Then picu13.Image = ImageListdiag.Images(1)
                 If stringa = "DOWN" Then picu13.Image = ImageListdiag.Images(0)
@@ -264,6 +277,7 @@ Partial Class FrmMain
                 stringa = sueltaa.ReadLine
                 lbla14.Text = stringa
                 stringa = sueltaa.ReadLine
+                picu14.Image = Nothing
                 If stringa = "UP" Then picu14.Image = ImageListdiag.Images(2)
                 If stringa = "WARNING" Then picu14.Image = ImageListdiag.Images(1)
                 If stringa = "DOWN" Then picu14.Image = ImageListdiag.Images(0)
@@ -282,6 +296,7 @@ Partial Class FrmMain
                 stringa = sueltaa.ReadLine
                 lbla15.Text = stringa
                 stringa = sueltaa.ReadLine
+                picu15.Image = Nothing
                 If stringa = "UP" Then picu15.Image = ImageListdiag.Images(2)
                 If stringa = "WARNING" Then picu15.Image = ImageListdiag.Images(1)
                 If stringa = "DOWN" Then picu15.Image = ImageListdiag.Images(0)
@@ -300,6 +315,7 @@ Partial Class FrmMain
                 stringa = sueltaa.ReadLine
                 lbla16.Text = stringa
                 stringa = sueltaa.ReadLine
+                picu16.Image = Nothing
                 If stringa = "UP" Then picu16.Image = ImageListdiag.Images(2)
                 If stringa = "WARNING" Then picu16.Image = ImageListdiag.Images(1)
                 If stringa = "DOWN" Then picu16.Image = ImageListdiag.Images(0)

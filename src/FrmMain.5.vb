@@ -36,8 +36,8 @@ Partial Public Class FrmMain
                 ln = myOpenFile.ReadLine
                 ' The status keywords map to ImageListdiag slots: DOWN is 0, WARNING is 1, UP is 2
                 ' and ND is 3. These lines depend on that order in the image list. Any other text,
-                ' including an empty or missing line, leaves the image from the previous page in
-                ' place.
+                ' including an empty or missing line, leaves the row without an icon.
+                picu1.Image = Nothing
                 If ln = "UP" Then
                     picu1.Image = ImageListdiag.Images(2)
                 End If
@@ -69,6 +69,7 @@ Partial Public Class FrmMain
                 ln = myOpenFile.ReadLine
                 lbla2.Text = ln
                 ln = myOpenFile.ReadLine
+                picu2.Image = Nothing
                 If ln = "UP" Then
                     picu2.Image = ImageListdiag.Images(2)
                 End If
@@ -95,6 +96,7 @@ Partial Public Class FrmMain
                 ln = myOpenFile.ReadLine
                 lbla3.Text = ln
                 ln = myOpenFile.ReadLine
+                picu3.Image = Nothing
                 If ln = "UP" Then
                     picu3.Image = ImageListdiag.Images(2)
                 End If
@@ -121,6 +123,7 @@ Partial Public Class FrmMain
                 ln = myOpenFile.ReadLine
                 lbla4.Text = ln
                 ln = myOpenFile.ReadLine
+                picu4.Image = Nothing
                 If ln = "UP" Then
                     picu4.Image = ImageListdiag.Images(2)
                 End If
@@ -147,6 +150,7 @@ Partial Public Class FrmMain
                 ln = myOpenFile.ReadLine
                 lbla5.Text = ln
                 ln = myOpenFile.ReadLine
+                picu5.Image = Nothing
                 If ln = "UP" Then
                     picu5.Image = ImageListdiag.Images(2)
                 End If
@@ -173,6 +177,7 @@ Partial Public Class FrmMain
                 ln = myOpenFile.ReadLine
                 lbla6.Text = ln
                 ln = myOpenFile.ReadLine
+                picu6.Image = Nothing
                 If ln = "UP" Then
                     picu6.Image = ImageListdiag.Images(2)
                 End If
@@ -199,6 +204,7 @@ Partial Public Class FrmMain
                 ln = myOpenFile.ReadLine
                 lbla7.Text = ln
                 ln = myOpenFile.ReadLine
+                picu7.Image = Nothing
                 If ln = "UP" Then
                     picu7.Image = ImageListdiag.Images(2)
                 End If
@@ -225,6 +231,7 @@ Partial Public Class FrmMain
                 ln = myOpenFile.ReadLine
                 lbla8.Text = ln
                 ln = myOpenFile.ReadLine
+                picu8.Image = Nothing
                 If ln = "UP" Then
                     picu8.Image = ImageListdiag.Images(2)
                 End If
@@ -251,6 +258,7 @@ Partial Public Class FrmMain
                 ln = myOpenFile.ReadLine
                 lbla9.Text = ln
                 ln = myOpenFile.ReadLine
+                picu9.Image = Nothing
                 If ln = "UP" Then
                     picu9.Image = ImageListdiag.Images(2)
                 End If
@@ -277,6 +285,7 @@ Partial Public Class FrmMain
                 ln = myOpenFile.ReadLine
                 lbla10.Text = ln
                 ln = myOpenFile.ReadLine
+                picu10.Image = Nothing
                 If ln = "UP" Then
                     picu10.Image = ImageListdiag.Images(2)
                 End If
@@ -303,6 +312,7 @@ Partial Public Class FrmMain
                 ln = myOpenFile.ReadLine
                 lbla11.Text = ln
                 ln = myOpenFile.ReadLine
+                picu11.Image = Nothing
                 If ln = "UP" Then
                     picu11.Image = ImageListdiag.Images(2)
                 End If
@@ -329,6 +339,7 @@ Partial Public Class FrmMain
                 ln = myOpenFile.ReadLine
                 lbla12.Text = ln
                 ln = myOpenFile.ReadLine
+                picu12.Image = Nothing
                 If ln = "UP" Then
                     picu12.Image = ImageListdiag.Images(2)
                 End If
@@ -355,6 +366,7 @@ Partial Public Class FrmMain
                 ln = myOpenFile.ReadLine
                 lbla13.Text = ln
                 ln = myOpenFile.ReadLine
+                picu13.Image = Nothing
                 If ln = "UP" Then
                     picu13.Image = ImageListdiag.Images(2)
                 End If
@@ -381,6 +393,7 @@ Partial Public Class FrmMain
                 ln = myOpenFile.ReadLine
                 lbla14.Text = ln
                 ln = myOpenFile.ReadLine
+                picu14.Image = Nothing
                 If ln = "UP" Then
                     picu14.Image = ImageListdiag.Images(2)
                 End If
@@ -407,6 +420,7 @@ Partial Public Class FrmMain
                 ln = myOpenFile.ReadLine
                 lbla15.Text = ln
                 ln = myOpenFile.ReadLine
+                picu15.Image = Nothing
                 If ln = "UP" Then
                     picu15.Image = ImageListdiag.Images(2)
                 End If
@@ -433,6 +447,7 @@ Partial Public Class FrmMain
                 ln = myOpenFile.ReadLine
                 lbla16.Text = ln
                 ln = myOpenFile.ReadLine
+                picu16.Image = Nothing
                 If ln = "UP" Then
                     picu16.Image = ImageListdiag.Images(2)
                 End If

@@ -876,7 +876,7 @@ Partial Public Class FrmMain
                 If ststate = 10 Then ImageButton2.Image = ImageListdiag.Images(0)
                 If ststate = 2 Then ImageButton2.Image = ImageListdiag.Images(2)
                 If ststate = 1 Then ImageButton2.Image = ImageListdiag.Images(1)
-                ImageButton6.Visible = True
+                ImageButton6.Visible = False
                 ImageButton0.Visible = False
                 ImageButton1.Visible = False
                 ImageButton2.Visible = True

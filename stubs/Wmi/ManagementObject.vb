@@ -18,6 +18,10 @@ Namespace Global.System.Management
             Return value
         End Function
 
+        ' Nothing to release.
+        Public Sub Dispose()
+        End Sub
+
     End Class
 
     Public Class ManagementObject

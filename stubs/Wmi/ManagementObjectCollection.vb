@@ -19,6 +19,10 @@ Namespace Global.System.Management
             Return GetEnumerator()
         End Function
 
+        ' Nothing to release.
+        Public Sub Dispose()
+        End Sub
+
         Public Class ManagementObjectEnumerator
             Implements IEnumerator, IDisposable
 

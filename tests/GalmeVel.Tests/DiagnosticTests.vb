@@ -33,13 +33,14 @@ Public Class DiagnosticTests
 
 
     ' Two SCSI controllers (a doubled header backslash listed only the first), the failing one's
-    ' properties and summary lines (description and code were swapped), StatusInfo 5 coloured; four
+    ' properties and summary lines (description and code were swapped; a code past Integer kept the
+    ' one before), StatusInfo 5 coloured, and the next one's unlisted status (it kept the red); four
     ' Ethernet adapters past a rejected one (its record leaked into the next channel), the fourth
     ' opened from ImageButton5.
     <Fact>
     Sub ScanDrillsDownToEachDeviceOfAComponent()
-        UseRepository(Device("Win32_SCSIController", "SCSI 0") &
-                      Device("Win32_SCSIController", "SCSI 1", "Status=Error", "StatusInfo=5", "ErrorDescription=Bus reset timed out", "LastErrorCode=7") &
+        UseRepository(Device("Win32_SCSIController", "SCSI 0", "Status=Stopped") &
+                      Device("Win32_SCSIController", "SCSI 1", "Status=Error", "StatusInfo=5", "ErrorDescription=Bus reset timed out", "LastErrorCode=3221225477") &
                       Adapter("Intel NIC A", "Intel") & Adapter("Realtek NIC", "Realtek") &
                       Adapter("Intel NIC B", "Intel") & Adapter("Intel NIC C", "Intel") & Adapter("Intel NIC D", "Intel"))
         Using f = Scan()
@@ -51,13 +52,16 @@ Public Class DiagnosticTests
             Assert.Equal(0, tree.SelectedNode.ImageIndex)
             Assert.Equal({"ImageButton4", "ImageButton6"}, Shown(f))
             Click(f, "ImageButton6")
-            Assert.Equal({"SCSI 1", "Error", "Not Applicable", "Bus reset timed out", "7", "Channel 1"},
+            Assert.Equal({"SCSI 1", "Error", "Not Applicable", "Bus reset timed out", "3221225477", "Channel 1"},
                          {Text(f, "Label58"), Text(f, "Label1144"), Text(f, "Label1145"), Text(f, "Label1142"), Text(f, "Label1143"), Text(f, "Label1")})
             Assert.True(Ctl(f, "Imga2").Visible)
             Dim summary = Text(f, "TextBox2").Split({vbCrLf}, StringSplitOptions.None)
             Assert.Contains("Name: SCSI 1", summary)
             Assert.Contains("Error Description: Bus reset timed out", summary)
-            Assert.Contains("Last Error Code: 7", summary)
+            Assert.Contains("Last Error Code: 3221225477", summary)
+            Click(f, "ImageButton4")
+            Assert.Equal("Stopped", Text(f, "Label1144"))
+            Assert.NotEqual(Ctl(f, "lblred").BackColor, Ctl(f, "Label1144").ForeColor)
 
             SelectNode(f, "PC Ethernet Diagnostics")
             Assert.Equal({"ImageButton2", "ImageButton3", "ImageButton4", "ImageButton5"}, Shown(f))
@@ -65,6 +69,41 @@ Public Class DiagnosticTests
             Assert.Equal("Intel NIC B", Text(f, "Label58"))
             Click(f, "ImageButton5")
             Assert.Equal({"Intel NIC D", "Channel 3"}, {Text(f, "Label58"), Text(f, "Label1")})
+        End Using
+    End Sub
+
+    ' Each component rated and listed by its own devices: a keyboard down after one that warns
+    ' (the loop stopped at the warning), a serial port whose StatusInfo is Not Applicable (rated a
+    ' warning); a disk with no InterfaceType, a module with no FormFactor and an Intel adapter with
+    ' no maker (each took the device before's value); infra-red on its one button (ImageButton6
+    ' showed too). The bar only grows (it went back at USB and CPU) and the namespace setting
+    ' stays (the SCSI probe put its own in).
+    <Fact>
+    Sub ScanRatesAndListsEachDeviceByItsOwnValues()
+        UseRepository(Device("Win32_Keyboard", "Keyboard A", "Status=Stopping") & Device("Win32_Keyboard", "Keyboard B", "Status=Error") &
+                      Device("Win32_SerialPort", "COM1", "StatusInfo=5") &
+                      Device("Win32_DiskDrive", "Disk 0", "InterfaceType=IDE") & Device("Win32_DiskDrive", "Disk 1") &
+                      String.Join(vbLf, "[Win32_PhysicalMemory]", "FormFactor=0", "Name=DIMM 0", "[Win32_PhysicalMemory]", "Status=OK", "Name=DIMM 1", "") &
+                      Adapter("Kernel Debug", "Microsoft") & Device("Win32_NetworkAdapter", "Intel NIC", "AdapterType=Ethernet 802.3") &
+                      Device("Win32_InfraredDevice", "IrDA"))
+        Dim f = Start()
+        Dim widths As New List(Of Integer)
+        AddHandler Ctl(f, "picpercent").SizeChanged, Sub(s, e) widths.Add(CType(s, Control).Width)
+        SetPremium(f)
+        Click(f, "Panel13", "pica5")
+        Using f
+            Dim names = CType(Field(f, "sen_name"), String())
+            Dim status = CType(Field(f, "sen_status"), String())
+            Assert.Equal({"DOWN", "UP"}, {"PC Keyboard Diagnostics", "PC Serial Diagnostics"}.Select(Function(n) status(Array.IndexOf(names, n))))
+            Assert.Equal({"1", "0"}, {Text(f, "lbl_down"), Text(f, "lbl_warn")})
+            For Each node In {"PC Fixed Drive Diagnostics", "PC System Memory Diagnostics", "PC Ethernet Diagnostics"}
+                SelectNode(f, node)
+                Assert.Single(Shown(f))
+            Next
+            SelectNode(f, "PC InfraRed Diagnostics")
+            Assert.Equal({"ImageButton2"}, Shown(f))
+            Assert.Equal(widths.OrderBy(Function(w) w), widths)
+            Assert.Equal("\root\cimv2", Field(f, "wmprobe"))
         End Using
     End Sub
 

@@ -32,6 +32,7 @@ Public Class SheetTests
                                         Select (n - first + 1) & " Record " & n & "|Message " & n & "|" & Stamp(n) & " *").ToArray()
     End Function
 
+    ' A short page's blank rows kept the page before's icons.
     <Fact>
     Sub LogGoesToARecordThenReopensAndPagesFortyRecordsToTheEndAndBack()
         Using f = Start()
@@ -54,6 +55,7 @@ Public Class SheetTests
             Click(f, "Button2", "Button2")
             Assert.Equal(Page(33, 40), Sheet(f).Take(9))
             Assert.Equal("", Text(f, "lbla9") & Text(f, "lblm9") & Text(f, "lbld9"))
+            Assert.Null(CType(Ctl(f, "picu9"), PictureBox).Image)
             Click(f, "Button5")
             Assert.Equal(Page(17, 32), Sheet(f))
             Click(f, "Button5")
@@ -61,6 +63,7 @@ Public Class SheetTests
         End Using
     End Sub
 
+    ' The log opened after the sheet kept the sheet's icons on its blank rows.
     <Fact>
     Sub HardwareSheetShowsTheFailingCpuOnPageTwo()
         UseRepository("[Win32_Bios]" & vbLf & "Status=OK" & vbLf & "Name=BIOS 1401" & vbLf &
@@ -78,6 +81,9 @@ Public Class SheetTests
             Assert.Equal({"32 of 32", "9 PC BIOS Diagnostics|BIOS is working properly. *", "10 PC CPU Diagnostics|CPU DOWN *"}, Sheet(f))
             Click(f, "Button5")
             Assert.Equal(page1, Sheet(f))
+            Click(f, "LogToolStripMenuItem")
+            Assert.Equal("", Text(f, "lbla9"))
+            Assert.Null(CType(Ctl(f, "picu9"), PictureBox).Image)
         End Using
     End Sub
 End Class
