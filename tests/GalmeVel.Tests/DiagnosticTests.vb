@@ -76,8 +76,8 @@ Public Class DiagnosticTests
     ' (the loop stopped at the warning), a serial port whose StatusInfo is Not Applicable (rated a
     ' warning); a disk with no InterfaceType, a module with no FormFactor and an Intel adapter with
     ' no maker (each took the device before's value); infra-red on its one button (ImageButton6
-    ' showed too). The bar only grows (it went back at USB and CPU) and the namespace setting
-    ' stays (the SCSI probe put its own in).
+    ' showed too). The bar grows by about 45 pixels a step (6 at USB, and back at CPU) and the
+    ' namespace setting stays (the SCSI probe put its own in).
     <Fact>
     Sub ScanRatesAndListsEachDeviceByItsOwnValues()
         UseRepository(Device("Win32_Keyboard", "Keyboard A", "Status=Stopping") & Device("Win32_Keyboard", "Keyboard B", "Status=Error") &
@@ -102,7 +102,7 @@ Public Class DiagnosticTests
             Next
             SelectNode(f, "PC InfraRed Diagnostics")
             Assert.Equal({"ImageButton2"}, Shown(f))
-            Assert.Equal(widths.OrderBy(Function(w) w), widths)
+            Assert.All(widths.Zip(widths.Skip(1), Function(a, b) b - a), Sub(d) Assert.InRange(d, 35, 46))
             Assert.Equal("\root\cimv2", Field(f, "wmprobe"))
         End Using
     End Sub
