@@ -86,12 +86,11 @@ Public Class DiagnosticTests
                       String.Join(vbLf, "[Win32_PhysicalMemory]", "FormFactor=0", "Name=DIMM 0", "[Win32_PhysicalMemory]", "Status=OK", "Name=DIMM 1", "") &
                       Adapter("Kernel Debug", "Microsoft") & Device("Win32_NetworkAdapter", "Intel NIC", "AdapterType=Ethernet 802.3") &
                       Device("Win32_InfraredDevice", "IrDA"))
-        Dim f = Start()
-        Dim widths As New List(Of Integer)
-        AddHandler Ctl(f, "picpercent").SizeChanged, Sub(s, e) widths.Add(CType(s, Control).Width)
-        SetPremium(f)
-        Click(f, "Panel13", "pica5")
-        Using f
+        Using f = Start()
+            Dim widths As New List(Of Integer)
+            AddHandler Ctl(f, "picpercent").SizeChanged, Sub(s, e) widths.Add(CType(s, Control).Width)
+            SetPremium(f)
+            Click(f, "Panel13", "pica5")
             Dim names = CType(Field(f, "sen_name"), String())
             Dim status = CType(Field(f, "sen_status"), String())
             Assert.Equal({"DOWN", "UP"}, {"PC Keyboard Diagnostics", "PC Serial Diagnostics"}.Select(Function(n) status(Array.IndexOf(names, n))))
