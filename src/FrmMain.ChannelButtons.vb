@@ -1,11 +1,3 @@
-Imports System.Management
-Imports System.Threading
-Imports Microsoft.Win32
-Imports System.Security.Principal
-Imports System.Web
-Imports System.Net.Dns
-Imports System.Deployment.Application
-
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 

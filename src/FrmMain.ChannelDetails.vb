@@ -1,15 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.Xml.XPath
-Imports System.Data.SqlClient
-Imports System.Management
-Imports Microsoft.Win32
-Imports System.Security.Cryptography
-Imports System.ComponentModel
-Imports System.Data.DataTable
-Imports vb = Microsoft.VisualBasic
-
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 

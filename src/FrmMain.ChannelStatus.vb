@@ -1,11 +1,3 @@
-Imports System.Management
-Imports System.Threading
-Imports System.Xml.XPath
-
-
-Imports Microsoft.VisualBasic.FileIO
-
-
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 

@@ -1,10 +1,4 @@
-Imports Microsoft.Win32
-Imports System.Net.Sockets
 Imports System.IO
-Imports System.Security.Permissions
-Imports System.Management
-Imports System.Drawing.Drawing2D
-Imports System.Reflection.Emit
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 

@@ -1,11 +1,3 @@
-Imports System.Drawing.Printing
-Imports System.Management
-Imports System.Security.Principal
-Imports System.Threading
-Imports Microsoft.VisualBasic.ApplicationServices
-Imports Microsoft.Win32
-
-
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 

@@ -1,10 +1,3 @@
-Imports System.Math
-Imports System.Diagnostics.FileVersionInfo
-Imports System.Drawing.Color
-Imports System.Xml.XPath
-Imports System.Data.SqlClient
-Imports System.Threading
-
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 

@@ -1,14 +1,3 @@
-Imports Microsoft.Win32
-
-Imports vb = Microsoft.VisualBasic
-Imports System.Security
-Imports System.Security.Permissions
-
-Imports System.EventLog
-Imports System.Diagnostics
-Imports GalmeVel.syvirpcd
-
-
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 

@@ -1,9 +1,4 @@
-Imports System.IO
 Imports System.Management
-Imports System.Runtime.InteropServices
-Imports System.Security.Cryptography
-Imports System.Web
-Imports System.Windows
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 

@@ -1,13 +1,4 @@
-Imports GalmeVel.modInit1
 Imports System.Management
-Imports System.IO
-Imports System.Runtime.InteropServices
-Imports System.Timers
-Imports System.Security.Permissions
-Imports Microsoft.Win32
-Imports Microsoft.VisualBasic.FileIO
-Imports System.Math
-Imports System.Data.OleDb
 
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form

@@ -1,12 +1,6 @@
 Option Strict Off
 Option Explicit On
-Imports System.IO
-Imports System.Runtime.InteropServices
-Imports System.Security.Cryptography
-Imports Microsoft.Win32
-Imports System.Runtime.CompilerServices
 Imports System.Management
-Imports System.Math
 
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form

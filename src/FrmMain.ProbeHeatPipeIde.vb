@@ -1,13 +1,4 @@
-Imports System.IO
-Imports System.Runtime.InteropServices
-Imports System.Math
-Imports Microsoft.Win32
 Imports System.Management
-Imports System.Deployment.Application
-Imports System.Drawing.Imaging
-Imports System.Runtime.InteropServices.ComTypes
-Imports Microsoft.VisualBasic.Devices
-Imports System.Reflection
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
     Private Sub probe_heatpipe()

@@ -1,9 +1,4 @@
-Imports System.IO
-Imports System.IO.Path
 Imports System.Management
-Imports Microsoft.Win32
-Imports System.Security.Cryptography
-
 
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form

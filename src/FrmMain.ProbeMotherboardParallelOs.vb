@@ -1,7 +1,4 @@
 Imports System.Management
-Imports Microsoft.Win32
-Imports System.IO
-Imports Microsoft.VisualBasic.VBMath
 
 Partial Public Class FrmMain
     Inherits Form

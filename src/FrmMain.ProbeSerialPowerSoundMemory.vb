@@ -1,14 +1,4 @@
-Imports System.Deployment.Application
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement.Menu
-Imports System.Data.OleDb
-Imports System.Math
-Imports System.IO
-Imports System.Net.Mail
-Imports System.Timers
 Imports System.Management
-Imports System.Security.Cryptography
-Imports System.Drawing.Printing
-
 
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form

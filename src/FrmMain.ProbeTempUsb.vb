@@ -1,15 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.IO
-Imports System.Drawing.Printing
-Imports System.Data.SqlClient
-Imports System.Data.OleDb
-Imports System.Management
-Imports System.Management.Instrumentation
-Imports Microsoft.Win32
-
-
 Partial Public Class FrmMain
 	Inherits System.Windows.Forms.Form
 

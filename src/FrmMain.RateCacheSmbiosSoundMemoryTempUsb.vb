@@ -1,14 +1,5 @@
 Option Explicit On
 
-Imports System.Net.NetworkInformation
-Imports System.Web.Services.Description
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement.StartPanel
-Imports Microsoft.Win32
-Imports System.Security.Principal
-Imports System.Math
-Imports System.Net.Sockets
-Imports System.Management
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 

@@ -1,7 +1,3 @@
-Imports System.Deployment.Application
-Imports Microsoft.Win32
-Imports System.Security.Permissions
-
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 

@@ -1,7 +1,3 @@
-Imports System.Data.SqlClient
-Imports GalmeVel.FrmMain
-Imports Microsoft.Win32
-Imports System.Management
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 

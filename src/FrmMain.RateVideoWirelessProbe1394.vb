@@ -1,7 +1,4 @@
 Imports System.Management
-Imports System.Math
-Imports System.Runtime.InteropServices
-Imports System.Environment
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 

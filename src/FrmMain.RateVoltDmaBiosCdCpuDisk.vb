@@ -1,9 +1,3 @@
-Imports System.Management
-Imports System.Net.Mail
-Imports System.Net.NetworkInformation
-Imports System
-Imports Microsoft.Win32
-
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 

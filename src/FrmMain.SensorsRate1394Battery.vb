@@ -1,26 +1,3 @@
-Imports System
-Imports System.Math
-Imports System.Threading
-Imports Microsoft.VisualBasic
-Imports System.Management
-Imports System.Data.OleDb
-Imports System.Security
-Imports System.Drawing.Color
-Imports System.Net.Mail
-Imports System.Diagnostics
-Imports System.Net.Sockets
-Imports System.Threading.Timer
-Imports System.Security.AccessControl
-Imports System.Security.Permissions
-Imports System.Deployment
-Imports System.Deployment.Application
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement.ProgressBar
-Imports System.Windows.Forms.ListBox
-Imports System.Data.SqlClient
-Imports System.Web.Services
-Imports System.Threading.Thread
-Imports System.Net.Mail.MailMessage
-
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 

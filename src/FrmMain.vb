@@ -1,13 +1,3 @@
-Imports System.Data.SqlClient
-Imports System.Web
-Imports System.Web.Services
-Imports System.Security.Cryptography
-Imports Microsoft.Win32
-Imports System.Threading
-Imports System.Management
-Imports System.Net.NetworkInformation
-Imports System.Deployment
-Imports System.Drawing.ContentAlignment
 <Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
