@@ -443,13 +443,13 @@ Partial Public Class FrmMain
 
         ' Shown as given; only the comparison below uses the lowercased copy.
         Label1145.Text = lb6(ci)
-        ' tmp5b holds the lowercased status info, so the cases below compare regardless of letter
+        ' statusinfo holds the lowercased status info, so the cases below compare regardless of letter
         ' case.
-        Dim tmp5b = ""
-        tmp5b = lb6(ci)
-        tmp5b = tmp5b.ToLower
+        Dim statusinfo = ""
+        statusinfo = lb6(ci)
+        statusinfo = statusinfo.ToLower
 
-        Select Case tmp5b
+        Select Case statusinfo
 
             Case ""
                 label1146.Visible = True
@@ -490,21 +490,21 @@ Partial Public Class FrmMain
         ' description line comes from Label1142 (lb3) and the last error code line from Label1143
         ' (lb4).
         Dim crlf As String = vbCrLf
-        Dim tmp3 As String = Label1135.Text & " : "
-        tmp3 = tmp3 + Label1136.Text & crlf
+        Dim summary As String = Label1135.Text & " : "
+        summary = summary + Label1136.Text & crlf
         ' Label1135, Label1136 and Label1138 are not touched in this method. Their current text
         ' goes into the summary as it stands.
-        tmp3 = tmp3 & "Probe Sensor: " & Label1138.Text & crlf
+        summary = summary & "Probe Sensor: " & Label1138.Text & crlf
         ' Label1.Text was cleared above and is not set again here.
-        tmp3 = tmp3 & "Channel Properties: " & Label1.Text & crlf
-        tmp3 = tmp3 & "Name: " & Label58.Text & crlf
-        tmp3 = tmp3 & "Status: " & Label1144.Text & crlf
-        tmp3 = tmp3 & "Status Info: " & Label1145.Text & crlf
-        tmp3 = tmp3 & "Availability: " & Label1140.Text & crlf
-        tmp3 = tmp3 & "Config Manager Error Code: " & Label1141.Text & crlf
-        tmp3 = tmp3 & "Error Description: " & Label1142.Text & crlf
-        tmp3 = tmp3 & "Last Error Code: " & Label1143.Text & crlf
-        TextBox2.Text = tmp3
+        summary = summary & "Channel Properties: " & Label1.Text & crlf
+        summary = summary & "Name: " & Label58.Text & crlf
+        summary = summary & "Status: " & Label1144.Text & crlf
+        summary = summary & "Status Info: " & Label1145.Text & crlf
+        summary = summary & "Availability: " & Label1140.Text & crlf
+        summary = summary & "Config Manager Error Code: " & Label1141.Text & crlf
+        summary = summary & "Error Description: " & Label1142.Text & crlf
+        summary = summary & "Last Error Code: " & Label1143.Text & crlf
+        TextBox2.Text = summary
 
     End Sub
 

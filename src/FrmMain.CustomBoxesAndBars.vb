@@ -4,113 +4,113 @@ Partial Public Class FrmMain
 
     Private Sub ld_custom()
         Try
-            Dim str2 As String
+            Dim boxstate As String
             ' If the file is missing or cannot be opened, the empty Catch swallows the error
             ' without a message. Every box then keeps its designer or earlier state.
             Dim rd As StreamReader = My.Computer.FileSystem.OpenTextFileReader(dpath & "\csettings.ini")
-            str2 = rd.ReadLine()
+            boxstate = rd.ReadLine()
             ' Debug.Print writes only in debug builds.
-            Debug.Print(str2)
+            Debug.Print(boxstate)
             ' Only a line equal to True or False changes the box. Any other text, including a
             ' blank line or one with extra spaces, leaves the box in its current state. Past the
             ' end of the file ReadLine returns Nothing, which matches neither, so a short file
             ' leaves the remaining boxes unchanged rather than clearing them. Lines beyond the
             ' 32nd are never read.
-            If str2 = "True" Then Me.CheckBox1.Checked = True
-            If str2 = "False" Then Me.CheckBox1.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox2.Checked = True
-            If str2 = "False" Then Me.CheckBox2.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox3.Checked = True
-            If str2 = "False" Then Me.CheckBox3.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox4.Checked = True
-            If str2 = "False" Then Me.CheckBox4.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox5.Checked = True
-            If str2 = "False" Then Me.CheckBox5.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox6.Checked = True
-            If str2 = "False" Then Me.CheckBox6.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox7.Checked = True
-            If str2 = "False" Then Me.CheckBox7.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox8.Checked = True
-            If str2 = "False" Then Me.CheckBox8.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox9.Checked = True
-            If str2 = "False" Then Me.CheckBox9.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox10.Checked = True
-            If str2 = "False" Then Me.CheckBox10.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox11.Checked = True
-            If str2 = "False" Then Me.CheckBox11.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox12.Checked = True
-            If str2 = "False" Then Me.CheckBox12.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox13.Checked = True
-            If str2 = "False" Then Me.CheckBox13.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox14.Checked = True
-            If str2 = "False" Then Me.CheckBox14.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox15.Checked = True
-            If str2 = "False" Then Me.CheckBox15.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox16.Checked = True
-            If str2 = "False" Then Me.CheckBox16.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox17.Checked = True
-            If str2 = "False" Then Me.CheckBox17.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox18.Checked = True
-            If str2 = "False" Then Me.CheckBox18.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox19.Checked = True
-            If str2 = "False" Then Me.CheckBox19.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox20.Checked = True
-            If str2 = "False" Then Me.CheckBox20.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox21.Checked = True
-            If str2 = "False" Then Me.CheckBox21.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox22.Checked = True
-            If str2 = "False" Then Me.CheckBox22.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox23.Checked = True
-            If str2 = "False" Then Me.CheckBox23.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox24.Checked = True
-            If str2 = "False" Then Me.CheckBox24.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox25.Checked = True
-            If str2 = "False" Then Me.CheckBox25.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox26.Checked = True
-            If str2 = "False" Then Me.CheckBox26.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox27.Checked = True
-            If str2 = "False" Then Me.CheckBox27.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox28.Checked = True
-            If str2 = "False" Then Me.CheckBox28.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox29.Checked = True
-            If str2 = "False" Then Me.CheckBox29.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox30.Checked = True
-            If str2 = "False" Then Me.CheckBox30.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox31.Checked = True
-            If str2 = "False" Then Me.CheckBox31.Checked = False
-            str2 = rd.ReadLine()
-            If str2 = "True" Then Me.CheckBox32.Checked = True
-            If str2 = "False" Then Me.CheckBox32.Checked = False
+            If boxstate = "True" Then Me.CheckBox1.Checked = True
+            If boxstate = "False" Then Me.CheckBox1.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox2.Checked = True
+            If boxstate = "False" Then Me.CheckBox2.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox3.Checked = True
+            If boxstate = "False" Then Me.CheckBox3.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox4.Checked = True
+            If boxstate = "False" Then Me.CheckBox4.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox5.Checked = True
+            If boxstate = "False" Then Me.CheckBox5.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox6.Checked = True
+            If boxstate = "False" Then Me.CheckBox6.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox7.Checked = True
+            If boxstate = "False" Then Me.CheckBox7.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox8.Checked = True
+            If boxstate = "False" Then Me.CheckBox8.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox9.Checked = True
+            If boxstate = "False" Then Me.CheckBox9.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox10.Checked = True
+            If boxstate = "False" Then Me.CheckBox10.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox11.Checked = True
+            If boxstate = "False" Then Me.CheckBox11.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox12.Checked = True
+            If boxstate = "False" Then Me.CheckBox12.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox13.Checked = True
+            If boxstate = "False" Then Me.CheckBox13.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox14.Checked = True
+            If boxstate = "False" Then Me.CheckBox14.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox15.Checked = True
+            If boxstate = "False" Then Me.CheckBox15.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox16.Checked = True
+            If boxstate = "False" Then Me.CheckBox16.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox17.Checked = True
+            If boxstate = "False" Then Me.CheckBox17.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox18.Checked = True
+            If boxstate = "False" Then Me.CheckBox18.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox19.Checked = True
+            If boxstate = "False" Then Me.CheckBox19.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox20.Checked = True
+            If boxstate = "False" Then Me.CheckBox20.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox21.Checked = True
+            If boxstate = "False" Then Me.CheckBox21.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox22.Checked = True
+            If boxstate = "False" Then Me.CheckBox22.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox23.Checked = True
+            If boxstate = "False" Then Me.CheckBox23.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox24.Checked = True
+            If boxstate = "False" Then Me.CheckBox24.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox25.Checked = True
+            If boxstate = "False" Then Me.CheckBox25.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox26.Checked = True
+            If boxstate = "False" Then Me.CheckBox26.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox27.Checked = True
+            If boxstate = "False" Then Me.CheckBox27.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox28.Checked = True
+            If boxstate = "False" Then Me.CheckBox28.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox29.Checked = True
+            If boxstate = "False" Then Me.CheckBox29.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox30.Checked = True
+            If boxstate = "False" Then Me.CheckBox30.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox31.Checked = True
+            If boxstate = "False" Then Me.CheckBox31.Checked = False
+            boxstate = rd.ReadLine()
+            If boxstate = "True" Then Me.CheckBox32.Checked = True
+            If boxstate = "False" Then Me.CheckBox32.Checked = False
             rd.Close()
             ' Under Mono a box's save while rd still held the file emptied it; this puts it back.
             save_custom()

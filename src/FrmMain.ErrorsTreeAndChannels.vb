@@ -101,18 +101,18 @@ Partial Public Class FrmMain
     Private Sub st_alarm(ByVal sno As Integer)
         Try
             ' The counter is incremented first, so the first alarm goes into slot 1.
-            erwarmsg += 1
-            err_item(erwarmsg) = sen_name(sno)
-            err_status(erwarmsg) = sen_status(sno)
-            err_msg(erwarmsg) = sen_lmsg(sno)
+            err_count += 1
+            err_item(err_count) = sen_name(sno)
+            err_status(err_count) = sen_status(sno)
+            err_msg(err_count) = sen_lmsg(sno)
             Dim Fn As String = dpath + "\pcdlog.ini"
             Dim myFile As StreamWriter
             ' True opens the file for appending, so earlier alarms stay in the log. The file is
             ' created on first use.
             myFile = My.Computer.FileSystem.OpenTextFileWriter(Fn, True)
-            myFile.WriteLine(err_item(erwarmsg))
-            myFile.WriteLine(err_status(erwarmsg))
-            myFile.WriteLine(err_msg(erwarmsg))
+            myFile.WriteLine(err_item(err_count))
+            myFile.WriteLine(err_status(err_count))
+            myFile.WriteLine(err_msg(err_count))
             myFile.WriteLine(Now)
             myFile.Close()
         Catch exception As Exception

@@ -125,7 +125,7 @@ Partial Public Class FrmMain
         ' Lets the reset labels repaint and Timer1 start before the scan takes over the UI thread.
         System.Windows.Forms.Application.DoEvents()
 
-        erwarmsg = 0
+        err_count = 0
         ' Only s_typ values 1 to 6 start a scan. Any other value, including the Integer default 0,
         ' runs nothing and falls through to the zero-problems message and UP icon.
         If s_typ = 1 Then
@@ -207,7 +207,7 @@ Partial Public Class FrmMain
         ReDim sen_name(sens_total)
         ReDim sen_parent(sens_total)
         ReDim sen_alarm(sens_total)
-        ReDim sen_priorty(sens_total)
+        ReDim sen_priority(sens_total)
         ReDim sen_status(sens_total)
         ReDim sen_probegrp(sens_total)
         ReDim sen_trigger(sens_total)
@@ -226,7 +226,7 @@ Partial Public Class FrmMain
         sen_id(sens_total) = 126
         sen_name(sens_total) = "PC Ethernet Diagnostics"
         sen_parent(sens_total) = "PC Diagnostics"
-        sen_priorty(sens_total) = 1
+        sen_priority(sens_total) = 1
         ' Every item starts as "ND". Any item the probe loop does not update keeps this status and
         ' shows the ND icon.
         sen_status(sens_total) = "ND"
@@ -239,7 +239,7 @@ Partial Public Class FrmMain
         sen_id(sens_total) = 150
         sen_name(sens_total) = "PC FireWire Diagnostics"
         sen_parent(sens_total) = "PC Diagnostics"
-        sen_priorty(sens_total) = 1
+        sen_priority(sens_total) = 1
         sen_status(sens_total) = "ND"
         sen_probegrp(sens_total) = ""
         sen_em(sens_total) = 0
@@ -250,7 +250,7 @@ Partial Public Class FrmMain
         sen_id(sens_total) = 142
         sen_name(sens_total) = "PC Serial Diagnostics"
         sen_parent(sens_total) = "PC Diagnostics"
-        sen_priorty(sens_total) = 1
+        sen_priority(sens_total) = 1
         sen_status(sens_total) = "ND"
         sen_probegrp(sens_total) = ""
         sen_em(sens_total) = 0
@@ -261,7 +261,7 @@ Partial Public Class FrmMain
         sen_id(sens_total) = 146
         sen_name(sens_total) = "PC USB Diagnostics"
         sen_parent(sens_total) = "PC Diagnostics"
-        sen_priorty(sens_total) = 1
+        sen_priority(sens_total) = 1
         sen_status(sens_total) = "ND"
         sen_probegrp(sens_total) = ""
         sen_em(sens_total) = 0
@@ -483,7 +483,7 @@ Partial Public Class FrmMain
         ReDim sen_name(sens_total)
         ReDim sen_parent(sens_total)
         ReDim sen_alarm(sens_total)
-        ReDim sen_priorty(sens_total)
+        ReDim sen_priority(sens_total)
         ReDim sen_status(sens_total)
         ReDim sen_probegrp(sens_total)
         ReDim sen_trigger(sens_total)
@@ -500,7 +500,7 @@ Partial Public Class FrmMain
         sen_id(sens_total) = 124
         sen_name(sens_total) = "PC DVD Diagnostics"
         sen_parent(sens_total) = "PC Diagnostics"
-        sen_priorty(sens_total) = 1
+        sen_priority(sens_total) = 1
         sen_status(sens_total) = "ND"
         sen_probegrp(sens_total) = ""
         sen_em(sens_total) = 0
@@ -511,7 +511,7 @@ Partial Public Class FrmMain
         sen_id(sens_total) = 125
         sen_name(sens_total) = "PC Fixed Drive Diagnostics"
         sen_parent(sens_total) = "PC Diagnostics"
-        sen_priorty(sens_total) = 1
+        sen_priority(sens_total) = 1
         sen_status(sens_total) = "ND"
         sen_probegrp(sens_total) = ""
         sen_em(sens_total) = 0
@@ -522,7 +522,7 @@ Partial Public Class FrmMain
         sen_id(sens_total) = 141
         sen_name(sens_total) = "PC SCSI Diagnostics"
         sen_parent(sens_total) = "PC Diagnostics"
-        sen_priorty(sens_total) = 1
+        sen_priority(sens_total) = 1
         sen_status(sens_total) = "ND"
         sen_probegrp(sens_total) = ""
         sen_em(sens_total) = 0

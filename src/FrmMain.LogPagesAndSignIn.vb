@@ -50,11 +50,11 @@ Partial Public Class FrmMain
                 If ln = "ND" Then
                     picu1.Image = ImageListdiag.Images(3)
                 End If
-                ' Only a non-empty status line moves lgrectot. It rises by one when lgpos is 1 and
-                ' falls by one when lgpos is 2. Any other lgpos leaves it unchanged. A missing
+                ' Only a non-empty status line moves lgrectot. It rises by one when lgdir is 1 and
+                ' falls by one when lgdir is 2. Any other lgdir leaves it unchanged. A missing
                 ' line past the end of the file compares equal to "" and is not counted.
-                If ln <> "" And lgpos = 1 Then lgrectot += 1
-                If ln <> "" And lgpos = 2 Then lgrectot -= 1
+                If ln <> "" And lgdir = 1 Then lgrectot += 1
+                If ln <> "" And lgdir = 2 Then lgrectot -= 1
                 ln = myOpenFile.ReadLine
                 lblm1.Text = ln
                 ln = myOpenFile.ReadLine
@@ -82,8 +82,8 @@ Partial Public Class FrmMain
                 If ln = "ND" Then
                     picu2.Image = ImageListdiag.Images(3)
                 End If
-                If ln <> "" And lgpos = 1 Then lgrectot += 1
-                If ln <> "" And lgpos = 2 Then lgrectot -= 1
+                If ln <> "" And lgdir = 1 Then lgrectot += 1
+                If ln <> "" And lgdir = 2 Then lgrectot -= 1
                 ln = myOpenFile.ReadLine
                 lblm2.Text = ln
                 ln = myOpenFile.ReadLine
@@ -109,8 +109,8 @@ Partial Public Class FrmMain
                 If ln = "ND" Then
                     picu3.Image = ImageListdiag.Images(3)
                 End If
-                If ln <> "" And lgpos = 1 Then lgrectot += 1
-                If ln <> "" And lgpos = 2 Then lgrectot -= 1
+                If ln <> "" And lgdir = 1 Then lgrectot += 1
+                If ln <> "" And lgdir = 2 Then lgrectot -= 1
                 ln = myOpenFile.ReadLine
                 lblm3.Text = ln
                 ln = myOpenFile.ReadLine
@@ -136,8 +136,8 @@ Partial Public Class FrmMain
                 If ln = "ND" Then
                     picu4.Image = ImageListdiag.Images(3)
                 End If
-                If ln <> "" And lgpos = 1 Then lgrectot += 1
-                If ln <> "" And lgpos = 2 Then lgrectot -= 1
+                If ln <> "" And lgdir = 1 Then lgrectot += 1
+                If ln <> "" And lgdir = 2 Then lgrectot -= 1
                 ln = myOpenFile.ReadLine
                 lblm4.Text = ln
                 ln = myOpenFile.ReadLine
@@ -163,8 +163,8 @@ Partial Public Class FrmMain
                 If ln = "ND" Then
                     picu5.Image = ImageListdiag.Images(3)
                 End If
-                If ln <> "" And lgpos = 1 Then lgrectot += 1
-                If ln <> "" And lgpos = 2 Then lgrectot -= 1
+                If ln <> "" And lgdir = 1 Then lgrectot += 1
+                If ln <> "" And lgdir = 2 Then lgrectot -= 1
                 ln = myOpenFile.ReadLine
                 lblm5.Text = ln
                 ln = myOpenFile.ReadLine
@@ -190,8 +190,8 @@ Partial Public Class FrmMain
                 If ln = "ND" Then
                     picu6.Image = ImageListdiag.Images(3)
                 End If
-                If ln <> "" And lgpos = 1 Then lgrectot += 1
-                If ln <> "" And lgpos = 2 Then lgrectot -= 1
+                If ln <> "" And lgdir = 1 Then lgrectot += 1
+                If ln <> "" And lgdir = 2 Then lgrectot -= 1
                 ln = myOpenFile.ReadLine
                 lblm6.Text = ln
                 ln = myOpenFile.ReadLine
@@ -217,8 +217,8 @@ Partial Public Class FrmMain
                 If ln = "ND" Then
                     picu7.Image = ImageListdiag.Images(3)
                 End If
-                If ln <> "" And lgpos = 1 Then lgrectot += 1
-                If ln <> "" And lgpos = 2 Then lgrectot -= 1
+                If ln <> "" And lgdir = 1 Then lgrectot += 1
+                If ln <> "" And lgdir = 2 Then lgrectot -= 1
                 ln = myOpenFile.ReadLine
                 lblm7.Text = ln
                 ln = myOpenFile.ReadLine
@@ -244,8 +244,8 @@ Partial Public Class FrmMain
                 If ln = "ND" Then
                     picu8.Image = ImageListdiag.Images(3)
                 End If
-                If ln <> "" And lgpos = 1 Then lgrectot += 1
-                If ln <> "" And lgpos = 2 Then lgrectot -= 1
+                If ln <> "" And lgdir = 1 Then lgrectot += 1
+                If ln <> "" And lgdir = 2 Then lgrectot -= 1
                 ln = myOpenFile.ReadLine
                 lblm8.Text = ln
                 ln = myOpenFile.ReadLine
@@ -271,8 +271,8 @@ Partial Public Class FrmMain
                 If ln = "ND" Then
                     picu9.Image = ImageListdiag.Images(3)
                 End If
-                If ln <> "" And lgpos = 1 Then lgrectot += 1
-                If ln <> "" And lgpos = 2 Then lgrectot -= 1
+                If ln <> "" And lgdir = 1 Then lgrectot += 1
+                If ln <> "" And lgdir = 2 Then lgrectot -= 1
                 ln = myOpenFile.ReadLine
                 lblm9.Text = ln
                 ln = myOpenFile.ReadLine
@@ -298,8 +298,8 @@ Partial Public Class FrmMain
                 If ln = "ND" Then
                     picu10.Image = ImageListdiag.Images(3)
                 End If
-                If ln <> "" And lgpos = 1 Then lgrectot += 1
-                If ln <> "" And lgpos = 2 Then lgrectot -= 1
+                If ln <> "" And lgdir = 1 Then lgrectot += 1
+                If ln <> "" And lgdir = 2 Then lgrectot -= 1
                 ln = myOpenFile.ReadLine
                 lblm10.Text = ln
                 ln = myOpenFile.ReadLine
@@ -325,8 +325,8 @@ Partial Public Class FrmMain
                 If ln = "ND" Then
                     picu11.Image = ImageListdiag.Images(3)
                 End If
-                If ln <> "" And lgpos = 1 Then lgrectot += 1
-                If ln <> "" And lgpos = 2 Then lgrectot -= 1
+                If ln <> "" And lgdir = 1 Then lgrectot += 1
+                If ln <> "" And lgdir = 2 Then lgrectot -= 1
                 ln = myOpenFile.ReadLine
                 lblm11.Text = ln
                 ln = myOpenFile.ReadLine
@@ -352,8 +352,8 @@ Partial Public Class FrmMain
                 If ln = "ND" Then
                     picu12.Image = ImageListdiag.Images(3)
                 End If
-                If ln <> "" And lgpos = 1 Then lgrectot += 1
-                If ln <> "" And lgpos = 2 Then lgrectot -= 1
+                If ln <> "" And lgdir = 1 Then lgrectot += 1
+                If ln <> "" And lgdir = 2 Then lgrectot -= 1
                 ln = myOpenFile.ReadLine
                 lblm12.Text = ln
                 ln = myOpenFile.ReadLine
@@ -379,8 +379,8 @@ Partial Public Class FrmMain
                 If ln = "ND" Then
                     picu13.Image = ImageListdiag.Images(3)
                 End If
-                If ln <> "" And lgpos = 1 Then lgrectot += 1
-                If ln <> "" And lgpos = 2 Then lgrectot -= 1
+                If ln <> "" And lgdir = 1 Then lgrectot += 1
+                If ln <> "" And lgdir = 2 Then lgrectot -= 1
                 ln = myOpenFile.ReadLine
                 lblm13.Text = ln
                 ln = myOpenFile.ReadLine
@@ -406,8 +406,8 @@ Partial Public Class FrmMain
                 If ln = "ND" Then
                     picu14.Image = ImageListdiag.Images(3)
                 End If
-                If ln <> "" And lgpos = 1 Then lgrectot += 1
-                If ln <> "" And lgpos = 2 Then lgrectot -= 1
+                If ln <> "" And lgdir = 1 Then lgrectot += 1
+                If ln <> "" And lgdir = 2 Then lgrectot -= 1
                 ln = myOpenFile.ReadLine
                 lblm14.Text = ln
                 ln = myOpenFile.ReadLine
@@ -433,8 +433,8 @@ Partial Public Class FrmMain
                 If ln = "ND" Then
                     picu15.Image = ImageListdiag.Images(3)
                 End If
-                If ln <> "" And lgpos = 1 Then lgrectot += 1
-                If ln <> "" And lgpos = 2 Then lgrectot -= 1
+                If ln <> "" And lgdir = 1 Then lgrectot += 1
+                If ln <> "" And lgdir = 2 Then lgrectot -= 1
                 ln = myOpenFile.ReadLine
                 lblm15.Text = ln
                 ln = myOpenFile.ReadLine
@@ -460,8 +460,8 @@ Partial Public Class FrmMain
                 If ln = "ND" Then
                     picu16.Image = ImageListdiag.Images(3)
                 End If
-                If ln <> "" And lgpos = 1 Then lgrectot += 1
-                If ln <> "" And lgpos = 2 Then lgrectot -= 1
+                If ln <> "" And lgdir = 1 Then lgrectot += 1
+                If ln <> "" And lgdir = 2 Then lgrectot -= 1
                 ln = myOpenFile.ReadLine
                 lblm16.Text = ln
                 ln = myOpenFile.ReadLine

@@ -96,7 +96,7 @@ Partial Public Class FrmMain
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         ' Ld_plog starts from the position in lblfirst, so the typed value is copied there first.
         lblfirst.Text = TextBox1.Text
-        lgpos = 1
+        lgdir = 1
         Ld_plog()
     End Sub
 
@@ -151,7 +151,7 @@ Partial Public Class FrmMain
         If shttyp = 2 Then
             Dim tpos As Integer
             ' Ld_plog counts the page it loads on from the records it skips.
-            lgpos = 1
+            lgdir = 1
             ' srtrec holds the records before the page shown; on the first page it is 0 and
             ' nothing is reloaded.
             tpos = srtrec

@@ -19,7 +19,7 @@ Partial Public Class FrmMain
         tglwmi = ""
         sntem = 0
 
-        Dim rdsc As String = ""
+        Dim wmitext As String = ""
 
         Dim msProber As New System.Management.ManagementScope(tome)
 
@@ -216,23 +216,23 @@ Partial Public Class FrmMain
 
             tmnwmi = tmnwmi & CStr(cmecode) & ";"
 
-            rdsc = mob.GetPropertyValue("ErrorDescription")
+            wmitext = mob.GetPropertyValue("ErrorDescription")
             ' Comparing a Nothing string with "" is True in Visual Basic, so a missing description
             ' is also written as "null".
-            If rdsc = "" Then
-                rdsc = "null"
+            If wmitext = "" Then
+                wmitext = "null"
             End If
 
-            tmnwmi = tmnwmi & CStr(rdsc) & ";"
-            ' rdsc is cleared so a failed Status read leaves it empty and writes "null" rather
+            tmnwmi = tmnwmi & CStr(wmitext) & ";"
+            ' wmitext is cleared so a failed Status read leaves it empty and writes "null" rather
             ' than repeating the error description.
-            rdsc = ""
+            wmitext = ""
             lasterrc = mob.GetPropertyValue("LastErrorCode")
 
             tmnwmi = tmnwmi & CStr(lasterrc) & ";"
             'status 
-            rdsc = mob.GetPropertyValue("Status")
-            tmpstatus = rdsc
+            wmitext = mob.GetPropertyValue("Status")
+            tmpstatus = wmitext
 
             ' If Status is null, ToLower fails and the whole Select is skipped. diastatus then
             ' receives 0.
@@ -287,13 +287,13 @@ Partial Public Class FrmMain
             diastatus(fno) = tmpcolr
             tmpcolr = 0
 
-            ' rdsc still holds the Status text here, so an empty status is written as "null".
-            If rdsc = "" Then
-                rdsc = "null"
+            ' wmitext still holds the Status text here, so an empty status is written as "null".
+            If wmitext = "" Then
+                wmitext = "null"
             End If
 
-            tmnwmi = tmnwmi & CStr(rdsc) & ";"
-            rdsc = ""
+            tmnwmi = tmnwmi & CStr(wmitext) & ";"
+            wmitext = ""
 
             statusinfo = mob.GetPropertyValue("StatusInfo")
 
@@ -317,15 +317,15 @@ Partial Public Class FrmMain
             tmpcolr = 0 '0x00000000
 
             tmnwmi = tmnwmi & CStr(statusinfo) & ";"
-            rdsc = ""
-            rdsc = mob.GetPropertyValue("Name")
-            If rdsc = "" Then
-                rdsc = "null"
+            wmitext = ""
+            wmitext = mob.GetPropertyValue("Name")
+            If wmitext = "" Then
+                wmitext = "null"
             End If
 
-            tmnwmi = tmnwmi & CStr(rdsc) & "|"
+            tmnwmi = tmnwmi & CStr(wmitext) & "|"
 
-            rdsc = ""
+            wmitext = ""
 
             fno = fno + 1
             mob.Dispose()
@@ -355,7 +355,7 @@ Partial Public Class FrmMain
         Dim tome As String
         tome = wmprobe
 
-        Dim rdsc As String = ""
+        Dim wmitext As String = ""
         tmnwmi = ""
         tglwmi = ""
         Dim msProber As New System.Management.ManagementScope(tome)
@@ -371,8 +371,8 @@ Partial Public Class FrmMain
             On Error Resume Next
 
             'status 
-            rdsc = CStr(mob.GetPropertyValue("Status"))
-            tmpstatus = rdsc
+            wmitext = CStr(mob.GetPropertyValue("Status"))
+            tmpstatus = wmitext
             tmpstatus = tmpstatus.ToLower
             ' An unmatched or unreadable status leaves tmpcolr at 0, so diastatus gets 0.
             Select Case tmpstatus
@@ -429,20 +429,20 @@ Partial Public Class FrmMain
             tmpcolr = 0
 
 
-            If rdsc = "" Then
-                rdsc = "null"
+            If wmitext = "" Then
+                wmitext = "null"
             End If
-            tmnwmi = tmnwmi & CStr(rdsc) & ";"
-            rdsc = ""
+            tmnwmi = tmnwmi & CStr(wmitext) & ";"
+            wmitext = ""
 
-            rdsc = mob.GetPropertyValue("Name")
-            If rdsc = "" Then
-                rdsc = "null"
+            wmitext = mob.GetPropertyValue("Name")
+            If wmitext = "" Then
+                wmitext = "null"
             End If
 
-            tmnwmi = tmnwmi & CStr(rdsc) & "|"
+            tmnwmi = tmnwmi & CStr(wmitext) & "|"
 
-            rdsc = ""
+            wmitext = ""
 
             fno = fno + 1
             mob.Dispose()
@@ -471,7 +471,7 @@ Partial Public Class FrmMain
         Dim tome As String
         tome = wmprobe
 
-        Dim rdsc As String = ""
+        Dim wmitext As String = ""
         tmnwmi = ""
         tglwmi = ""
         Dim msProber As New System.Management.ManagementScope(tome)
@@ -486,8 +486,8 @@ Partial Public Class FrmMain
             On Error Resume Next
 
             'status 
-            rdsc = CStr(mob.GetPropertyValue("Status"))
-            tmpstatus = rdsc
+            wmitext = CStr(mob.GetPropertyValue("Status"))
+            tmpstatus = wmitext
             tmpstatus = tmpstatus.ToLower
             Select Case tmpstatus
 
@@ -543,20 +543,20 @@ Partial Public Class FrmMain
             tmpcolr = 0
 
 
-            If rdsc = "" Then
-                rdsc = "null"
+            If wmitext = "" Then
+                wmitext = "null"
             End If
-            tmnwmi = tmnwmi & CStr(rdsc) & ";"
-            rdsc = ""
+            tmnwmi = tmnwmi & CStr(wmitext) & ";"
+            wmitext = ""
 
-            rdsc = mob.GetPropertyValue("Name")
-            If rdsc = "" Then
-                rdsc = "null"
+            wmitext = mob.GetPropertyValue("Name")
+            If wmitext = "" Then
+                wmitext = "null"
             End If
 
-            tmnwmi = tmnwmi & CStr(rdsc) & "|"
+            tmnwmi = tmnwmi & CStr(wmitext) & "|"
 
-            rdsc = ""
+            wmitext = ""
 
             fno = fno + 1
             mob.Dispose()

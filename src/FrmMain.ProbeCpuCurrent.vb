@@ -22,15 +22,15 @@ Partial Public Class FrmMain
         tglwmi = ""
         sntem = 0
 
-        Dim server2 As ManagementScope
-        server2 = New ManagementScope(path)
+        Dim wmiscope As ManagementScope
+        wmiscope = New ManagementScope(path)
         ' Connect and the query run before the error handler is switched on inside the loop, so
         ' failures here go to the caller.
-        server2.Connect()
+        wmiscope.Connect()
 
         ' Wadah sementara untuk melihat setiap nilai yang
         ' dikembalikan dari kueri Win32_Processor.
-        Dim pfm As ManagementObject
+        Dim wmiobj As ManagementObject
         ' Wadah sementara untuk iterasi objek ManagementObjectSearcher.
         Dim searcher As ManagementObjectSearcher
         ' Wadah sementara untuk iterasi objek ManagementObjectCollection.
@@ -41,20 +41,20 @@ Partial Public Class FrmMain
         Dim myLastErrorCode As Long
         Dim myStatusInfo As Integer
 
-        Dim ErrorDescription As String
+        Dim wmitext As String
 
         ' The searcher is built from the connected scope's path, so the query runs against the
         ' same namespace that Connect opened.
-        searcher = New ManagementObjectSearcher(server2.Path.ToString(),
+        searcher = New ManagementObjectSearcher(wmiscope.Path.ToString(),
             "Select Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo, Name  From Win32_Processor")
         queryCollection = searcher.Get()
 
-        For Each pfm In queryCollection
+        For Each wmiobj In queryCollection
             ' From here on, a failing statement is skipped. A property that cannot be read leaves
             ' its variable holding the previous device's value, and a write past the end of an
             ' array is silently dropped.
             On Error Resume Next
-            myAvailability = pfm.GetPropertyValue("Availability")
+            myAvailability = wmiobj.GetPropertyValue("Availability")
             ' Only 2, 6 and 12 appear in the four code tables. A code with no matching case leaves
             ' tmpcolr at 0, as it is reset after every store.
             Select Case myAvailability
@@ -108,7 +108,7 @@ Partial Public Class FrmMain
             tmpcolr = 0
 
             tmnwmi = tmnwmi & myAvailability & ";"
-            myConfigManagerErrorCode = pfm.GetPropertyValue("ConfigManagerErrorCode")
+            myConfigManagerErrorCode = wmiobj.GetPropertyValue("ConfigManagerErrorCode")
 
             Select Case myConfigManagerErrorCode
                 Case 0
@@ -180,19 +180,19 @@ Partial Public Class FrmMain
             tmpcolr = 0
 
             tmnwmi = tmnwmi & myConfigManagerErrorCode & ";"
-            ErrorDescription = pfm.GetPropertyValue("ErrorDescription")
+            wmitext = wmiobj.GetPropertyValue("ErrorDescription")
 
             ' In Visual Basic, Nothing compares equal to "", so a missing value is also written as
             ' "null" and a field is never empty.
-            If ErrorDescription = "" Then ErrorDescription = "null"
-            tmnwmi = tmnwmi & ErrorDescription & ";"
-            ErrorDescription = ""
-            myLastErrorCode = pfm.GetPropertyValue("LastErrorCode")
+            If wmitext = "" Then wmitext = "null"
+            tmnwmi = tmnwmi & wmitext & ";"
+            wmitext = ""
+            myLastErrorCode = wmiobj.GetPropertyValue("LastErrorCode")
             tmnwmi = tmnwmi & myLastErrorCode & ";"
-            ' ErrorDescription is reused to hold the Status text, which is both colour-coded and
+            ' wmitext is reused to hold the Status text, which is both colour-coded and
             ' written into the record.
-            ErrorDescription = pfm.GetPropertyValue("Status")
-            tmpstatus = ErrorDescription
+            wmitext = wmiobj.GetPropertyValue("Status")
+            tmpstatus = wmitext
 
             ' Status is lowercased so the match does not depend on the case of the returned text.
             Select Case tmpstatus.ToLower()
@@ -224,10 +224,10 @@ Partial Public Class FrmMain
             diastatus(fno) = tmpcolr
             tmpcolr = 0
 
-            If ErrorDescription = "" Then ErrorDescription = "null"
-            tmnwmi = tmnwmi & ErrorDescription & ";"
-            ErrorDescription = ""
-            myStatusInfo = pfm.GetPropertyValue("StatusInfo")
+            If wmitext = "" Then wmitext = "null"
+            tmnwmi = tmnwmi & wmitext & ";"
+            wmitext = ""
+            myStatusInfo = wmiobj.GetPropertyValue("StatusInfo")
             Select Case myStatusInfo
                 Case 1
                     tmpcolr = 2
@@ -246,14 +246,14 @@ Partial Public Class FrmMain
             ' vbBlack rather than this device's StatusInfo colour.
             tmpcolr = vbBlack
             tmnwmi = tmnwmi & myStatusInfo & ";"
-            ErrorDescription = ""
-            ErrorDescription = pfm.GetPropertyValue("Name")
-            If ErrorDescription = "" Then ErrorDescription = "null"
-            tmnwmi = tmnwmi & ErrorDescription & "|"
-            ErrorDescription = ""
+            wmitext = ""
+            wmitext = wmiobj.GetPropertyValue("Name")
+            If wmitext = "" Then wmitext = "null"
+            tmnwmi = tmnwmi & wmitext & "|"
+            wmitext = ""
             fno = fno + 1
-            pfm.Dispose()
-        Next pfm
+            wmiobj.Dispose()
+        Next wmiobj
         queryCollection.Dispose()
         searcher.Dispose()
 
@@ -278,13 +278,13 @@ Partial Public Class FrmMain
         tglwmi = ""
         sntem = 0
 
-        Dim server2 As ManagementScope
-        server2 = New ManagementScope(path)
-        server2.Connect()
+        Dim wmiscope As ManagementScope
+        wmiscope = New ManagementScope(path)
+        wmiscope.Connect()
 
         ' Wadah sementara untuk melihat setiap nilai yang
         ' dikembalikan dari kueri Win32_CurrentProbe.
-        Dim pfm As ManagementObject
+        Dim wmiobj As ManagementObject
 
         ' Wadah sementara untuk iterasi objek ManagementObjectSearcher.
         Dim searcher As ManagementObjectSearcher
@@ -297,15 +297,15 @@ Partial Public Class FrmMain
         Dim myConfigManagerErrorCode As Integer
         Dim myLastErrorCode As Long
         Dim myStatusInfo As Integer
-        Dim ErrorDescription As String
+        Dim wmitext As String
 
-        searcher = New ManagementObjectSearcher(server2.Path.ToString(),
+        searcher = New ManagementObjectSearcher(wmiscope.Path.ToString(),
             "Select Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo, Name  From Win32_CurrentProbe")
         queryCollection = searcher.Get()
 
-        For Each pfm In queryCollection
+        For Each wmiobj In queryCollection
             On Error Resume Next
-            myAvailability = pfm.GetPropertyValue("Availability")
+            myAvailability = wmiobj.GetPropertyValue("Availability")
             Select Case myAvailability
                 Case 1
                     tmpcolr = 2
@@ -354,7 +354,7 @@ Partial Public Class FrmMain
             tmpcolr = 0
 
             tmnwmi = tmnwmi & myAvailability & ";"
-            myConfigManagerErrorCode = pfm.GetPropertyValue("ConfigManagerErrorCode")
+            myConfigManagerErrorCode = wmiobj.GetPropertyValue("ConfigManagerErrorCode")
 
             Select Case myConfigManagerErrorCode
                 Case 0
@@ -426,15 +426,15 @@ Partial Public Class FrmMain
             tmpcolr = 0
 
             tmnwmi = tmnwmi & myConfigManagerErrorCode & ";"
-            ErrorDescription = pfm.GetPropertyValue("ErrorDescription")
+            wmitext = wmiobj.GetPropertyValue("ErrorDescription")
 
-            If ErrorDescription = "" Then ErrorDescription = "null"
-            tmnwmi = tmnwmi & ErrorDescription & ";"
-            ErrorDescription = ""
-            myLastErrorCode = pfm.GetPropertyValue("LastErrorCode")
+            If wmitext = "" Then wmitext = "null"
+            tmnwmi = tmnwmi & wmitext & ";"
+            wmitext = ""
+            myLastErrorCode = wmiobj.GetPropertyValue("LastErrorCode")
             tmnwmi = tmnwmi & myLastErrorCode & ";"
-            ErrorDescription = pfm.GetPropertyValue("Status")
-            tmpstatus = ErrorDescription
+            wmitext = wmiobj.GetPropertyValue("Status")
+            tmpstatus = wmitext
 
             Select Case tmpstatus.ToLower()
                 Case "ok"
@@ -465,10 +465,10 @@ Partial Public Class FrmMain
             diastatus(fno) = tmpcolr
             tmpcolr = 0
 
-            If ErrorDescription = "" Then ErrorDescription = "null"
-            tmnwmi = tmnwmi & ErrorDescription & ";"
-            ErrorDescription = ""
-            myStatusInfo = pfm.GetPropertyValue("StatusInfo")
+            If wmitext = "" Then wmitext = "null"
+            tmnwmi = tmnwmi & wmitext & ";"
+            wmitext = ""
+            myStatusInfo = wmiobj.GetPropertyValue("StatusInfo")
             Select Case myStatusInfo
                 Case 1
                     tmpcolr = 2
@@ -485,14 +485,14 @@ Partial Public Class FrmMain
             tmpcolr = 0
             tmpcolr = vbBlack
             tmnwmi = tmnwmi & myStatusInfo & ";"
-            ErrorDescription = ""
-            ErrorDescription = pfm.GetPropertyValue("Name")
-            If ErrorDescription = "" Then ErrorDescription = "null"
-            tmnwmi = tmnwmi & ErrorDescription & "|"
-            ErrorDescription = ""
+            wmitext = ""
+            wmitext = wmiobj.GetPropertyValue("Name")
+            If wmitext = "" Then wmitext = "null"
+            tmnwmi = tmnwmi & wmitext & "|"
+            wmitext = ""
             fno = fno + 1
-            pfm.Dispose()
-        Next pfm
+            wmiobj.Dispose()
+        Next wmiobj
         queryCollection.Dispose()
         searcher.Dispose()
 

@@ -11,9 +11,9 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub probe_ethernet()
         Dim tmpwmi, tmptxt As String
-        Dim fep3 As Long, tmpx, tmpy, t1 As Integer
-        Dim cntr As String
-        Dim ldep As Boolean
+        Dim lasterrcode As Long, tmpx, tmpy, t1 As Integer
+        Dim matchedrecs As String
+        Dim keepadapter As Boolean
         tmpwmi = wmprobe
         sen_diag = ""
         fno = 0
@@ -21,45 +21,45 @@ Partial Public Class FrmMain
         tglwmi = ""
         sntem = 0
         ' Get a list of network devices for WMI URL  
-        Dim objsearcherr As ManagementObjectSearcher
-        Dim objcollectionn As ManagementObjectCollection
-        Dim objcollectionenn As ManagementObjectCollection.ManagementObjectEnumerator
-        Dim objitemm As ManagementObject
-        Dim scopee As ManagementScope = New ManagementScope(tmpwmi)
+        Dim objsearcher As ManagementObjectSearcher
+        Dim objcollection As ManagementObjectCollection
+        Dim objenum As ManagementObjectCollection.ManagementObjectEnumerator
+        Dim objitem As ManagementObject
+        Dim objscope As ManagementScope = New ManagementScope(tmpwmi)
         ' Connect and the query run before On Error Resume Next, so a bad path or a refused
         ' connection raises to the caller instead of being skipped.
-        scopee.Connect()
-        objsearcherr = New ManagementObjectSearcher(scopee.Path.ToString(), "Select AdapterType, Name, Manufacturer, Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo From Win32_NetworkAdapter")
-        objcollectionn = objsearcherr.Get()
-        objcollectionenn = objcollectionn.GetEnumerator()
-        Do While objcollectionenn.MoveNext
-            objitemm = objcollectionenn.Current
+        objscope.Connect()
+        objsearcher = New ManagementObjectSearcher(objscope.Path.ToString(), "Select AdapterType, Name, Manufacturer, Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo From Win32_NetworkAdapter")
+        objcollection = objsearcher.Get()
+        objenum = objcollection.GetEnumerator()
+        Do While objenum.MoveNext
+            objitem = objenum.Current
             ' From here on, a statement that fails is skipped and the next line runs.
             On Error Resume Next
-            ldep = False
-            tmptxt = objitemm.GetPropertyValue("AdapterType").ToString()
+            keepadapter = False
+            tmptxt = objitem.GetPropertyValue("AdapterType").ToString()
             On Error Resume Next
-            stmpwmi = CStr(objitemm.GetPropertyValue("Name"))
-            rtmpwmi = CStr(objitemm.GetPropertyValue("Manufacturer"))
+            wmi_name = CStr(objitem.GetPropertyValue("Name"))
+            wmi_maker = CStr(objitem.GetPropertyValue("Manufacturer"))
             ' The match is case-sensitive (Binary), so the adapter type must contain "Ethernet"
             ' exactly as written.
-            ep0 = InStr(tmptxt, "Ethernet", CompareMethod.Binary)
-            If ep0 >= 1 Then
+            match_pos = InStr(tmptxt, "Ethernet", CompareMethod.Binary)
+            If match_pos >= 1 Then
                 ' The name must contain "Intel" only when the manufacturer is not exactly
                 ' "Microsoft". A name containing "AMD" qualifies whatever the manufacturer is.
-                If rtmpwmi <> "Microsoft" Then
-                    ep0 = InStr(stmpwmi, "Intel", CompareMethod.Binary)
-                    If ep0 >= 1 Then
-                        ldep = True
+                If wmi_maker <> "Microsoft" Then
+                    match_pos = InStr(wmi_name, "Intel", CompareMethod.Binary)
+                    If match_pos >= 1 Then
+                        keepadapter = True
                     End If
                 End If
-                ep0 = InStr(stmpwmi, "AMD", CompareMethod.Binary)
-                If ep0 >= 1 Then
-                    ldep = True
+                match_pos = InStr(wmi_name, "AMD", CompareMethod.Binary)
+                If match_pos >= 1 Then
+                    keepadapter = True
                 End If
             End If
             ' A missing value converts to 0, which no Case lists. The record then shows 0.
-            tmpx = CType(objitemm.GetPropertyValue("Availability"), Integer)
+            tmpx = CType(objitem.GetPropertyValue("Availability"), Integer)
             ' In this table 2 means green, 6 yellow and 12 red. The rating goes into the slot for
             ' the current device.
             Select Case tmpx
@@ -115,7 +115,7 @@ Partial Public Class FrmMain
             ' Availability;ConfigManagerErrorCode;ErrorDescription;LastErrorCode;Status;StatusInfo;Name|,
             ' for example "3;0;null;0;OK;3;Adapter A|".
             tmnwmi += CType(tmpx, String) + ";"
-            tmpy = CType(objitemm.GetPropertyValue("ConfigManagerErrorCode"), Integer)
+            tmpy = CType(objitem.GetPropertyValue("ConfigManagerErrorCode"), Integer)
             Select Case tmpy
                 Case 0
                     tmpcolr = 2 ' green
@@ -186,14 +186,14 @@ Partial Public Class FrmMain
             diaConfigManagerErrorCode(fno) = tmpcolr
             tmpcolr = 0
             tmnwmi += CType(tmpy, String) + ";"
-            tmptxt = CType(objitemm.GetPropertyValue("ErrorDescription"), String)
+            tmptxt = CType(objitem.GetPropertyValue("ErrorDescription"), String)
             ' In VB, Nothing = "" is True, so a missing description is written as "null" too.
             If tmptxt = "" Then tmptxt = "null"
             tmnwmi += CType(tmptxt, String) + ";"
             tmptxt = ""
-            fep3 = CType(objitemm.GetPropertyValue("LastErrorCode"), Long)
-            tmnwmi += CType(fep3, String) + ";"
-            tmptxt = CType(objitemm.GetPropertyValue("Status"), String)
+            lasterrcode = CType(objitem.GetPropertyValue("LastErrorCode"), Long)
+            tmnwmi += CType(lasterrcode, String) + ";"
+            tmptxt = CType(objitem.GetPropertyValue("Status"), String)
             tmpstatus = tmptxt
             ' The comparison is lowercased, so "OK" and "ok" both rate green. The text written to
             ' the record keeps its original case.
@@ -228,7 +228,7 @@ Partial Public Class FrmMain
             If tmptxt = "" Then tmptxt = "null"
             tmnwmi += CType(tmptxt, String) + ";"
             tmptxt = ""
-            t1 = CType(objitemm.GetPropertyValue("StatusInfo"), Integer)
+            t1 = CType(objitem.GetPropertyValue("StatusInfo"), Integer)
             Select Case t1
                 Case 1
                     tmpcolr = 2 ' green
@@ -247,27 +247,27 @@ Partial Public Class FrmMain
             tmptxt = ""
             ' If the adapter has no name, the record gets a readable placeholder, so the field is
             ' never empty.
-            If stmpwmi = "" Then stmpwmi = "No name found"
-            tmnwmi += stmpwmi + "|"
+            If wmi_name = "" Then wmi_name = "No name found"
+            tmnwmi += wmi_name + "|"
             tmptxt = ""
-            ' Only matching adapters are appended to cntr and advance fno.
-            If ldep Then
-                cntr += tmnwmi
+            ' Only matching adapters are appended to matchedrecs and advance fno.
+            If keepadapter Then
+                matchedrecs += tmnwmi
                 fno = fno + 1
             End If
             tmnwmi = ""
-            objitemm.Dispose()
+            objitem.Dispose()
         Loop
-        If (Not objcollectionenn Is Nothing) Then
-            objcollectionenn.Dispose()
+        If (Not objenum Is Nothing) Then
+            objenum.Dispose()
         End If
-        objcollectionn.Dispose()
-        objsearcherr.Dispose()
+        objcollection.Dispose()
+        objsearcher.Dispose()
         ' The header holds fno minus one, which is the index of the last record. For example,
         ' three matching adapters give "ETHERNET \2;" followed by three records. With no match it
         ' is -1.
         fno = fno - 1
-        sen_diag = "ETHERNET \" + CType(fno, String) + ";" + cntr
+        sen_diag = "ETHERNET \" + CType(fno, String) + ";" + matchedrecs
         Exit Sub
     End Sub
 
@@ -277,7 +277,7 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub probe_cmem()
         Dim tmpwmi, tmptxt As String
-        Dim fep3 As Long, tmpx, tmpy, t1 As Integer
+        Dim lasterrcode As Long, tmpx, tmpy, t1 As Integer
         tmpwmi = wmprobe
         sen_diag = ""
         fno = 0
@@ -285,23 +285,23 @@ Partial Public Class FrmMain
         tglwmi = ""
         sntem = 0
         ' Get a list of the cache memory devices for each WMI URL  
-        Dim objsearcherr As ManagementObjectSearcher
-        Dim objcollectionn As ManagementObjectCollection
-        Dim objcollectionenn As ManagementObjectCollection.ManagementObjectEnumerator
-        Dim objitemm As ManagementObject
-        Dim scopee As ManagementScope = New ManagementScope(tmpwmi)
+        Dim objsearcher As ManagementObjectSearcher
+        Dim objcollection As ManagementObjectCollection
+        Dim objenum As ManagementObjectCollection.ManagementObjectEnumerator
+        Dim objitem As ManagementObject
+        Dim objscope As ManagementScope = New ManagementScope(tmpwmi)
         ' As with the adapter probe, connection and query errors are raised before error skipping
         ' is turned on.
-        scopee.Connect()
-        objsearcherr = New ManagementObjectSearcher(scopee.Path.ToString(), "Select Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo, Name  From Win32_CacheMemory")
-        objcollectionn = objsearcherr.Get()
-        objcollectionenn = objcollectionn.GetEnumerator()
-        Do While objcollectionenn.MoveNext
-            objitemm = objcollectionenn.Current
+        objscope.Connect()
+        objsearcher = New ManagementObjectSearcher(objscope.Path.ToString(), "Select Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo, Name  From Win32_CacheMemory")
+        objcollection = objsearcher.Get()
+        objenum = objcollection.GetEnumerator()
+        Do While objenum.MoveNext
+            objitem = objenum.Current
             On Error Resume Next
             ' A missing Availability converts to 0. Because tmpcolr is reset at the end of the
             ' loop, an unlisted value leaves the slot holding 0.
-            tmpx = CType(objitemm.GetPropertyValue("Availability"), Integer)
+            tmpx = CType(objitem.GetPropertyValue("Availability"), Integer)
             Select Case tmpx
                 Case 1
                     tmpcolr = 2 ' green
@@ -351,7 +351,7 @@ Partial Public Class FrmMain
             diaAvailability(fno) = tmpcolr
             tmpcolr = 0
             tmnwmi += CType(tmpx, String) + ";"
-            tmpy = CType(objitemm.GetPropertyValue("ConfigManagerErrorCode"), Integer)
+            tmpy = CType(objitem.GetPropertyValue("ConfigManagerErrorCode"), Integer)
             Select Case tmpy
                 Case 0
                     tmpcolr = 2 ' green
@@ -422,13 +422,13 @@ Partial Public Class FrmMain
             diaConfigManagerErrorCode(fno) = tmpcolr
             tmpcolr = 0
             tmnwmi += CType(tmpy, String) + ";"
-            tmptxt = CType(objitemm.GetPropertyValue("ErrorDescription"), String)
+            tmptxt = CType(objitem.GetPropertyValue("ErrorDescription"), String)
             If tmptxt = "" Then tmptxt = "null"
             tmnwmi += CType(tmptxt, String) + ";"
             tmptxt = ""
-            fep3 = CType(objitemm.GetPropertyValue("LastErrorCode"), Long)
-            tmnwmi += CType(fep3, String) + ";"
-            tmptxt = CType(objitemm.GetPropertyValue("Status"), String)
+            lasterrcode = CType(objitem.GetPropertyValue("LastErrorCode"), Long)
+            tmnwmi += CType(lasterrcode, String) + ";"
+            tmptxt = CType(objitem.GetPropertyValue("Status"), String)
             tmpstatus = tmptxt
             ' The match ignores case. A missing Status is written to the record as "null".
             Select Case tmpstatus.ToLower
@@ -462,7 +462,7 @@ Partial Public Class FrmMain
             If tmptxt = "" Then tmptxt = "null"
             tmnwmi += CType(tmptxt, String) + ";"
             tmptxt = ""
-            t1 = CType(objitemm.GetPropertyValue("StatusInfo"), Integer)
+            t1 = CType(objitem.GetPropertyValue("StatusInfo"), Integer)
             Select Case t1
                 Case 1
                     tmpcolr = 2 ' green
@@ -482,20 +482,20 @@ Partial Public Class FrmMain
             tmpcolr = 0
             tmnwmi += CType(t1, String) + ";"
             tmptxt = ""
-            tmptxt = CType(objitemm.GetPropertyValue("Name"), String)
+            tmptxt = CType(objitem.GetPropertyValue("Name"), String)
             ' Here a missing name is written as "null", unlike the adapter probe's placeholder
             ' text.
             If tmptxt = "" Then tmptxt = "null"
             tmnwmi += tmptxt + "|"
             tmptxt = ""
             fno = fno + 1
-            objitemm.Dispose()
+            objitem.Dispose()
         Loop
-        If (Not objcollectionenn Is Nothing) Then
-            objcollectionenn.Dispose()
+        If (Not objenum Is Nothing) Then
+            objenum.Dispose()
         End If
-        objcollectionn.Dispose()
-        objsearcherr.Dispose()
+        objcollection.Dispose()
+        objsearcher.Dispose()
         ' As in the adapter probe, the header is the index of the last record. Two cache devices
         ' give "CMEM \1;" followed by two records.
         fno = fno - 1

@@ -17,11 +17,11 @@ Partial Public Class FrmMain
         tmnwmi = ""
         tglwmi = ""
         sntem = 0
-        Dim nm_wmi As Int64
+        Dim lasterr_wmi As Int64
         Dim af_wmi As Int32
         Dim ecf_wmi As Int32
         Dim ste_wmi As Int32
-        Dim frm_diadesc As String
+        Dim txt_wmi As String
         Dim sscope As New System.Management.ManagementScope(wmprobe)
         ' This runs before any On Error statement, so a bad path or a failed Connect or query
         ' raises to the caller instead of being skipped.
@@ -160,16 +160,16 @@ Partial Public Class FrmMain
             diaConfigManagerErrorCode(fno) = tmpcolr
             tmpcolr = 0
             tmnwmi = tmnwmi & ecf_wmi & ";"
-            frm_diadesc = qMo.GetPropertyValue("ErrorDescription")
+            txt_wmi = qMo.GetPropertyValue("ErrorDescription")
             ' A Nothing value also compares equal to "" in Visual Basic. Writing "null" keeps
             ' empty fields visible and the field count fixed.
-            If frm_diadesc = "" Then frm_diadesc = "null"
-            tmnwmi = tmnwmi + frm_diadesc + ";"
-            frm_diadesc = ""
-            nm_wmi = qMo.GetPropertyValue("LastErrorCode")
-            tmnwmi = tmnwmi & nm_wmi & ";"
-            frm_diadesc = qMo.GetPropertyValue("Status")
-            tmpstatus = frm_diadesc
+            If txt_wmi = "" Then txt_wmi = "null"
+            tmnwmi = tmnwmi + txt_wmi + ";"
+            txt_wmi = ""
+            lasterr_wmi = qMo.GetPropertyValue("LastErrorCode")
+            tmnwmi = tmnwmi & lasterr_wmi & ";"
+            txt_wmi = qMo.GetPropertyValue("Status")
+            tmpstatus = txt_wmi
             ' Comparison is done in lower case, so "OK" and "ok" both match.
             Select Case tmpstatus.ToLower
                 Case "ok"
@@ -199,9 +199,9 @@ Partial Public Class FrmMain
             End Select
             diastatus(fno) = tmpcolr
             tmpcolr = 0
-            If frm_diadesc = "" Then frm_diadesc = "null"
-            tmnwmi = tmnwmi + frm_diadesc + ";"
-            frm_diadesc = ""
+            If txt_wmi = "" Then txt_wmi = "null"
+            tmnwmi = tmnwmi + txt_wmi + ";"
+            txt_wmi = ""
             ste_wmi = qMo.GetPropertyValue("StatusInfo")
             Select Case ste_wmi
                 Case 1                                     'Other
@@ -218,12 +218,12 @@ Partial Public Class FrmMain
             diaStatusInfo(fno) = tmpcolr
             tmpcolr = 0
             tmnwmi = tmnwmi & ste_wmi & ";"
-            frm_diadesc = ""
-            frm_diadesc = qMo.GetPropertyValue("Name")             'Device Name
-            If frm_diadesc = "" Then frm_diadesc = "null"
+            txt_wmi = ""
+            txt_wmi = qMo.GetPropertyValue("Name")             'Device Name
+            If txt_wmi = "" Then txt_wmi = "null"
             ' "|" ends the record for this fan. Records for all fans accumulate in tmnwmi.
-            tmnwmi = tmnwmi + frm_diadesc + "|"
-            frm_diadesc = ""
+            tmnwmi = tmnwmi + txt_wmi + "|"
+            txt_wmi = ""
             fno = fno + 1
             qMo.Dispose()
         Next
@@ -249,11 +249,11 @@ Partial Public Class FrmMain
         tmnwmi = ""
         tglwmi = ""
         sntem = 0
-        Dim nm_wmi As Int64
+        Dim lasterr_wmi As Int64
         Dim af_wmi As Int32
         Dim ecf_wmi As Int32
         Dim ste_wmi As Int32
-        Dim frm_diadesc As String
+        Dim txt_wmi As String
         Dim sscope As New System.Management.ManagementScope(wmprobe)
         ' This runs before any On Error statement, so a failed Connect or query raises to the
         ' caller.
@@ -387,14 +387,14 @@ Partial Public Class FrmMain
             diaConfigManagerErrorCode(fno) = tmpcolr
             tmpcolr = 0
             tmnwmi = tmnwmi & ecf_wmi & ";"
-            frm_diadesc = qMo.GetPropertyValue("ErrorDescription")
-            If frm_diadesc = "" Then frm_diadesc = "null"
-            tmnwmi = tmnwmi + frm_diadesc + ";"
-            frm_diadesc = ""
-            nm_wmi = qMo.GetPropertyValue("LastErrorCode")
-            tmnwmi = tmnwmi & nm_wmi & ";"
-            frm_diadesc = qMo.GetPropertyValue("Status")
-            tmpstatus = frm_diadesc
+            txt_wmi = qMo.GetPropertyValue("ErrorDescription")
+            If txt_wmi = "" Then txt_wmi = "null"
+            tmnwmi = tmnwmi + txt_wmi + ";"
+            txt_wmi = ""
+            lasterr_wmi = qMo.GetPropertyValue("LastErrorCode")
+            tmnwmi = tmnwmi & lasterr_wmi & ";"
+            txt_wmi = qMo.GetPropertyValue("Status")
+            tmpstatus = txt_wmi
             Select Case tmpstatus.ToLower
                 Case "ok"
                     tmpcolr = 2
@@ -423,9 +423,9 @@ Partial Public Class FrmMain
             End Select
             diastatus(fno) = tmpcolr
             tmpcolr = 0
-            If frm_diadesc = "" Then frm_diadesc = "null"
-            tmnwmi = tmnwmi + frm_diadesc + ";"
-            frm_diadesc = ""
+            If txt_wmi = "" Then txt_wmi = "null"
+            tmnwmi = tmnwmi + txt_wmi + ";"
+            txt_wmi = ""
             ste_wmi = qMo.GetPropertyValue("StatusInfo")
             Select Case ste_wmi
                 Case 1                                     'Other
@@ -442,19 +442,19 @@ Partial Public Class FrmMain
             diaStatusInfo(fno) = tmpcolr
             tmpcolr = 0
             tmnwmi = tmnwmi & ste_wmi & ";"
-            frm_diadesc = ""
-            frm_diadesc = qMo.GetPropertyValue("Name")             'Device Name
-            If frm_diadesc = "" Then frm_diadesc = "null"
+            txt_wmi = ""
+            txt_wmi = qMo.GetPropertyValue("Name")             'Device Name
+            If txt_wmi = "" Then txt_wmi = "null"
             ' Here tmnwmi holds only this drive's record. It is reset after every drive, whether
             ' the drive is kept or not.
-            tmnwmi = tmnwmi + frm_diadesc + "|"
-            dftmpwmi = CStr(qMo.GetPropertyValue("InterfaceType"))
+            tmnwmi = tmnwmi + txt_wmi + "|"
+            wmi_iftype = CStr(qMo.GetPropertyValue("InterfaceType"))
             ' Upper-casing and trimming let values such as "sata " match the filter.
-            dftmpwmi = UCase(dftmpwmi)
-            dftmpwmi = Trim(dftmpwmi)
+            wmi_iftype = UCase(wmi_iftype)
+            wmi_iftype = Trim(wmi_iftype)
             ' Only kept drives are appended to fdlist and advance fno. Array slots and the header
             ' count therefore cover kept drives only.
-            If dftmpwmi = "IDE" Or dftmpwmi = "SCSI" Or dftmpwmi = "SATA" Then
+            If wmi_iftype = "IDE" Or wmi_iftype = "SCSI" Or wmi_iftype = "SATA" Then
                 fdlist = fdlist + tmnwmi
                 fno = fno + 1
                 tmnwmi = ""

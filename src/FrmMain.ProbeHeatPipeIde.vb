@@ -18,8 +18,8 @@ Partial Public Class FrmMain
         oms.Connect()
 
         Dim strDisplay As String
-        Dim ocollection = New System.Management.ManagementObjectSearcher(oms.Path.ToString, "Select Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo, Name  From Win32_HeatPipe")
-        Dim Data As ManagementObjectCollection = ocollection.Get
+        Dim osearcher = New System.Management.ManagementObjectSearcher(oms.Path.ToString, "Select Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo, Name  From Win32_HeatPipe")
+        Dim Data As ManagementObjectCollection = osearcher.Get
         For Each moItem As ManagementObject In Data
             ' Any failing step from here on, such as a null property or an index past the end of
             ' an array, is skipped rather than raised. Execution then continues with the next
@@ -223,7 +223,7 @@ Partial Public Class FrmMain
             moItem.Dispose()
         Next
         Data.Dispose()
-        ocollection.Dispose()
+        osearcher.Dispose()
         ' This turns the device count into the last index, so the header holds count minus one.
         ' Two devices give "HEATPIPE \1;", and none gives "HEATPIPE \-1;".
         fno = fno - 1
@@ -250,8 +250,8 @@ Partial Public Class FrmMain
         oms.Connect()
 
         Dim strDisplay As String
-        Dim ocollection = New System.Management.ManagementObjectSearcher(oms.Path.ToString, "Select Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo, Name  From Win32_IDEController")
-        Dim Data As ManagementObjectCollection = ocollection.Get
+        Dim osearcher = New System.Management.ManagementObjectSearcher(oms.Path.ToString, "Select Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo, Name  From Win32_IDEController")
+        Dim Data As ManagementObjectCollection = osearcher.Get
         For Each moItem As ManagementObject In Data
             ' Errors inside the loop are skipped, and the loop continues with the next statement
             ' for the same device.
@@ -447,7 +447,7 @@ Partial Public Class FrmMain
             moItem.Dispose()
         Next
         Data.Dispose()
-        ocollection.Dispose()
+        osearcher.Dispose()
         ' This converts the count to the last index, so one controller gives "IDECON \0;" and none
         ' gives "IDECON \-1;".
         fno = fno - 1

@@ -14,8 +14,8 @@ Partial Public Class FrmMain
         tmnwmi = ""
         tglwmi = ""
         sntem = 0
-        Dim status, col, errmsg As String
-        Dim errol As Long
+        Dim status, devname, errmsg As String
+        Dim lasterrcode As Long
         Dim scope As System.Management.ManagementScope = New System.Management.ManagementScope(scopePath)
         ' On Error Resume Next is not yet active here, so a failed connect or query raises to the
         ' caller.
@@ -165,8 +165,8 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi + errmsg + ";"
             errmsg = ""
 
-            errol = CLng(item.GetPropertyValue("LastErrorCode"))
-            tmnwmi = tmnwmi + CStr(errol) + ";"
+            lasterrcode = CLng(item.GetPropertyValue("LastErrorCode"))
+            tmnwmi = tmnwmi + CStr(lasterrcode) + ";"
 
             status = CStr(item.GetPropertyValue("Status"))
             tmpstatus = status
@@ -226,14 +226,14 @@ Partial Public Class FrmMain
             tmpcolr = 0
             tmnwmi = tmnwmi + CStr(colSI) + ";"
 
-            col = ""
-            col = CStr(item.GetPropertyValue("Name"))
-            If col = "" Then col = "null"
+            devname = ""
+            devname = CStr(item.GetPropertyValue("Name"))
+            If devname = "" Then devname = "null"
             ' Each device record is seven fields separated by ";" and ended with "|". The order is
             ' Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status,
             ' StatusInfo, Name. An example is "3;0;null;0;OK;3;IR Port|".
-            tmnwmi = tmnwmi + col + "|"
-            col = ""
+            tmnwmi = tmnwmi + devname + "|"
+            devname = ""
 
             fno = fno + 1
             item.Dispose()
@@ -259,8 +259,8 @@ Partial Public Class FrmMain
         tmnwmi = ""
         tglwmi = ""
         sntem = 0
-        Dim status, col, errmsg As String
-        Dim errol As Long
+        Dim status, devname, errmsg As String
+        Dim lasterrcode As Long
         Dim scope As System.Management.ManagementScope = New System.Management.ManagementScope(scopePath)
         ' A failed connect or query raises to the caller, because error skipping starts inside the
         ' loop.
@@ -406,8 +406,8 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi + errmsg + ";"
             errmsg = ""
 
-            errol = CLng(item.GetPropertyValue("LastErrorCode"))
-            tmnwmi = tmnwmi + CStr(errol) + ";"
+            lasterrcode = CLng(item.GetPropertyValue("LastErrorCode"))
+            tmnwmi = tmnwmi + CStr(lasterrcode) + ";"
 
             status = CStr(item.GetPropertyValue("Status"))
             tmpstatus = status
@@ -465,13 +465,13 @@ Partial Public Class FrmMain
             tmpcolr = 0
             tmnwmi = tmnwmi + CStr(colSI) + ";"
 
-            col = ""
-            col = CStr(item.GetPropertyValue("Name"))
-            If col = "" Then col = "null"
+            devname = ""
+            devname = CStr(item.GetPropertyValue("Name"))
+            If devname = "" Then devname = "null"
             ' A "|" ends each keyboard record, and its seven fields are in the same order as for
             ' infrared devices.
-            tmnwmi = tmnwmi + col + "|"
-            col = ""
+            tmnwmi = tmnwmi + devname + "|"
+            devname = ""
 
             fno = fno + 1
             item.Dispose()

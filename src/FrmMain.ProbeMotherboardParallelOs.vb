@@ -10,11 +10,11 @@ Partial Public Class FrmMain
         ' Reads every Win32_MotherboardDevice, rates Availability, ConfigManagerErrorCode, Status
         ' and StatusInfo into the rating arrays, and builds the coded line in sen_diag.
         Dim tmpwk As String = wmprobe
-        Dim minfo_multi As Integer
-        Dim idnws As String
-        Dim miInfo_multi As Integer
-        Dim viezls As Integer
-        Dim dIsP As Long
+        Dim availcode As Integer
+        Dim wmitext As String
+        Dim cfgcode As Integer
+        Dim statinfocode As Integer
+        Dim lasterrcode As Long
         ' The probes share these fields, so each call clears them first. sen_diag then holds only
         ' the last probe's line.
         sen_diag = ""
@@ -36,8 +36,8 @@ Partial Public Class FrmMain
             On Error Resume Next
             ' The property comes back as an Object and is converted on assignment. A null value
             ' becomes 0, which no case matches.
-            minfo_multi = mo.GetPropertyValue("Availability")
-            Select Case minfo_multi
+            availcode = mo.GetPropertyValue("Availability")
+            Select Case availcode
                 Case 1
                     tmpcolr = 2
                 Case 2
@@ -86,10 +86,10 @@ Partial Public Class FrmMain
             ' Each device adds seven fields in query order:
             ' Availability;ConfigManagerErrorCode;ErrorDescription;LastErrorCode;Status;StatusInfo;Name.
             ' The "|" after Name ends the record.
-            tmnwmi = tmnwmi & minfo_multi & ";"
-            miInfo_multi = mo.GetPropertyValue("ConfigManagerErrorCode")
+            tmnwmi = tmnwmi & availcode & ";"
+            cfgcode = mo.GetPropertyValue("ConfigManagerErrorCode")
             ' A code with no case here stores 0.
-            Select Case miInfo_multi
+            Select Case cfgcode
                 Case 0
                     tmpcolr = 2
                 Case 1
@@ -157,20 +157,20 @@ Partial Public Class FrmMain
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
             tmpcolr = 0
-            tmnwmi = tmnwmi & miInfo_multi & ";"
-            idnws = mo.GetPropertyValue("ErrorDescription")
+            tmnwmi = tmnwmi & cfgcode & ";"
+            wmitext = mo.GetPropertyValue("ErrorDescription")
             ' A null or empty text compares equal to "" here. "null" keeps the field in place so
             ' the record still has seven fields.
-            If idnws = "" Then
-                idnws = "null"
+            If wmitext = "" Then
+                wmitext = "null"
             End If
-            tmnwmi = tmnwmi & idnws & ";"
-            idnws = ""
-            ' LastErrorCode is a UInt32, so dIsP is a Long that holds every code.
-            dIsP = mo.GetPropertyValue("LastErrorCode")
-            tmnwmi = tmnwmi & dIsP & ";"
-            idnws = mo.GetPropertyValue("Status")
-            tmpstatus = idnws
+            tmnwmi = tmnwmi & wmitext & ";"
+            wmitext = ""
+            ' LastErrorCode is a UInt32, so lasterrcode is a Long that holds every code.
+            lasterrcode = mo.GetPropertyValue("LastErrorCode")
+            tmnwmi = tmnwmi & lasterrcode & ";"
+            wmitext = mo.GetPropertyValue("Status")
+            tmpstatus = wmitext
             ' A null Status makes ToLower fail. The error is skipped, the whole Select is passed
             ' over, and diastatus gets 0.
             Select Case tmpstatus.ToLower
@@ -201,14 +201,14 @@ Partial Public Class FrmMain
             End Select
             diastatus(fno) = tmpcolr
             tmpcolr = 0
-            If idnws = "" Then
-                idnws = "null"
+            If wmitext = "" Then
+                wmitext = "null"
             End If
-            tmnwmi = tmnwmi & idnws & ";"
-            idnws = ""
-            viezls = mo.GetPropertyValue("StatusInfo")
+            tmnwmi = tmnwmi & wmitext & ";"
+            wmitext = ""
+            statinfocode = mo.GetPropertyValue("StatusInfo")
             ' StatusInfo values outside 1 to 5, including a null read as 0, store 0.
-            Select Case viezls
+            Select Case statinfocode
                 Case 1
                     tmpcolr = 2
                 Case 2
@@ -225,14 +225,14 @@ Partial Public Class FrmMain
             ' Cleared so that an Availability value with no case on the next device stores 0
             ' rather than this device's StatusInfo rating.
             tmpcolr = 0
-            tmnwmi = tmnwmi & viezls & ";"
-            idnws = ""
-            idnws = mo.GetPropertyValue("Name")
-            If idnws = "" Then
-                idnws = "null"
+            tmnwmi = tmnwmi & statinfocode & ";"
+            wmitext = ""
+            wmitext = mo.GetPropertyValue("Name")
+            If wmitext = "" Then
+                wmitext = "null"
             End If
-            tmnwmi = tmnwmi & idnws & "|"
-            idnws = ""
+            tmnwmi = tmnwmi & wmitext & "|"
+            wmitext = ""
             fno = fno + 1
             mo.Dispose()
         Next
@@ -252,11 +252,11 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub probe_parallel()
         Dim tmpwk As String = wmprobe
-        Dim minfo_multi As Integer
-        Dim idnws As String
-        Dim miInfo_multi As Integer
-        Dim viezls As Integer
-        Dim dIsP As Long
+        Dim availcode As Integer
+        Dim wmitext As String
+        Dim cfgcode As Integer
+        Dim statinfocode As Integer
+        Dim lasterrcode As Long
         sen_diag = ""
         fno = 0
         tmnwmi = ""
@@ -270,8 +270,8 @@ Partial Public Class FrmMain
         mc = search.Get()
         For Each mo In mc
             On Error Resume Next
-            minfo_multi = mo.GetPropertyValue("Availability")
-            Select Case minfo_multi
+            availcode = mo.GetPropertyValue("Availability")
+            Select Case availcode
                 Case 1
                     tmpcolr = 2
                 Case 2
@@ -317,9 +317,9 @@ Partial Public Class FrmMain
             End Select
             diaAvailability(fno) = tmpcolr
             tmpcolr = 0
-            tmnwmi = tmnwmi & minfo_multi & ";"
-            miInfo_multi = mo.GetPropertyValue("ConfigManagerErrorCode")
-            Select Case miInfo_multi
+            tmnwmi = tmnwmi & availcode & ";"
+            cfgcode = mo.GetPropertyValue("ConfigManagerErrorCode")
+            Select Case cfgcode
                 Case 0
                     tmpcolr = 2
                 Case 1
@@ -387,17 +387,17 @@ Partial Public Class FrmMain
             End Select
             diaConfigManagerErrorCode(fno) = tmpcolr
             tmpcolr = 0
-            tmnwmi = tmnwmi & miInfo_multi & ";"
-            idnws = mo.GetPropertyValue("ErrorDescription")
-            If idnws = "" Then
-                idnws = "null"
+            tmnwmi = tmnwmi & cfgcode & ";"
+            wmitext = mo.GetPropertyValue("ErrorDescription")
+            If wmitext = "" Then
+                wmitext = "null"
             End If
-            tmnwmi = tmnwmi & idnws & ";"
-            idnws = ""
-            dIsP = mo.GetPropertyValue("LastErrorCode")
-            tmnwmi = tmnwmi & dIsP & ";"
-            idnws = mo.GetPropertyValue("Status")
-            tmpstatus = idnws
+            tmnwmi = tmnwmi & wmitext & ";"
+            wmitext = ""
+            lasterrcode = mo.GetPropertyValue("LastErrorCode")
+            tmnwmi = tmnwmi & lasterrcode & ";"
+            wmitext = mo.GetPropertyValue("Status")
+            tmpstatus = wmitext
             Select Case tmpstatus.ToLower
                 Case "ok"
                     tmpcolr = 2
@@ -426,13 +426,13 @@ Partial Public Class FrmMain
             End Select
             diastatus(fno) = tmpcolr
             tmpcolr = 0
-            If idnws = "" Then
-                idnws = "null"
+            If wmitext = "" Then
+                wmitext = "null"
             End If
-            tmnwmi = tmnwmi & idnws & ";"
-            idnws = ""
-            viezls = mo.GetPropertyValue("StatusInfo")
-            Select Case viezls
+            tmnwmi = tmnwmi & wmitext & ";"
+            wmitext = ""
+            statinfocode = mo.GetPropertyValue("StatusInfo")
+            Select Case statinfocode
                 Case 1
                     tmpcolr = 2
                 Case 2
@@ -446,14 +446,14 @@ Partial Public Class FrmMain
             End Select
             diaStatusInfo(fno) = tmpcolr
             tmpcolr = 0
-            tmnwmi = tmnwmi & viezls & ";"
-            idnws = ""
-            idnws = mo.GetPropertyValue("Name")
-            If idnws = "" Then
-                idnws = "null"
+            tmnwmi = tmnwmi & statinfocode & ";"
+            wmitext = ""
+            wmitext = mo.GetPropertyValue("Name")
+            If wmitext = "" Then
+                wmitext = "null"
             End If
-            tmnwmi = tmnwmi & idnws & "|"
-            idnws = ""
+            tmnwmi = tmnwmi & wmitext & "|"
+            wmitext = ""
             fno = fno + 1
             mo.Dispose()
         Next
@@ -470,7 +470,7 @@ Partial Public Class FrmMain
     ''' </summary>
     Public Sub probe_os()
         sntem = 0
-        Dim idnws As String
+        Dim wmitext As String
         fno = 0
         sen_diag = ""
         Dim tmpwk As String = wmprobe
@@ -484,8 +484,8 @@ Partial Public Class FrmMain
         mc = search.Get()
         For Each mo In mc
             On Error Resume Next
-            idnws = mo.GetPropertyValue("Status")
-            tmpstatus = idnws
+            wmitext = mo.GetPropertyValue("Status")
+            tmpstatus = wmitext
             tmpstatus = tmpstatus.ToLower
             Select Case tmpstatus
                 Case "ok"
@@ -515,17 +515,17 @@ Partial Public Class FrmMain
             End Select
             diastatus(fno) = tmpcolr
             tmpcolr = 0
-            If idnws = "" Then
-                idnws = "null"
+            If wmitext = "" Then
+                wmitext = "null"
             End If
-            tmnwmi = tmnwmi & idnws & ";"
-            idnws = ""
-            idnws = mo.GetPropertyValue("Name")
-            If idnws = "" Then
-                idnws = "null"
+            tmnwmi = tmnwmi & wmitext & ";"
+            wmitext = ""
+            wmitext = mo.GetPropertyValue("Name")
+            If wmitext = "" Then
+                wmitext = "null"
             End If
-            tmnwmi = tmnwmi & idnws & "|"
-            idnws = ""
+            tmnwmi = tmnwmi & wmitext & "|"
+            wmitext = ""
             fno = fno + 1
             mo.Dispose()
         Next

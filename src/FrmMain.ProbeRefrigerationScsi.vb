@@ -29,9 +29,9 @@ Partial Public Class FrmMain
         Dim query As New ObjectQuery("Select Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo, Name From Win32_Refrigeration")
         Dim search As New ManagementObjectSearcher(scope.Path.ToString(), query.QueryString)
         Dim info As ManagementObjectCollection = search.Get()
-        Dim go As ManagementObject
+        Dim wmiobj As ManagementObject
 
-        For Each go In info
+        For Each wmiobj In info
 
             ' Once executed, this handler stays active for the rest of the procedure, not just
             ' this iteration. A property read that fails leaves the variable holding the previous
@@ -40,7 +40,7 @@ Partial Public Class FrmMain
             On Error Resume Next
             ' A null WMI value converts to 0 for an Integer, so a missing Availability reads as 0
             ' and matches no case below.
-            tmpAvailability = go.GetPropertyValue("Availability")
+            tmpAvailability = wmiobj.GetPropertyValue("Availability")
 
 
             ' All four tables assign only the grades 2, 6 and 12, so grades from different
@@ -115,7 +115,7 @@ Partial Public Class FrmMain
             diaAvailability(fno) = tmpcolr
             tmpcolr = 0
             tmnwmi = tmnwmi + CStr(tmpAvailability) + ";"
-            tmpConfigManagerErrorCode = go.GetPropertyValue("ConfigManagerErrorCode")
+            tmpConfigManagerErrorCode = wmiobj.GetPropertyValue("ConfigManagerErrorCode")
             ' A code outside 0 to 31 matches nothing, so 0 is stored as this device's error-code
             ' grade.
             Select Case tmpConfigManagerErrorCode
@@ -220,7 +220,7 @@ Partial Public Class FrmMain
             tmpcolr = 0
             tmnwmi = tmnwmi + CStr(tmpConfigManagerErrorCode) + ";"
 
-            tmpstrng = go.GetPropertyValue("ErrorDescription")
+            tmpstrng = wmiobj.GetPropertyValue("ErrorDescription")
             ' A null string property comes back as Nothing, which VB treats as equal to "". Both
             ' missing and empty text are therefore written as the literal null, which keeps seven
             ' fields in every record.
@@ -228,9 +228,9 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi + tmpstrng + ";"
             tmpstrng = ""
 
-            tmpLastErrorCode = go.GetPropertyValue("LastErrorCode")
+            tmpLastErrorCode = wmiobj.GetPropertyValue("LastErrorCode")
             tmnwmi = tmnwmi + CStr(tmpLastErrorCode) + ";"
-            tmpstrng = go.GetPropertyValue("Status")
+            tmpstrng = wmiobj.GetPropertyValue("Status")
             tmpstatus = tmpstrng
             ' Matching is case-insensitive through ToLower. The report keeps Status in its
             ' original casing, because tmpstrng is appended rather than tmpstatus. A status not
@@ -270,7 +270,7 @@ Partial Public Class FrmMain
             If tmpstrng = "" Then tmpstrng = "null"
             tmnwmi = tmnwmi + tmpstrng + ";"
             tmpstrng = ""
-            tmpStatusInfo = go.GetPropertyValue("StatusInfo")
+            tmpStatusInfo = wmiobj.GetPropertyValue("StatusInfo")
 
             ' A value outside 1 to 5 stores 0.
             Select Case tmpStatusInfo
@@ -299,7 +299,7 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi + CStr(tmpStatusInfo) + ";"
             tmpstrng = ""
 
-            tmpstrng = go.GetPropertyValue("Name")
+            tmpstrng = wmiobj.GetPropertyValue("Name")
             If tmpstrng = "" Then tmpstrng = "null"
 
             ' Fields are separated by ";" and records by "|". Example: Availability 3, error code
@@ -309,7 +309,7 @@ Partial Public Class FrmMain
             tmpstrng = ""
             fno = fno + 1
 
-            go.Dispose()
+            wmiobj.Dispose()
         Next
         info.Dispose()
         search.Dispose()
@@ -347,14 +347,14 @@ Partial Public Class FrmMain
         Dim query As New ObjectQuery("Select Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo, Name From Win32_SCSIController")
         Dim search As New ManagementObjectSearcher(scope.Path.ToString(), query.QueryString)
         Dim info As ManagementObjectCollection = search.Get()
-        Dim go As ManagementObject
+        Dim wmiobj As ManagementObject
 
-        For Each go In info
+        For Each wmiobj In info
 
             ' This handler also stays on for the rest of the procedure. A failed read keeps the
             ' previous device's value.
             On Error Resume Next
-            tmpAvailability = go.GetPropertyValue("Availability")
+            tmpAvailability = wmiobj.GetPropertyValue("Availability")
 
 
             ' An unmatched code stores 0: tmpcolr is cleared after every store (Nothing before the
@@ -428,7 +428,7 @@ Partial Public Class FrmMain
             diaAvailability(fno) = tmpcolr
             tmpcolr = 0
             tmnwmi = tmnwmi + CStr(tmpAvailability) + ";"
-            tmpConfigManagerErrorCode = go.GetPropertyValue("ConfigManagerErrorCode")
+            tmpConfigManagerErrorCode = wmiobj.GetPropertyValue("ConfigManagerErrorCode")
             ' A code outside 0 to 31 stores 0.
             Select Case tmpConfigManagerErrorCode
                 Case 0
@@ -532,15 +532,15 @@ Partial Public Class FrmMain
             tmpcolr = 0
             tmnwmi = tmnwmi + CStr(tmpConfigManagerErrorCode) + ";"
 
-            tmpstrng = go.GetPropertyValue("ErrorDescription")
+            tmpstrng = wmiobj.GetPropertyValue("ErrorDescription")
             ' Nothing and "" both become the literal null, so the record keeps seven fields.
             If tmpstrng = "" Then tmpstrng = "null"
             tmnwmi = tmnwmi + tmpstrng + ";"
             tmpstrng = ""
 
-            tmpLastErrorCode = go.GetPropertyValue("LastErrorCode")
+            tmpLastErrorCode = wmiobj.GetPropertyValue("LastErrorCode")
             tmnwmi = tmnwmi + CStr(tmpLastErrorCode) + ";"
-            tmpstrng = go.GetPropertyValue("Status")
+            tmpstrng = wmiobj.GetPropertyValue("Status")
             tmpstatus = tmpstrng
             ' Matching ignores case, but the report keeps the original text. An unlisted or null
             ' status stores 0.
@@ -579,7 +579,7 @@ Partial Public Class FrmMain
             If tmpstrng = "" Then tmpstrng = "null"
             tmnwmi = tmnwmi + tmpstrng + ";"
             tmpstrng = ""
-            tmpStatusInfo = go.GetPropertyValue("StatusInfo")
+            tmpStatusInfo = wmiobj.GetPropertyValue("StatusInfo")
 
             Select Case tmpStatusInfo
                 Case 1
@@ -608,7 +608,7 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi + CStr(tmpStatusInfo) + ";"
             tmpstrng = ""
 
-            tmpstrng = go.GetPropertyValue("Name")
+            tmpstrng = wmiobj.GetPropertyValue("Name")
             If tmpstrng = "" Then tmpstrng = "null"
 
             ' One record per device has the layout
@@ -617,7 +617,7 @@ Partial Public Class FrmMain
             tmpstrng = ""
             fno = fno + 1
 
-            go.Dispose()
+            wmiobj.Dispose()
         Next
         info.Dispose()
         search.Dispose()

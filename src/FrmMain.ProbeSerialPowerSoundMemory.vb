@@ -21,7 +21,7 @@ Partial Public Class FrmMain
         Dim tmpdesc As String
         Dim tmpavail As Integer
         Dim tmpconfigcode As Integer
-        Dim tmplasterrocode As Long
+        Dim tmplasterrcode As Long
         Dim tmpsinfo As Integer
         Dim scope As New ManagementScope(_wmprobe)
         ' Connect runs before On Error Resume Next is active, so an unreachable or invalid scope
@@ -170,8 +170,8 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi & tmpdesc & ";"
             tmpdesc = ""
 
-            tmplasterrocode = mo.GetPropertyValue("LastErrorCode")
-            tmnwmi = tmnwmi & CStr(tmplasterrocode) & ";"
+            tmplasterrcode = mo.GetPropertyValue("LastErrorCode")
+            tmnwmi = tmnwmi & CStr(tmplasterrcode) & ";"
 
             tmpdesc = mo.GetPropertyValue("Status")
             tmpstatus = tmpdesc
@@ -343,7 +343,7 @@ Partial Public Class FrmMain
         Dim tmpdesc As String
         Dim tmpavail As Integer
         Dim tmpconfigcode As Integer
-        Dim tmplasterrocode As Long
+        Dim tmplasterrcode As Long
         Dim tmpsinfo As Integer
         Dim scope As New ManagementScope(_wmprobe)
         scope.Connect()
@@ -479,8 +479,8 @@ Partial Public Class FrmMain
             tmnwmi = tmnwmi & tmpdesc & ";"
             tmpdesc = ""
 
-            tmplasterrocode = mo.GetPropertyValue("LastErrorCode")
-            tmnwmi = tmnwmi & CStr(tmplasterrocode) & ";"
+            tmplasterrcode = mo.GetPropertyValue("LastErrorCode")
+            tmnwmi = tmnwmi & CStr(tmplasterrcode) & ";"
 
             tmpdesc = mo.GetPropertyValue("Status")
             tmpstatus = tmpdesc
@@ -584,9 +584,9 @@ Partial Public Class FrmMain
         For Each mo As ManagementObject In moCollection
             On Error Resume Next
             ' A null FormFactor gives Nothing, which is not "0", so the module is included.
-            gtmpwmi = CStr(mo.GetPropertyValue("FormFactor"))
+            wmi_formfactor = CStr(mo.GetPropertyValue("FormFactor"))
             tmpdesc = mo.GetPropertyValue("Status")
-            If gtmpwmi <> "0" Then
+            If wmi_formfactor <> "0" Then
                 tmpstatus = tmpdesc
                 On Error Resume Next
                 tmpstatus = tmpstatus.ToLower()

@@ -316,7 +316,7 @@ Partial Public Class FrmMain
             On Error Resume Next
 
             ' Description is used only for the filter below. It is not written to the record.
-            wtmpwmi = objwmi.GetPropertyValue("Description")
+            wmi_desc = objwmi.GetPropertyValue("Description")
 
             twmi1 = objwmi.GetPropertyValue("Availability")
             Select Case twmi1
@@ -524,10 +524,10 @@ Partial Public Class FrmMain
 
             ' The match is case-insensitive. InStr is 1-based and returns 0 when the text is
             ' absent, hence >= 1.
-            wtmpwmi = LCase(wtmpwmi)
-            ep0 = InStr(wtmpwmi, "wireless")
+            wmi_desc = LCase(wmi_desc)
+            match_pos = InStr(wmi_desc, "wireless")
 
-            If ep0 >= 1 Then
+            If match_pos >= 1 Then
 
                 fno = fno + 1
 
@@ -588,7 +588,7 @@ Partial Public Class FrmMain
     ''' Uses fno from the last probe, so it must run before the next probe resets fno. When no
     ''' device was found, fno is -1 and nothing is cleared.
     ''' </summary>
-    Private Sub clr_msgs()
+    Private Sub clr_ratings()
         Dim iep As Integer
         For iep = 0 To fno
             diaConfigManagerErrorCode(iep) = 0
@@ -606,19 +606,19 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub save_log()
 
-        Dim fnal As String
-        Dim tmr As StreamWriter
+        Dim logpath As String
+        Dim logwriter As StreamWriter
 
-        fnal = dpath + "\pcdlog.ini"  'the file you are saving to
+        logpath = dpath + "\pcdlog.ini"  'the file you are saving to
         Try
-            tmr = My.Computer.FileSystem.OpenTextFileWriter(fnal, True)
+            logwriter = My.Computer.FileSystem.OpenTextFileWriter(logpath, True)
 
-            tmr.WriteLine(logcode)
-            tmr.WriteLine(log_status)
-            tmr.WriteLine(log_lmsg)
+            logwriter.WriteLine(logcode)
+            logwriter.WriteLine(log_status)
+            logwriter.WriteLine(log_lmsg)
             ' Now is written in the current culture's date format.
-            tmr.WriteLine(Now)
-            tmr.Close()
+            logwriter.WriteLine(Now)
+            logwriter.Close()
 
         Catch ex As Exception
 

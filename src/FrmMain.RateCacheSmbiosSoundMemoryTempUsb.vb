@@ -149,7 +149,7 @@ Partial Public Class FrmMain
                 diag_down = diag_down + 1
             End If
 
-            clr_msgs()
+            clr_ratings()
 
             ' Shared scan state is cleared here because the routines never reset ststate, gtwa or
             ' gtdn on entry. The next sensor routine depends on finding them clear.
@@ -162,7 +162,7 @@ Partial Public Class FrmMain
             glwmi = ""
             tmpcolr = 0
 
-            cn66 = csens
+            last_csens = csens
             create_out()
 
 
@@ -292,7 +292,7 @@ Partial Public Class FrmMain
                 diag_down = diag_down + 1
             End If
 
-            clr_msgs()
+            clr_ratings()
 
             fno = 0
             gtwa = False
@@ -303,7 +303,7 @@ Partial Public Class FrmMain
             glwmi = ""
             tmpcolr = 0
 
-            cn66 = csens
+            last_csens = csens
             create_out()
 
 
@@ -431,7 +431,7 @@ Partial Public Class FrmMain
                 diag_down = diag_down + 1
             End If
 
-            clr_msgs()
+            clr_ratings()
             fno = 0
             gtwa = False
             gtdn = False
@@ -441,7 +441,7 @@ Partial Public Class FrmMain
             glwmi = ""
             tmpcolr = 0
 
-            cn66 = csens
+            last_csens = csens
 
             create_out()
 
@@ -557,7 +557,7 @@ Partial Public Class FrmMain
                 diag_down = diag_down + 1
             End If
 
-            clr_msgs()
+            clr_ratings()
             fno = 0
             gtwa = False
             gtdn = False
@@ -567,7 +567,7 @@ Partial Public Class FrmMain
             glwmi = ""
             tmpcolr = 0
 
-            cn66 = csens
+            last_csens = csens
 
             create_out()
 
@@ -694,7 +694,7 @@ Partial Public Class FrmMain
                 diag_down = diag_down + 1
             End If
 
-            clr_msgs()
+            clr_ratings()
             fno = 0
             gtwa = False
             gtdn = False
@@ -704,7 +704,7 @@ Partial Public Class FrmMain
             glwmi = ""
             tmpcolr = 0
 
-            cn66 = csens
+            last_csens = csens
 
             create_out()
 
@@ -830,7 +830,7 @@ Partial Public Class FrmMain
                 diag_down = diag_down + 1
             End If
 
-            clr_msgs()
+            clr_ratings()
 
             fno = 0
             gtwa = False
@@ -841,7 +841,7 @@ Partial Public Class FrmMain
             glwmi = ""
             tmpcolr = 0
 
-            cn66 = csens
+            last_csens = csens
 
             create_out()
         Catch ex As Exception

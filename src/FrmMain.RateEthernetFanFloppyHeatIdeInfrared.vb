@@ -116,7 +116,7 @@ Partial Public Class FrmMain
             ' accumulate over every sensor checked. ND adds to none of the three.
             If gtwa = True Then diag_warn += 1
             If gtdn = True Then diag_down += 1
-            clr_msgs()
+            clr_ratings()
             ' fno, gtwa, gtdn and ststate are fields shared by every pr_ method. They are cleared
             ' here so the next check starts from zero instead of inheriting this result.
             fno = 0
@@ -130,9 +130,9 @@ Partial Public Class FrmMain
             glwmi = ""
             tmpcolr = 0
             'CHECK PERIPHERALS
-            cn66 = csens
+            last_csens = csens
             ' create_out runs after the shared state is cleared, so ststate, gtwa, gtdn and fno no
-            ' longer hold this sensor's result at that point. sen_status, sen_lmsg and cn66 still
+            ' longer hold this sensor's result at that point. sen_status, sen_lmsg and last_csens still
             ' do.
             create_out()
 
@@ -246,7 +246,7 @@ Partial Public Class FrmMain
 
             If gtwa = True Then diag_warn += 1
             If gtdn = True Then diag_down += 1
-            clr_msgs()
+            clr_ratings()
             fno = 0
 
             gtwa = False
@@ -258,7 +258,7 @@ Partial Public Class FrmMain
             glwmi = ""
             tmpcolr = 0
             'CHECK PERIPHERALS
-            cn66 = csens
+            last_csens = csens
             create_out()
 
         Catch ex As Exception
@@ -350,7 +350,7 @@ Partial Public Class FrmMain
 
             If gtwa = True Then diag_warn += 1
             If gtdn = True Then diag_down += 1
-            clr_msgs()
+            clr_ratings()
             fno = 0
 
             gtwa = False
@@ -362,7 +362,7 @@ Partial Public Class FrmMain
             glwmi = ""
             tmpcolr = 0
             'CHECK PERIPHERALS
-            cn66 = csens
+            last_csens = csens
             create_out()
 
         Catch ex As Exception
@@ -473,7 +473,7 @@ Partial Public Class FrmMain
 
             If gtwa = True Then diag_warn += 1
             If gtdn = True Then diag_down += 1
-            clr_msgs()
+            clr_ratings()
             fno = 0
 
             gtwa = False
@@ -485,7 +485,7 @@ Partial Public Class FrmMain
             glwmi = ""
             tmpcolr = 0
             'CHECK PERIPHERALS
-            cn66 = csens
+            last_csens = csens
             create_out()
 
         Catch ex As Exception
@@ -597,7 +597,7 @@ Partial Public Class FrmMain
 
             If gtwa = True Then diag_warn += 1
             If gtdn = True Then diag_down += 1
-            clr_msgs()
+            clr_ratings()
             fno = 0
 
             gtwa = False
@@ -609,7 +609,7 @@ Partial Public Class FrmMain
             glwmi = ""
             tmpcolr = 0
             'CHECK PERIPHERALS
-            cn66 = csens
+            last_csens = csens
             create_out()
 
         Catch ex As Exception
@@ -720,7 +720,7 @@ Partial Public Class FrmMain
 
             If gtwa = True Then diag_warn += 1
             If gtdn = True Then diag_down += 1
-            clr_msgs()
+            clr_ratings()
             fno = 0
 
             gtwa = False
@@ -732,7 +732,7 @@ Partial Public Class FrmMain
             glwmi = ""
             tmpcolr = 0
             'CHECK PERIPHERALS
-            cn66 = csens
+            last_csens = csens
             create_out()
 
         Catch ex As Exception

@@ -152,7 +152,7 @@ Partial Public Class FrmMain
             If gtdn = True Then
                 diag_down = diag_down + 1
             End If
-            clr_msgs()
+            clr_ratings()
 
             ' ststate, gtwa, gtdn and fno are shared by every pr_ sub, and ststate is never reset
             ' per item, so all of them are cleared before the next call. Without this, a leftover
@@ -165,8 +165,8 @@ Partial Public Class FrmMain
             tmpwmi = ""
             glwmi = ""
             tmpcolr = 0
-            ' cn66 is set to csens only on this path, before create_out.
-            cn66 = csens
+            ' last_csens is set to csens only on this path, before create_out.
+            last_csens = csens
             create_out()
         Catch
             no_sens = csens
@@ -312,7 +312,7 @@ Partial Public Class FrmMain
             If gtdn = True Then
                 diag_down = diag_down + 1
             End If
-            clr_msgs()
+            clr_ratings()
 
             fno = 0
             gtwa = False
@@ -322,7 +322,7 @@ Partial Public Class FrmMain
             tmpwmi = ""
             glwmi = ""
             tmpcolr = 0
-            cn66 = csens
+            last_csens = csens
             create_out()
         Catch
             no_sens = csens
@@ -438,7 +438,7 @@ Partial Public Class FrmMain
             If gtdn = True Then
                 diag_down = diag_down + 1
             End If
-            clr_msgs()
+            clr_ratings()
 
             fno = 0
             gtwa = False
@@ -448,7 +448,7 @@ Partial Public Class FrmMain
             tmpwmi = ""
             glwmi = ""
             tmpcolr = 0
-            cn66 = csens
+            last_csens = csens
             create_out()
         Catch
             no_sens = csens
@@ -592,7 +592,7 @@ Partial Public Class FrmMain
             If gtdn = True Then
                 diag_down = diag_down + 1
             End If
-            clr_msgs()
+            clr_ratings()
 
             fno = 0
             gtwa = False
@@ -602,7 +602,7 @@ Partial Public Class FrmMain
             tmpwmi = ""
             glwmi = ""
             tmpcolr = 0
-            cn66 = csens
+            last_csens = csens
             create_out()
         Catch
             no_sens = csens
@@ -747,7 +747,7 @@ Partial Public Class FrmMain
             If gtdn = True Then
                 diag_down = diag_down + 1
             End If
-            clr_msgs()
+            clr_ratings()
 
             fno = 0
             gtwa = False
@@ -757,7 +757,7 @@ Partial Public Class FrmMain
             tmpwmi = ""
             glwmi = ""
             tmpcolr = 0
-            cn66 = csens
+            last_csens = csens
             create_out()
         Catch
             no_sens = csens
@@ -868,7 +868,7 @@ Partial Public Class FrmMain
             If gtdn = True Then
                 diag_down = diag_down + 1
             End If
-            clr_msgs()
+            clr_ratings()
 
             fno = 0
             gtwa = False
@@ -878,7 +878,7 @@ Partial Public Class FrmMain
             tmpwmi = ""
             glwmi = ""
             tmpcolr = 0
-            cn66 = csens
+            last_csens = csens
             create_out()
         Catch
             no_sens = csens

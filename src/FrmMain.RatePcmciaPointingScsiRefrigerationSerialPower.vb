@@ -15,7 +15,7 @@ Partial Public Class FrmMain
             ' A negative fno skips the status, tooltip and alarm steps, so sen_status(csens) keeps
             ' its earlier value. No counter is raised, because gtwa and gtdn are still False.
             If fno < 0 Then
-                GoTo noddata
+                GoTo nodata
             End If
             For i = 0 To fno
                 ' Within one device the checks run in the order 2, 6, 12, so a later match
@@ -100,14 +100,14 @@ Partial Public Class FrmMain
             End If
 ' This label is also reached after a negative fno. Each call adds at most one to the three
 ' counters, with UP counted above. ND is counted nowhere.
-noddata:
+nodata:
             If gtwa Then
                 diag_warn += 1
             End If
             If gtdn Then
                 diag_down += 1
             End If
-            clr_msgs()
+            clr_ratings()
             ' All pr_ methods share these fields, and the next call starts from their values.
             ' ststate, gtwa and gtdn must be cleared here because the scan loop only ever sets
             ' them.
@@ -119,12 +119,12 @@ noddata:
             tmpwmi = ""
             glwmi = ""
             tmpcolr = 0
-            cn66 = csens
+            last_csens = csens
             create_out()
         Catch
 
             ' Any exception lands here, including an index past the end of a dia array. The sensor
-            ' is marked ND and no counter is raised. clr_msgs does not run and fno and cn66 are
+            ' is marked ND and no counter is raised. clr_ratings does not run and fno and last_csens are
             ' not assigned.
             no_sens = csens
             gtwa = False
@@ -152,7 +152,7 @@ noddata:
             probe_pointing()
 
             If fno < 0 Then
-                GoTo noddata
+                GoTo nodata
             End If
             For i = 0 To fno
                 If diaConfigManagerErrorCode(i) = 2 Then ststate = 2
@@ -215,14 +215,14 @@ noddata:
             If gtwa Or gtdn Then
                 st_alarm(csens)
             End If
-noddata:
+nodata:
             If gtwa Then
                 diag_warn += 1
             End If
             If gtdn Then
                 diag_down += 1
             End If
-            clr_msgs()
+            clr_ratings()
             fno = 0
             gtwa = False
             gtdn = False
@@ -231,7 +231,7 @@ noddata:
             tmpwmi = ""
             glwmi = ""
             tmpcolr = 0
-            cn66 = csens
+            last_csens = csens
             create_out()
         Catch
 
@@ -259,7 +259,7 @@ noddata:
             probe_scsi()
 
             If fno < 0 Then
-                GoTo noddata
+                GoTo nodata
             End If
             For i = 0 To fno
                 If diaConfigManagerErrorCode(i) = 2 Then ststate = 2
@@ -323,14 +323,14 @@ noddata:
             If gtwa Or gtdn Then
                 st_alarm(csens)
             End If
-noddata:
+nodata:
             If gtwa Then
                 diag_warn += 1
             End If
             If gtdn Then
                 diag_down += 1
             End If
-            clr_msgs()
+            clr_ratings()
             fno = 0
             gtwa = False
             gtdn = False
@@ -339,7 +339,7 @@ noddata:
             tmpwmi = ""
             glwmi = ""
             tmpcolr = 0
-            cn66 = csens
+            last_csens = csens
             create_out()
         Catch
 
@@ -369,7 +369,7 @@ noddata:
             probe_refrigeration()
 
             If fno < 0 Then
-                GoTo noddata
+                GoTo nodata
             End If
             For i = 0 To fno
                 If diaConfigManagerErrorCode(i) = 2 Then ststate = 2
@@ -433,14 +433,14 @@ noddata:
             If gtwa Or gtdn Then
                 st_alarm(csens)
             End If
-noddata:
+nodata:
             If gtwa Then
                 diag_warn += 1
             End If
             If gtdn Then
                 diag_down += 1
             End If
-            clr_msgs()
+            clr_ratings()
             fno = 0
             gtwa = False
             gtdn = False
@@ -449,7 +449,7 @@ noddata:
             tmpwmi = ""
             glwmi = ""
             tmpcolr = 0
-            cn66 = csens
+            last_csens = csens
             create_out()
         Catch
 
@@ -483,7 +483,7 @@ noddata:
             probe_serial()
 
             If fno < 0 Then
-                GoTo noddata
+                GoTo nodata
             End If
             For i = 0 To fno
                 If diaConfigManagerErrorCode(i) = 2 Then ststate = 2
@@ -545,14 +545,14 @@ noddata:
             If gtwa Or gtdn Then
                 st_alarm(csens)
             End If
-noddata:
+nodata:
             If gtwa Then
                 diag_warn += 1
             End If
             If gtdn Then
                 diag_down += 1
             End If
-            clr_msgs()
+            clr_ratings()
             fno = 0
             gtwa = False
             gtdn = False
@@ -561,7 +561,7 @@ noddata:
             tmpwmi = ""
             glwmi = ""
             tmpcolr = 0
-            cn66 = csens
+            last_csens = csens
             create_out()
         Catch
 
@@ -592,7 +592,7 @@ noddata:
             probe_power()
 
             If fno < 0 Then
-                GoTo noddata
+                GoTo nodata
             End If
             For i = 0 To fno
                 ' The order of the checks again makes 12 outrank 6 and 6 outrank 2. A device whose
@@ -646,14 +646,14 @@ noddata:
             If gtwa Or gtdn Then
                 st_alarm(csens)
             End If
-noddata:
+nodata:
             If gtwa Then
                 diag_warn += 1
             End If
             If gtdn Then
                 diag_down += 1
             End If
-            clr_msgs()
+            clr_ratings()
             fno = 0
             gtwa = False
             gtdn = False
@@ -662,7 +662,7 @@ noddata:
             tmpwmi = ""
             glwmi = ""
             tmpcolr = 0
-            cn66 = csens
+            last_csens = csens
             create_out()
         Catch
 

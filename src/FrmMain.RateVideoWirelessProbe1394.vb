@@ -87,7 +87,7 @@ Partial Public Class FrmMain
             ' to False at the end of the previous scan.
             If gtwa = True Then diag_warn = diag_warn + 1
             If gtdn = True Then diag_down = diag_down + 1
-            clr_msgs()
+            clr_ratings()
 
             ' The reset is needed because these fields are shared with the other scans and probes.
             ' If they stayed set, the next scan would inherit this device's warning or down state.
@@ -100,7 +100,7 @@ Partial Public Class FrmMain
             glwmi = ""
 
             tmpcolr = 0
-            cn66 = csens
+            last_csens = csens
             create_out()
         Catch
             ' Any exception from the probe or the rating lands here. The slot is marked ND, no
@@ -187,7 +187,7 @@ Partial Public Class FrmMain
 
             If gtwa = True Then diag_warn = diag_warn + 1
             If gtdn = True Then diag_down = diag_down + 1
-            clr_msgs()
+            clr_ratings()
 
             fno = 0
             gtwa = False
@@ -198,7 +198,7 @@ Partial Public Class FrmMain
             glwmi = ""
 
             tmpcolr = 0
-            cn66 = csens
+            last_csens = csens
             create_out()
         Catch
             no_sens = csens
@@ -242,13 +242,13 @@ Partial Public Class FrmMain
                                                "Name " & _
                                                "From Win32_1394Controller")
         Dim w As ManagementObjectCollection = ob.Get()
-        For Each i As ManagementObject In w
-            With i
+        For Each controller As ManagementObject In w
+            With controller
                 ' From here on, a failing statement is skipped. For example, a null Status makes
                 ' ToLower throw, the Select is skipped, and diastatus gets 0.
                 On Error Resume Next
-                Dim Dt As String
-                Dim tmpava As Integer = i.GetPropertyValue("Availability") ' Type 1.
+                Dim valtext As String
+                Dim tmpava As Integer = controller.GetPropertyValue("Availability") ' Type 1.
                 ' A code with no Case, including the 0 a null value converts to, leaves tmpcolr
                 ' at 0, as it is reset after every store, so that property is rated 0.
                 Select Case (tmpava)
@@ -304,7 +304,7 @@ Partial Public Class FrmMain
                 ' ";" and each device ends with "|", e.g. "3;0;null;0;OK;3;Name|".
                 tmnwmi = tmnwmi & CStr(tmpava) & ";"
 
-                Dim tmpcmec As Integer = i.GetPropertyValue("ConfigManagerErrorCode") ' Type 2.
+                Dim tmpcmec As Integer = controller.GetPropertyValue("ConfigManagerErrorCode") ' Type 2.
                 Select Case (tmpcmec)
                     Case 0 'This device is working properly.
                         tmpcolr = 2
@@ -375,18 +375,18 @@ Partial Public Class FrmMain
                 tmpcolr = 0
                 tmnwmi = tmnwmi & CStr(tmpcmec) & ";"
 
-                Dt = i.GetPropertyValue("ErrorDescription") ' String type 1.
+                valtext = controller.GetPropertyValue("ErrorDescription") ' String type 1.
                 ' In VB, Nothing compares equal to "", so both a null and an empty description are
                 ' logged as "null".
-                If Dt = "" Then Dt = "null" Else Dt = Dt
-                tmnwmi = tmnwmi & Dt & ";"
-                Dt = ""
+                If valtext = "" Then valtext = "null" Else valtext = valtext
+                tmnwmi = tmnwmi & valtext & ";"
+                valtext = ""
 
-                Dim tmpecod As Long = i.GetPropertyValue("LastErrorCode") ' Unsigned Integer type 1.
+                Dim tmpecod As Long = controller.GetPropertyValue("LastErrorCode") ' Unsigned Integer type 1.
                 tmnwmi = tmnwmi & CStr(tmpecod) & ";"
 
-                Dt = i.GetPropertyValue("Status") ' String type 1.
-                tmpstatus = Dt ' Diagnostics (Type 1).
+                valtext = controller.GetPropertyValue("Status") ' String type 1.
+                tmpstatus = valtext ' Diagnostics (Type 1).
                 ' Status is lower-cased before matching, so "OK" and "ok" rate the same.
                 Select Case (tmpstatus.ToLower)
                     Case "ok"
@@ -416,11 +416,11 @@ Partial Public Class FrmMain
                 End Select
                 diastatus(fno) = tmpcolr
                 tmpcolr = 0
-                If Dt = "" Then Dt = "null" Else Dt = Dt
-                tmnwmi = tmnwmi & Dt & ";"
-                Dt = ""
+                If valtext = "" Then valtext = "null" Else valtext = valtext
+                tmnwmi = tmnwmi & valtext & ";"
+                valtext = ""
 
-                Dim tmpstif As Integer = i.GetPropertyValue("StatusInfo") ' UInt16 type 2.
+                Dim tmpstif As Integer = controller.GetPropertyValue("StatusInfo") ' UInt16 type 2.
                 Select Case (tmpstif)
                     Case 1 'Other
                         tmpcolr = 2
@@ -437,15 +437,15 @@ Partial Public Class FrmMain
                 tmpcolr = 0
                 tmnwmi = tmnwmi & CStr(tmpstif) & ";"
 
-                Dt = ""
-                Dt = i.GetPropertyValue("Name") ' String type 1.
-                If Dt = "" Then Dt = "null" Else Dt = Dt
-                tmnwmi = tmnwmi & Dt & "|"
-                Dt = ""
+                valtext = ""
+                valtext = controller.GetPropertyValue("Name") ' String type 1.
+                If valtext = "" Then valtext = "null" Else valtext = valtext
+                tmnwmi = tmnwmi & valtext & "|"
+                valtext = ""
 
                 fno = fno + 1
             End With
-            i.Dispose()
+            controller.Dispose()
         Next
         w.Dispose()
         ob.Dispose()

@@ -108,7 +108,7 @@ Partial Public Class FrmMain
             If gtdn = True Then
                 diag_down = diag_down + 1
             End If
-            clr_msgs()
+            clr_ratings()
 
             ' The loop never clears ststate or the flags. Without this reset they would carry into
             ' the next pr_* call and mark that sensor WARNING or DOWN from this one's result.
@@ -121,8 +121,8 @@ Partial Public Class FrmMain
             glwmi = ""
             tmpcolr = 0
 
-            ' cn66 is set only on this path. The Catch path calls create_out without updating it.
-            cn66 = csens
+            ' last_csens is set only on this path. The Catch path calls create_out without updating it.
+            last_csens = csens
             create_out()
         Catch
             no_sens = csens
@@ -223,7 +223,7 @@ Partial Public Class FrmMain
             If gtdn = True Then
                 diag_down = diag_down + 1
             End If
-            clr_msgs()
+            clr_ratings()
 
             ' Clears ststate and the flags so they do not carry into the next sensor's loop.
             fno = 0
@@ -235,7 +235,7 @@ Partial Public Class FrmMain
             glwmi = ""
             tmpcolr = 0
 
-            cn66 = csens
+            last_csens = csens
             create_out()
 
         Catch
@@ -335,7 +335,7 @@ Partial Public Class FrmMain
             If gtdn = True Then
                 diag_down = diag_down + 1
             End If
-            clr_msgs()
+            clr_ratings()
 
             ' Clears ststate and the flags so they do not carry into the next sensor's loop.
             fno = 0
@@ -347,7 +347,7 @@ Partial Public Class FrmMain
             glwmi = ""
             tmpcolr = 0
 
-            cn66 = csens
+            last_csens = csens
             create_out()
 
         Catch
@@ -460,7 +460,7 @@ Partial Public Class FrmMain
             If gtdn = True Then
                 diag_down = diag_down + 1
             End If
-            clr_msgs()
+            clr_ratings()
 
             ' Clears ststate and the flags so they do not carry into the next sensor's loop.
             fno = 0
@@ -472,7 +472,7 @@ Partial Public Class FrmMain
             glwmi = ""
             tmpcolr = 0
 
-            cn66 = csens
+            last_csens = csens
             create_out()
 
         Catch
@@ -584,7 +584,7 @@ Partial Public Class FrmMain
             If gtdn = True Then
                 diag_down = diag_down + 1
             End If
-            clr_msgs()
+            clr_ratings()
 
             ' Clears ststate and the flags so they do not carry into the next sensor's loop.
             fno = 0
@@ -596,7 +596,7 @@ Partial Public Class FrmMain
             glwmi = ""
             tmpcolr = 0
 
-            cn66 = csens
+            last_csens = csens
             create_out()
 
         Catch
@@ -708,7 +708,7 @@ Partial Public Class FrmMain
             If gtdn = True Then
                 diag_down = diag_down + 1
             End If
-            clr_msgs()
+            clr_ratings()
 
             ' Clears ststate and the flags so they do not carry into the next sensor's loop.
             fno = 0
@@ -720,7 +720,7 @@ Partial Public Class FrmMain
             glwmi = ""
             tmpcolr = 0
 
-            cn66 = csens
+            last_csens = csens
             create_out()
 
         Catch

@@ -14,7 +14,7 @@ Partial Public Class FrmMain
         ReDim sen_name(sens_total)
         ReDim sen_parent(sens_total)
         ReDim sen_alarm(sens_total)
-        ReDim sen_priorty(sens_total)
+        ReDim sen_priority(sens_total)
         ReDim sen_status(sens_total)
         ReDim sen_probegrp(sens_total)
         ReDim sen_trigger(sens_total)
@@ -36,7 +36,7 @@ Partial Public Class FrmMain
         sen_name(sens_total) = "PC Keyboard Diagnostics"
         sen_parent(sens_total) = "PC Diagnostics"
 
-        sen_priorty(sens_total) = 1
+        sen_priority(sens_total) = 1
 
         sen_status(sens_total) = "ND"
         sen_probegrp(sens_total) = ""
@@ -52,7 +52,7 @@ Partial Public Class FrmMain
         sen_name(sens_total) = "PC Pointing Diagnostics"
         sen_parent(sens_total) = "PC Diagnostics"
 
-        sen_priorty(sens_total) = 1
+        sen_priority(sens_total) = 1
 
         sen_status(sens_total) = "ND"
         sen_probegrp(sens_total) = ""
@@ -211,7 +211,7 @@ Partial Public Class FrmMain
         ReDim sen_name(sens_total)
         ReDim sen_parent(sens_total)
         ReDim sen_alarm(sens_total)
-        ReDim sen_priorty(sens_total)
+        ReDim sen_priority(sens_total)
         ReDim sen_status(sens_total)
         ReDim sen_probegrp(sens_total)
         ReDim sen_trigger(sens_total)
@@ -232,7 +232,7 @@ Partial Public Class FrmMain
         sen_name(sens_total) = "PC System Memory Diagnostics"
         sen_parent(sens_total) = "PC Diagnostics"
 
-        sen_priorty(sens_total) = 1
+        sen_priority(sens_total) = 1
 
         sen_status(sens_total) = "ND"
         sen_probegrp(sens_total) = ""
@@ -248,7 +248,7 @@ Partial Public Class FrmMain
         sen_name(sens_total) = "PC BIOS Diagnostics"
         sen_parent(sens_total) = "PC Diagnostics"
 
-        sen_priorty(sens_total) = 1
+        sen_priority(sens_total) = 1
 
         sen_status(sens_total) = "ND"
         sen_probegrp(sens_total) = ""
@@ -264,7 +264,7 @@ Partial Public Class FrmMain
         sen_name(sens_total) = "PC CPU Diagnostics"
         sen_parent(sens_total) = "PC Diagnostics"
 
-        sen_priorty(sens_total) = 1
+        sen_priority(sens_total) = 1
 
         sen_status(sens_total) = "ND"
         sen_probegrp(sens_total) = ""
@@ -405,9 +405,9 @@ Partial Public Class FrmMain
             upd_sheet()
         End If
         If shttyp = 2 Then
-            ' lgpos is set before the end check. It is changed even when no further page is
+            ' lgdir is set before the end check. It is changed even when no further page is
             ' loaded.
-            lgpos = 1
+            lgdir = 1
             ' When the first and last labels are equal, the log is on its last page and nothing is
             ' loaded.
             If lblfirst.Text = lbllast.Text Then
@@ -518,7 +518,7 @@ Partial Public Class FrmMain
             hd_alarm()
             c_perc = 0
             itno = 0
-            erwarmsg = 0
+            err_count = 0
             lblpercent.Text = "0 %"
             lbl_warn.Text = "0"
             lbl_down.Text = "0"
@@ -867,17 +867,17 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub picforw_Click(sender As System.Object, e As System.EventArgs) Handles picforw.Click
-        ' erwarmsg is the highest message position. With erwarmsg 3 and err_pos 3, the handler
+        ' err_count is the highest message position. With err_count 3 and err_pos 3, the handler
         ' returns before clearing anything.
-        If erwarmsg = err_pos Then Exit Sub
+        If err_count = err_pos Then Exit Sub
         Label30.Text = ""
         Label32.Text = ""
 
         Picbocerr.Image = PictureBox6.Image
         err_pos = err_pos + 1
-        ' The position is stepped first and rolled back if it passes erwarmsg, so err_pos never
-        ' rises above erwarmsg here. The labels and image have already been cleared by then.
-        If Not erwarmsg < err_pos Then
+        ' The position is stepped first and rolled back if it passes err_count, so err_pos never
+        ' rises above err_count here. The labels and image have already been cleared by then.
+        If Not err_count < err_pos Then
             lblwp.Text = err_pos
             Shw_err(err_pos)
         Else
@@ -890,7 +890,7 @@ Partial Public Class FrmMain
         Label32.Text = ""
         Picbocerr.Image = PictureBox6.Image
         ' This steps forward and opens Panel3. Unlike picforw_Click, it does not compare the
-        ' position with erwarmsg.
+        ' position with err_count.
         err_pos = err_pos + 1
         lblwp.Text = err_pos
         Shw_err(err_pos)

@@ -19,7 +19,7 @@ Partial Public Class FrmMain
             ReDim sen_name(sens_total)
             ReDim sen_parent(sens_total)
             ReDim sen_alarm(sens_total)
-            ReDim sen_priorty(sens_total)
+            ReDim sen_priority(sens_total)
             ReDim sen_status(sens_total)
             ReDim sen_probegrp(sens_total)
             ReDim sen_trigger(sens_total)
@@ -41,7 +41,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 124
             sen_name(sens_total) = "PC DVD Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -53,7 +53,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 125
             sen_name(sens_total) = "PC Fixed Drive Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -65,7 +65,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 126
             sen_name(sens_total) = "PC Ethernet Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -77,7 +77,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 127
             sen_name(sens_total) = "PC Fan Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -89,7 +89,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 150
             sen_name(sens_total) = "PC FireWire Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -101,7 +101,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 129
             sen_name(sens_total) = "PC Heat Pipe Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -113,7 +113,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 131
             sen_name(sens_total) = "PC Keyboard Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -125,7 +125,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 151
             sen_name(sens_total) = "PC IDE Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -137,7 +137,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 133
             sen_name(sens_total) = "PC System Memory Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -149,7 +149,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 134
             sen_name(sens_total) = "PC Motherboard Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -161,7 +161,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 135
             sen_name(sens_total) = "PC Desktop Monitor Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -173,7 +173,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 136
             sen_name(sens_total) = "PC Parallel Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -185,7 +185,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 137
             sen_name(sens_total) = "PC P.C.I Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -197,7 +197,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 138
             sen_name(sens_total) = "PC PCMCIA Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -209,7 +209,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 139
             sen_name(sens_total) = "PC Pointing Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -221,7 +221,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 140
             sen_name(sens_total) = "PC Refrigeration Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -233,7 +233,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 154
             sen_name(sens_total) = "PC Wireless Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -245,7 +245,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 142
             sen_name(sens_total) = "PC Serial Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -257,7 +257,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 143
             sen_name(sens_total) = "PC Sound Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -269,7 +269,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 153
             sen_name(sens_total) = "PC Video Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -281,7 +281,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 145
             sen_name(sens_total) = "PC Temperature Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -293,7 +293,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 146
             sen_name(sens_total) = "PC USB Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -305,7 +305,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 152
             sen_name(sens_total) = "PC InfraRed Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -317,7 +317,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 122
             sen_name(sens_total) = "PC Battery Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -329,7 +329,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 123
             sen_name(sens_total) = "PC BIOS Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -341,7 +341,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 121
             sen_name(sens_total) = "PC CPU Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -353,7 +353,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 159
             sen_name(sens_total) = "PC Power Supply Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -365,7 +365,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 109
             sen_name(sens_total) = "PC Cache Memory Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -377,7 +377,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 114
             sen_name(sens_total) = "PC DMA Channel Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -389,7 +389,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 141
             sen_name(sens_total) = "PC SCSI Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -401,7 +401,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 110
             sen_name(sens_total) = "PC SMBIOS Memory Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -413,7 +413,7 @@ Partial Public Class FrmMain
             sen_id(sens_total) = 112
             sen_name(sens_total) = "PC Voltage Probe Diagnostics"
             sen_parent(sens_total) = "PC Diagnostics"
-            sen_priorty(sens_total) = 1
+            sen_priority(sens_total) = 1
             sen_status(sens_total) = "ND"
             sen_probegrp(sens_total) = ""
             sen_em(sens_total) = 0
@@ -550,7 +550,7 @@ Partial Public Class FrmMain
             ' fno, the flags and ststate are form-level fields shared with other probe routines.
             ' They must go back to zero here, or the next routine's scan would start from this
             ' sensor's rating.
-            Call clr_msgs()
+            Call clr_ratings()
             fno = 0
             gtwa = False
             gtdn = False
@@ -560,9 +560,9 @@ Partial Public Class FrmMain
             glwmi = ""
 
             tmpcolr = 0
-            ' create_out takes no arguments, so cn66 and the other fields it may read have to be
+            ' create_out takes no arguments, so last_csens and the other fields it may read have to be
             ' set before it is called.
-            cn66 = csens
+            last_csens = csens
             create_out()
         Catch
             no_sens = csens
@@ -661,7 +661,7 @@ Partial Public Class FrmMain
 
             ' Shared scan state is cleared so the next probe routine starts at ststate 0 with both
             ' flags False.
-            Call clr_msgs()
+            Call clr_ratings()
             fno = 0
             gtwa = False
             gtdn = False
@@ -671,7 +671,7 @@ Partial Public Class FrmMain
             glwmi = ""
 
             tmpcolr = 0
-            cn66 = csens
+            last_csens = csens
             create_out()
         Catch
             no_sens = csens

@@ -116,14 +116,14 @@ Partial Public Class FrmMain
     ''' life of the form, across every call and every scan, so anything that runs a second time sees
     ''' what the last run left.
     ''' </summary>
-    Private lgpos As Integer
+    Private lgdir As Integer
     Private shttyp As Integer
     Private srtrec As Integer
     Private prw As Boolean
     Private isaut As String
     Private lgrectot As Integer
     Private err_pos As Integer
-    Private erwarmsg As Integer
+    Private err_count As Integer
     ''' <summary>
     ''' The Public fields in this part can be read and written by code outside this form, so
     ''' changing their meaning or range affects every such caller, not only this file.
@@ -178,7 +178,7 @@ Partial Public Class FrmMain
     Private startscrt As Date
     Private delscrt As Date
     Private dpath As String
-    Private cn66 As Integer
+    Private last_csens As Integer
     Private tco5 As Integer
     Private ststate As Integer
     Private tstvar As Integer
@@ -245,7 +245,7 @@ Partial Public Class FrmMain
     Private sen_name() As String
     Private sen_parent() As String
     Private sen_alarm() As Integer
-    Private sen_priorty() As Integer
+    Private sen_priority() As Integer
     Private sen_status() As String
     Private sen_message() As String
     ''' <summary>
@@ -270,12 +270,12 @@ Partial Public Class FrmMain
     Private tglwmi As String
     Private tmnwmi As String
     Private tmpwmi As String
-    Private gtmpwmi As String
+    Private wmi_formfactor As String
     Private fno As Integer
-    Private ep0 As Integer
+    Private match_pos As Integer
     Private nofit As Integer
-    Private stmpwmi As String
-    Private dftmpwmi As String
+    Private wmi_name As String
+    Private wmi_iftype As String
     Private glwmi As String
     Private mnwmi As String
     Private nomins As Integer
@@ -293,14 +293,14 @@ Partial Public Class FrmMain
     Private ep3 As Integer
     Private ep4 As Integer
     Private sbpath As String
-    Private rtmpwmi As String
+    Private wmi_maker As String
     Private tmpstatus As String
     ''' <summary>
     ''' tmpcolr is an Object, so assigning it to a Color property is converted at run time and fails
     ''' there if the stored value is not a Color.
     ''' </summary>
     Private tmpcolr As Object
-    Private wtmpwmi As String
+    Private wmi_desc As String
     Private sen_date As Date
     Private i As Integer
     Private mad As Integer
