@@ -21,7 +21,6 @@ Partial Public Class FrmMain
         logcode = "Scan"
         Call save_log()
 
-        Dim t As String = "a"
         ' These are cleared once per scan, not per sensor, so whatever the checks put in them
         ' stays across the whole loop.
         mnwmi = ""
@@ -41,13 +40,10 @@ Partial Public Class FrmMain
             ' Per-sensor state is set before the Select, so each check starts with this sensor's
             ' id, its parent name and an sntem of 0.
             senuse = sen_id(f)
-            t = "c"
             SystemName = sen_parent(f)
-            t = "d"
             ' The loop updates controls directly, so it runs on the UI thread. DoEvents lets the
             ' form repaint and handle input between sensors.
             Application.DoEvents()
-            t = sen_id(f)
             sntem = 0
             On Error Resume Next
             ' An id with no Case, or a Case whose box is unticked, runs no check and leaves itno
@@ -330,9 +326,7 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub st_tree()
         Try
-            Dim p As TreeNode = New TreeNode
-
-            p = TreeView1.Nodes.Add(senname)
+            Dim p As TreeNode = TreeView1.Nodes.Add(senname)
             p.Tag = senname
 
             ' Image indexes are DOWN 0, WARNING 1, UP 2 and ND 3. PAUSE and any other value leave

@@ -294,9 +294,6 @@ Partial Public Class FrmMain
         logcode = "Scan"
         ' save_log reads the log_* fields, so they must be assigned before this call.
         save_log()
-        Dim prb As String
-
-        prb = "a"
 
         ' These class-level strings are cleared here so no text from an earlier scan remains when
         ' the first probe starts.
@@ -550,9 +547,6 @@ Partial Public Class FrmMain
         log_name = "Drives"
         logcode = "Scan"
         save_log()
-        Dim prb As String
-
-        prb = "a"
 
         mnwmi = ""
         tmpwmi = ""

@@ -183,7 +183,7 @@ Partial Public Class FrmMain
         If System.Deployment.Application.ApplicationDeployment.IsNetworkDeployed Then
             appversion = System.Deployment.Application.ApplicationDeployment.CurrentDeployment.CurrentVersion.ToString
         Else
-            appversion = Application.ProductVersion.ToString
+            appversion = Application.ProductVersion
         End If
 
         lblversion.Text = "Version: " & appversion

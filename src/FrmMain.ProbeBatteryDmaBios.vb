@@ -10,8 +10,6 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub probe_battery()
 
-        Dim tome As String
-        tome = wmprobe
 
         sen_diag = ""
         fno = 0
@@ -21,7 +19,7 @@ Partial Public Class FrmMain
 
         Dim wmitext As String = ""
 
-        Dim msProber As New System.Management.ManagementScope(tome)
+        Dim msProber As New System.Management.ManagementScope(wmprobe)
 
         msProber.Connect()
 
@@ -223,7 +221,7 @@ Partial Public Class FrmMain
                 wmitext = "null"
             End If
 
-            tmnwmi = tmnwmi & CStr(wmitext) & ";"
+            tmnwmi = tmnwmi & wmitext & ";"
             ' wmitext is cleared so a failed Status read leaves it empty and writes "null" rather
             ' than repeating the error description.
             wmitext = ""
@@ -292,7 +290,7 @@ Partial Public Class FrmMain
                 wmitext = "null"
             End If
 
-            tmnwmi = tmnwmi & CStr(wmitext) & ";"
+            tmnwmi = tmnwmi & wmitext & ";"
             wmitext = ""
 
             statusinfo = mob.GetPropertyValue("StatusInfo")
@@ -323,7 +321,7 @@ Partial Public Class FrmMain
                 wmitext = "null"
             End If
 
-            tmnwmi = tmnwmi & CStr(wmitext) & "|"
+            tmnwmi = tmnwmi & wmitext & "|"
 
             wmitext = ""
 
@@ -339,7 +337,7 @@ Partial Public Class FrmMain
 
         ' For example, one battery with Availability 2, code 0, no description, LastErrorCode 0,
         ' Status "OK", StatusInfo 3 and Name "B" gives "BATTERY \0;2;0;null;0;OK;3;B|".
-        sen_diag = "BATTERY \" & fno & ";" & CStr(tmnwmi)
+        sen_diag = "BATTERY \" & fno & ";" & tmnwmi
 
     End Sub
 
@@ -352,13 +350,11 @@ Partial Public Class FrmMain
 
         fno = 0
         sen_diag = ""
-        Dim tome As String
-        tome = wmprobe
 
         Dim wmitext As String = ""
         tmnwmi = ""
         tglwmi = ""
-        Dim msProber As New System.Management.ManagementScope(tome)
+        Dim msProber As New System.Management.ManagementScope(wmprobe)
 
         msProber.Connect()
 
@@ -432,7 +428,7 @@ Partial Public Class FrmMain
             If wmitext = "" Then
                 wmitext = "null"
             End If
-            tmnwmi = tmnwmi & CStr(wmitext) & ";"
+            tmnwmi = tmnwmi & wmitext & ";"
             wmitext = ""
 
             wmitext = mob.GetPropertyValue("Name")
@@ -440,7 +436,7 @@ Partial Public Class FrmMain
                 wmitext = "null"
             End If
 
-            tmnwmi = tmnwmi & CStr(wmitext) & "|"
+            tmnwmi = tmnwmi & wmitext & "|"
 
             wmitext = ""
 
@@ -454,7 +450,7 @@ Partial Public Class FrmMain
         ' returned.
         fno = fno - 1
 
-        sen_diag = "DMA \" & fno & ";" & CStr(tmnwmi)
+        sen_diag = "DMA \" & fno & ";" & tmnwmi
 
     End Sub
 
@@ -468,13 +464,11 @@ Partial Public Class FrmMain
         fno = 0
         sen_diag = ""
 
-        Dim tome As String
-        tome = wmprobe
 
         Dim wmitext As String = ""
         tmnwmi = ""
         tglwmi = ""
-        Dim msProber As New System.Management.ManagementScope(tome)
+        Dim msProber As New System.Management.ManagementScope(wmprobe)
 
         msProber.Connect()
 
@@ -546,7 +540,7 @@ Partial Public Class FrmMain
             If wmitext = "" Then
                 wmitext = "null"
             End If
-            tmnwmi = tmnwmi & CStr(wmitext) & ";"
+            tmnwmi = tmnwmi & wmitext & ";"
             wmitext = ""
 
             wmitext = mob.GetPropertyValue("Name")
@@ -554,7 +548,7 @@ Partial Public Class FrmMain
                 wmitext = "null"
             End If
 
-            tmnwmi = tmnwmi & CStr(wmitext) & "|"
+            tmnwmi = tmnwmi & wmitext & "|"
 
             wmitext = ""
 
@@ -567,7 +561,7 @@ Partial Public Class FrmMain
         ' A machine normally reports a single BIOS, which gives "BIOS \0;" followed by its one
         ' record.
         fno = fno - 1
-        sen_diag = "BIOS \" & fno & ";" & CStr(tmnwmi)
+        sen_diag = "BIOS \" & fno & ";" & tmnwmi
 
     End Sub
 

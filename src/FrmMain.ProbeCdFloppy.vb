@@ -11,7 +11,6 @@ Partial Public Class FrmMain
         Dim tmpavail, tmpcfgerr, tmpstatinfo As Integer, tmplasterr As Long
         Dim tmpwmi As String
         Dim scope As ManagementScope
-        Dim sentwmi As String = wmprobe
         sen_diag = ""
         fno = 0
         tmnwmi = ""
@@ -20,7 +19,7 @@ Partial Public Class FrmMain
 
         ' Connecting first makes a bad path or a refused connection throw to the caller here. The
         ' searcher then opens its own connection from the same path string.
-        scope = New ManagementScope(sentwmi)
+        scope = New ManagementScope(wmprobe)
         scope.Connect()
 
         Dim searcher As New System.Management.ManagementObjectSearcher(scope.Path.ToString(),
@@ -251,14 +250,13 @@ Partial Public Class FrmMain
         Dim tmpavail, tmpcfgerr, tmpstatinfo As Integer, tmplasterr As Long
         Dim tmpwmi As String
         Dim scope As ManagementScope
-        Dim sentwmi As String = wmprobe
         sen_diag = ""
         fno = 0
         tmnwmi = ""
         tglwmi = ""
         sntem = 0
 
-        scope = New ManagementScope(sentwmi)
+        scope = New ManagementScope(wmprobe)
         scope.Connect()
 
         Dim searcher As New System.Management.ManagementObjectSearcher(scope.Path.ToString(),

@@ -11,8 +11,6 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub probe_cpu()
         ''CPU''
-        Dim path As String
-        path = wmprobe
 
         ' Clearing the report first means a failed connection or query, which reaches the caller,
         ' leaves sen_diag empty instead of showing the previous probe's result.
@@ -23,7 +21,7 @@ Partial Public Class FrmMain
         sntem = 0
 
         Dim wmiscope As ManagementScope
-        wmiscope = New ManagementScope(path)
+        wmiscope = New ManagementScope(wmprobe)
         ' Connect and the query run before the error handler is switched on inside the loop, so
         ' failures here go to the caller.
         wmiscope.Connect()
@@ -269,8 +267,6 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub probe_currentprobe()
         ''CURRENTPROBE''
-        Dim path As String
-        path = wmprobe
 
         sen_diag = ""
         fno = 0
@@ -279,7 +275,7 @@ Partial Public Class FrmMain
         sntem = 0
 
         Dim wmiscope As ManagementScope
-        wmiscope = New ManagementScope(path)
+        wmiscope = New ManagementScope(wmprobe)
         wmiscope.Connect()
 
         ' Wadah sementara untuk melihat setiap nilai yang

@@ -10,11 +10,10 @@ Partial Public Class FrmMain
     ''' result.
     ''' </summary>
     Private Sub probe_ethernet()
-        Dim tmpwmi, tmptxt As String
+        Dim tmptxt As String
         Dim lasterrcode As Long, tmpx, tmpy, t1 As Integer
         Dim matchedrecs As String
         Dim keepadapter As Boolean
-        tmpwmi = wmprobe
         sen_diag = ""
         fno = 0
         tmnwmi = ""
@@ -25,7 +24,7 @@ Partial Public Class FrmMain
         Dim objcollection As ManagementObjectCollection
         Dim objenum As ManagementObjectCollection.ManagementObjectEnumerator
         Dim objitem As ManagementObject
-        Dim objscope As ManagementScope = New ManagementScope(tmpwmi)
+        Dim objscope As ManagementScope = New ManagementScope(wmprobe)
         ' Connect and the query run before On Error Resume Next, so a bad path or a refused
         ' connection raises to the caller instead of being skipped.
         objscope.Connect()
@@ -189,7 +188,7 @@ Partial Public Class FrmMain
             tmptxt = CType(objitem.GetPropertyValue("ErrorDescription"), String)
             ' In VB, Nothing = "" is True, so a missing description is written as "null" too.
             If tmptxt = "" Then tmptxt = "null"
-            tmnwmi += CType(tmptxt, String) + ";"
+            tmnwmi += tmptxt + ";"
             tmptxt = ""
             lasterrcode = CType(objitem.GetPropertyValue("LastErrorCode"), Long)
             tmnwmi += CType(lasterrcode, String) + ";"
@@ -226,7 +225,7 @@ Partial Public Class FrmMain
             diastatus(fno) = tmpcolr
             tmpcolr = 0
             If tmptxt = "" Then tmptxt = "null"
-            tmnwmi += CType(tmptxt, String) + ";"
+            tmnwmi += tmptxt + ";"
             tmptxt = ""
             t1 = CType(objitem.GetPropertyValue("StatusInfo"), Integer)
             Select Case t1
@@ -276,9 +275,8 @@ Partial Public Class FrmMain
     ''' record, and the report ends up in sen_diag.
     ''' </summary>
     Private Sub probe_cmem()
-        Dim tmpwmi, tmptxt As String
+        Dim tmptxt As String
         Dim lasterrcode As Long, tmpx, tmpy, t1 As Integer
-        tmpwmi = wmprobe
         sen_diag = ""
         fno = 0
         tmnwmi = ""
@@ -289,7 +287,7 @@ Partial Public Class FrmMain
         Dim objcollection As ManagementObjectCollection
         Dim objenum As ManagementObjectCollection.ManagementObjectEnumerator
         Dim objitem As ManagementObject
-        Dim objscope As ManagementScope = New ManagementScope(tmpwmi)
+        Dim objscope As ManagementScope = New ManagementScope(wmprobe)
         ' As with the adapter probe, connection and query errors are raised before error skipping
         ' is turned on.
         objscope.Connect()
@@ -424,7 +422,7 @@ Partial Public Class FrmMain
             tmnwmi += CType(tmpy, String) + ";"
             tmptxt = CType(objitem.GetPropertyValue("ErrorDescription"), String)
             If tmptxt = "" Then tmptxt = "null"
-            tmnwmi += CType(tmptxt, String) + ";"
+            tmnwmi += tmptxt + ";"
             tmptxt = ""
             lasterrcode = CType(objitem.GetPropertyValue("LastErrorCode"), Long)
             tmnwmi += CType(lasterrcode, String) + ";"
@@ -460,7 +458,7 @@ Partial Public Class FrmMain
             diastatus(fno) = tmpcolr
             tmpcolr = 0
             If tmptxt = "" Then tmptxt = "null"
-            tmnwmi += CType(tmptxt, String) + ";"
+            tmnwmi += tmptxt + ";"
             tmptxt = ""
             t1 = CType(objitem.GetPropertyValue("StatusInfo"), Integer)
             Select Case t1

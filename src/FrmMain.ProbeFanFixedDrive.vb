@@ -10,8 +10,6 @@ Partial Public Class FrmMain
     ''' and sets sen_diag to "FAN \&lt;last index&gt;;" followed by one record per fan.
     ''' </summary>
     Private Sub probe_fan()
-        ' This local copy shadows the field of the same name for the rest of the method.
-        Dim wmprobe As String = Me.wmprobe
         sen_diag = ""
         fno = 0
         tmnwmi = ""
@@ -242,8 +240,6 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub probe_fixeddrive()
         Dim fdlist As String
-        ' This local copy shadows the field of the same name for the rest of the method.
-        Dim wmprobe As String = Me.wmprobe
         sen_diag = ""
         fno = 0
         tmnwmi = ""

@@ -6,13 +6,12 @@ Partial Public Class FrmMain
         Dim jtmp As Long
         Dim ktmp As Integer
         Dim ltmp As Integer
-        Dim server As String = wmprobe
         sen_diag = ""
         fno = 0
         tmnwmi = ""
         tglwmi = ""
         sntem = 0
-        Dim oms As New System.Management.ManagementScope(server)
+        Dim oms As New System.Management.ManagementScope(wmprobe)
         ' Connect runs before On Error Resume Next takes effect, so a failure here goes to the
         ' caller and leaves sen_diag empty.
         oms.Connect()
@@ -238,13 +237,12 @@ Partial Public Class FrmMain
         Dim jtmp As Long
         Dim ktmp As Integer
         Dim ltmp As Integer
-        Dim server As String = wmprobe
         sen_diag = ""
         fno = 0
         tmnwmi = ""
         tglwmi = ""
         sntem = 0
-        Dim oms As New System.Management.ManagementScope(server)
+        Dim oms As New System.Management.ManagementScope(wmprobe)
         ' As in the heat pipe probe, a failed connection goes to the caller with sen_diag left
         ' empty.
         oms.Connect()

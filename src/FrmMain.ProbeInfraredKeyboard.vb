@@ -7,7 +7,6 @@ Partial Public Class FrmMain
     ''' builds the summary line in sen_diag.
     ''' </summary>
     Private Sub probe_infrared()
-        Dim scopePath As String = wmprobe
         ' Shared fields are cleared first, so each probe reports only its own devices.
         sen_diag = ""
         fno = 0
@@ -16,7 +15,7 @@ Partial Public Class FrmMain
         sntem = 0
         Dim status, devname, errmsg As String
         Dim lasterrcode As Long
-        Dim scope As System.Management.ManagementScope = New System.Management.ManagementScope(scopePath)
+        Dim scope As System.Management.ManagementScope = New System.Management.ManagementScope(wmprobe)
         ' On Error Resume Next is not yet active here, so a failed connect or query raises to the
         ' caller.
         scope.Connect()
@@ -253,7 +252,6 @@ Partial Public Class FrmMain
     ''' arrays and fields. Running one probe after the other replaces the first probe's results.
     ''' </summary>
     Private Sub probe_keyboard()
-        Dim scopePath As String = wmprobe
         sen_diag = ""
         fno = 0
         tmnwmi = ""
@@ -261,7 +259,7 @@ Partial Public Class FrmMain
         sntem = 0
         Dim status, devname, errmsg As String
         Dim lasterrcode As Long
-        Dim scope As System.Management.ManagementScope = New System.Management.ManagementScope(scopePath)
+        Dim scope As System.Management.ManagementScope = New System.Management.ManagementScope(wmprobe)
         ' A failed connect or query raises to the caller, because error skipping starts inside the
         ' loop.
         scope.Connect()

@@ -8,8 +8,6 @@ Partial Public Class FrmMain
     ''' arrays at the same index as each record.
     ''' </summary>
     Private Sub probe_monitor()
-        Dim tmp As String
-        tmp = wmprobe
         ' sen_diag is cleared first so a caller sees an empty string if Connect or the query
         ' throws before the final assignment.
         sen_diag = ""
@@ -19,19 +17,15 @@ Partial Public Class FrmMain
         sntem = 0
         ' wmprobe is the management scope path shared by all three probes. The searcher below is
         ' built from this scope's path.
-        Dim o As ManagementScope = New ManagementScope(tmp)
+        Dim o As ManagementScope = New ManagementScope(wmprobe)
         o.Connect()
 
         ' Create the ManagementObjectSearcher instance
         Dim q As ManagementObjectSearcher
-        Dim querySearch As SelectQuery
-        Dim tmnpcall As Decimal
         Dim tmpstr As String
         Dim Availability As Integer
         Dim ConfigManagerErrorCode As Integer
         Dim LastErrorCode As Long
-        Dim retval As Boolean
-        Dim statstr As String
         Dim statinfo As Integer
         q = New ManagementObjectSearcher(o.Path.ToString, "Select Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo, Name From Win32_DesktopMonitor")
 
@@ -289,26 +283,20 @@ Partial Public Class FrmMain
     ''' with the tag "PBATTERY".
     ''' </summary>
     Private Sub probe_pbattery()
-        Dim tmp As String
-        tmp = wmprobe
         sen_diag = ""
         fno = 0
         tmnwmi = ""
         tglwmi = ""
         sntem = 0
-        Dim o As ManagementScope = New ManagementScope(tmp)
+        Dim o As ManagementScope = New ManagementScope(wmprobe)
         o.Connect()
 
         ' Create the ManagementObjectSearcher instance
         Dim q As ManagementObjectSearcher
-        Dim querySearch As SelectQuery
-        Dim tmnpcall As Decimal
         Dim tmpstr As String
         Dim Availability As Integer
         Dim ConfigManagerErrorCode As Integer
         Dim LastErrorCode As Long
-        Dim retval As Boolean
-        Dim statstr As String
         Dim statinfo As Integer
         q = New ManagementObjectSearcher(o.Path.ToString, "Select Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo, Name From Win32_PortableBattery")
 
@@ -540,27 +528,20 @@ Partial Public Class FrmMain
     ''' filled here; the other rating arrays are left as the last probe set them.
     ''' </summary>
     Sub probe_pci()
-        Dim tmp As String
-        Dim tmnpcall As Decimal
         Dim tmnwmipci As String
         sntem = 0
         fno = 0
         sen_diag = ""
-        Dim tmpbool As Boolean
-        tmp = wmprobe
         tmnwmi = ""
         tglwmi = ""
         tmnwmipci = ""
-        Dim o As ManagementScope = New ManagementScope(tmp)
+        Dim o As ManagementScope = New ManagementScope(wmprobe)
         o.Connect()
 
         ' Create the ManagementObjectSearcher instance
         Dim q As ManagementObjectSearcher
-        Dim querySearch As SelectQuery
 
-        Dim tmpstr As String
         Dim PCIpowered As Boolean
-        Dim retval As Boolean
         Dim statstr As String
         q = New ManagementObjectSearcher(o.Path.ToString, "Select PoweredOn, Status, Name From Win32_SystemSlot")
 

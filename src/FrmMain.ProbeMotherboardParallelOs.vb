@@ -9,7 +9,6 @@ Partial Public Class FrmMain
     Private Sub probe_motherboard()
         ' Reads every Win32_MotherboardDevice, rates Availability, ConfigManagerErrorCode, Status
         ' and StatusInfo into the rating arrays, and builds the coded line in sen_diag.
-        Dim tmpwk As String = wmprobe
         Dim availcode As Integer
         Dim wmitext As String
         Dim cfgcode As Integer
@@ -22,7 +21,7 @@ Partial Public Class FrmMain
         tmnwmi = ""
         tglwmi = ""
         sntem = 0
-        Dim scope As New ManagementScope(tmpwk)
+        Dim scope As New ManagementScope(wmprobe)
         Dim mo As ManagementObject
         Dim mc As ManagementObjectCollection
         scope.Connect()
@@ -251,7 +250,6 @@ Partial Public Class FrmMain
     ''' parallel ports yields only "PARALLEL \-1;".
     ''' </summary>
     Private Sub probe_parallel()
-        Dim tmpwk As String = wmprobe
         Dim availcode As Integer
         Dim wmitext As String
         Dim cfgcode As Integer
@@ -262,7 +260,7 @@ Partial Public Class FrmMain
         tmnwmi = ""
         tglwmi = ""
         sntem = 0
-        Dim scope As New ManagementScope(tmpwk)
+        Dim scope As New ManagementScope(wmprobe)
         Dim mo As ManagementObject
         Dim mc As ManagementObjectCollection
         scope.Connect()
@@ -473,10 +471,9 @@ Partial Public Class FrmMain
         Dim wmitext As String
         fno = 0
         sen_diag = ""
-        Dim tmpwk As String = wmprobe
         tmnwmi = ""
         tglwmi = ""
-        Dim scope As New ManagementScope(tmpwk)
+        Dim scope As New ManagementScope(wmprobe)
         Dim mo As ManagementObject
         Dim mc As ManagementObjectCollection
         scope.Connect()

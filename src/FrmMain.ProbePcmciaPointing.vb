@@ -7,7 +7,6 @@ Partial Public Class FrmMain
     ''' ConfigManagerErrorCode, Status and StatusInfo. It then builds sen_diag from all the devices.
     ''' </summary>
     Private Sub probe_pcmcia()
-        Dim wmpScope = wmprobe
         Dim tmpAvailability As Integer
         Dim tmpConfig As Integer
         Dim tmpError As String
@@ -19,7 +18,7 @@ Partial Public Class FrmMain
         tmnwmi = ""
         tglwmi = ""
         sntem = 0
-        Dim scope As New System.Management.ManagementScope(wmpScope)
+        Dim scope As New System.Management.ManagementScope(wmprobe)
         ' Connect and searcher.Get run before On Error Resume Next takes effect, so a bad scope or
         ' query raises to the caller.
         scope.Connect()
@@ -257,7 +256,6 @@ Partial Public Class FrmMain
     ''' in step. The same rules apply for Resume Next, "null" and unlisted values.
     ''' </summary>
     Private Sub probe_pointing()
-        Dim wmpScope = wmprobe
         Dim tmpAvailability As Integer
         Dim tmpConfig As Integer
         Dim tmpError As String
@@ -269,7 +267,7 @@ Partial Public Class FrmMain
         tmnwmi = ""
         tglwmi = ""
         sntem = 0
-        Dim scope As New System.Management.ManagementScope(wmpScope)
+        Dim scope As New System.Management.ManagementScope(wmprobe)
         ' As in probe_pcmcia, failures from Connect and Get reach the caller, because Resume Next
         ' is only turned on inside the loop.
         scope.Connect()

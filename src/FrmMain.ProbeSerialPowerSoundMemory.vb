@@ -12,7 +12,6 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub probe_serial()
         'Serial Port
-        Dim _wmprobe As String = wmprobe
         sen_diag = ""
         fno = 0
         tmnwmi = ""
@@ -23,7 +22,7 @@ Partial Public Class FrmMain
         Dim tmpconfigcode As Integer
         Dim tmplasterrcode As Long
         Dim tmpsinfo As Integer
-        Dim scope As New ManagementScope(_wmprobe)
+        Dim scope As New ManagementScope(wmprobe)
         ' Connect runs before On Error Resume Next is active, so an unreachable or invalid scope
         ' raises to the caller and sen_diag stays empty.
         scope.Connect()
@@ -265,13 +264,12 @@ Partial Public Class FrmMain
         sntem = 0
         fno = 0
         sen_diag = ""
-        Dim _wmprobe As String = wmprobe
         tmnwmi = ""
         tglwmi = ""
         Dim tmpdesc As String
         Dim tmppwr As Integer
 
-        Dim scope As New ManagementScope(_wmprobe)
+        Dim scope As New ManagementScope(wmprobe)
         scope.Connect()
 
         Dim searcher As New ManagementObjectSearcher(scope.Path.ToString(), "Select PowerSupplyState, Name From Win32_ComputerSystem")
@@ -334,7 +332,6 @@ Partial Public Class FrmMain
 
 
         'Sound
-        Dim _wmprobe As String = wmprobe
         sen_diag = ""
         fno = 0
         tmnwmi = ""
@@ -345,7 +342,7 @@ Partial Public Class FrmMain
         Dim tmpconfigcode As Integer
         Dim tmplasterrcode As Long
         Dim tmpsinfo As Integer
-        Dim scope As New ManagementScope(_wmprobe)
+        Dim scope As New ManagementScope(wmprobe)
         scope.Connect()
 
         Dim searcher As New ManagementObjectSearcher(scope.Path.ToString(), "Select Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo,Name From Win32_SoundDevice")
@@ -570,13 +567,12 @@ Partial Public Class FrmMain
         sntem = 0
         fno = 0
         sen_diag = ""
-        Dim _wmprobe As String = wmprobe
         tmnwmi = ""
         tglwmi = ""
         Dim tmpdesc As String
 
 
-        Dim scope As New ManagementScope(_wmprobe)
+        Dim scope As New ManagementScope(wmprobe)
         scope.Connect()
 
         Dim searcher As New ManagementObjectSearcher(scope.Path.ToString(), "Select FormFactor, Status, Name From Win32_PhysicalMemory")

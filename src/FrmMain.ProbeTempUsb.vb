@@ -18,23 +18,17 @@ Partial Public Class FrmMain
         Dim oManagementObjectSearch As System.Management.ManagementObjectSearcher
         Dim oManagementObjectCollection As System.Management.ManagementObjectCollection
         Dim oManagementObject As System.Management.ManagementObject
-        Dim queryString As String
 
-        Dim classname As String
-        Dim [cstr] As String
-        Dim tdis As Object
 
-        [cstr] = wmprobe
         sen_diag = ""
         fno = 0
         tmnwmi = ""
         tglwmi = ""
         sntem = 0
 
-        'setup the query string for WMI here
 
 
-        oManagementScope = New System.Management.ManagementScope([cstr])
+        oManagementScope = New System.Management.ManagementScope(wmprobe)
         ' Connect, Get and the start of the loop run before On Error Resume Next is reached, so a
         ' scope that cannot be reached or a failed query still raises to the caller.
         oManagementScope.Connect() 'make the WMI connection
@@ -286,23 +280,17 @@ Partial Public Class FrmMain
         Dim oManagementObjectSearch As System.Management.ManagementObjectSearcher
         Dim oManagementObjectCollection As System.Management.ManagementObjectCollection
         Dim oManagementObject As System.Management.ManagementObject
-        Dim queryString As String
 
-        Dim classname As String
-        Dim [cstr] As String
-        Dim tdis As Object
 
-        [cstr] = wmprobe
         sen_diag = ""
         fno = 0
         tmnwmi = ""
         tglwmi = ""
         sntem = 0
 
-        'setup the query string for WMI here
 
 
-        oManagementScope = New System.Management.ManagementScope([cstr])
+        oManagementScope = New System.Management.ManagementScope(wmprobe)
         oManagementScope.Connect()
 
         oManagementObjectSearch = New System.Management.ManagementObjectSearcher(oManagementScope.Path.ToString(), "Select Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo, Name From Win32_USBHub")
@@ -363,7 +351,7 @@ Partial Public Class FrmMain
 
 
             i = oManagementObject.GetPropertyValue("ConfigManagerErrorCode")
-            Select Case CInt(i)
+            Select Case i
                 Case 0
                     tmpcolr = 2
                 Case 1

@@ -10,7 +10,6 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub probe_video()
 
-        Dim pwmi As String
         Dim colwmi As ManagementObjectCollection
         Dim objwmi As ManagementObject
         Dim objsearchwmi As ManagementObjectSearcher
@@ -18,7 +17,6 @@ Partial Public Class FrmMain
         Dim tmpwmi As String
         Dim twmi1 As Integer, twmi2 As Integer, twmi3 As Long
 
-        pwmi = wmprobe
         sen_diag = ""
         fno = 0
 
@@ -28,7 +26,7 @@ Partial Public Class FrmMain
 
         ' wmprobe must hold a namespace path that ManagementScope accepts. This call runs before
         ' any error handler is set, so a failed connect is thrown to the caller.
-        Dim scope As ManagementScope = New ManagementScope(pwmi)
+        Dim scope As ManagementScope = New ManagementScope(wmprobe)
         scope.Connect()
 
         ' The record fields are written in this order: Availability, ConfigManagerErrorCode,
@@ -287,7 +285,6 @@ Partial Public Class FrmMain
     ''' kept, and fno counts only those adapters.
     ''' </summary>
     Private Sub probe_wireless()
-        Dim pwmi As String
         Dim colwmi As ManagementObjectCollection
         Dim objwmi As ManagementObject
         Dim objsearchwmi As ManagementObjectSearcher
@@ -295,7 +292,6 @@ Partial Public Class FrmMain
         Dim tmpwmi As String
         Dim twmi1 As Integer, twmi2 As Integer, twmi3 As Long, sensordiag As String
 
-        pwmi = wmprobe
         sen_diag = ""
         fno = 0
 
@@ -303,7 +299,7 @@ Partial Public Class FrmMain
         tglwmi = ""
         sntem = 0
 
-        Dim scope As ManagementScope = New ManagementScope(pwmi)
+        Dim scope As ManagementScope = New ManagementScope(wmprobe)
         scope.Connect()
 
         objsearchwmi = New ManagementObjectSearcher(scope.Path.ToString(), "Select Description, Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo, Name From Win32_NetworkAdapter")

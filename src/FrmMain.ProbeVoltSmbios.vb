@@ -10,7 +10,6 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub probe_volt()
 
-        Dim rbioseng As String = wmprobe
 
         ' These fields are shared with probe_smbios, so they are cleared first; otherwise a second
         ' run would append to the previous report.
@@ -25,7 +24,7 @@ Partial Public Class FrmMain
         Dim accd, cmerd As Integer, lercd As Long, stinf As Integer
 
 
-        Dim mgtm As New ManagementScope(rbioseng)
+        Dim mgtm As New ManagementScope(wmprobe)
         ' Connecting here makes a bad wmprobe path fail before the query. This call and query.Get
         ' run before On Error Resume Next, so their errors reach the caller.
         mgtm.Connect()
@@ -268,7 +267,6 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub probe_smbios()
 
-        Dim rbioseng As String = wmprobe
 
         ' Cleared because probe_volt writes the same fields.
         sen_diag = ""
@@ -282,7 +280,7 @@ Partial Public Class FrmMain
         Dim accd, cmerd As Integer, lercd As Long, stinf As Integer
 
 
-        Dim mgtm As New ManagementScope(rbioseng)
+        Dim mgtm As New ManagementScope(wmprobe)
         ' Errors here and in query.Get are not covered by On Error Resume Next.
         mgtm.Connect()
 

@@ -136,7 +136,6 @@ Partial Public Class FrmMain
         ' save_log takes no arguments. The entry it records is the one held in the log_* fields
         ' set just above.
         save_log()
-        Dim prgstr1 As String = "a"
         mnwmi = ""
         tmpwmi = ""
         glwmi = ""
@@ -149,14 +148,11 @@ Partial Public Class FrmMain
                 Exit For
             End If
             senuse = sen_id(CInt(i))
-            prgstr1 = "c"
             SystemName = sen_parent(CInt(i))
-            prgstr1 = "d"
             ' The scan runs on the UI thread. This is where pending events, such as a request that
             ' sets diag_stop, get to run. The flag is read only at the top of each pass, so a stop
             ' takes effect between categories and never inside one.
             Application.DoEvents()
-            prgstr1 = CStr(sen_id(CInt(i)))
             sntem = 0
             On Error Resume Next
             ' Dispatch is by category id, not by position, so the scan order is the order of
