@@ -11,7 +11,6 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub probe_refrigeration()
 
-        Dim wmprobe As String = "root\CIMV2"
         sen_diag = ""
         fno = 0
         tmnwmi = ""
@@ -23,7 +22,7 @@ Partial Public Class FrmMain
         Dim tmpLastErrorCode As Long
         Dim tmpStatusInfo As Integer
 
-        Dim scope As New ManagementScope(wmprobe)
+        Dim scope As New ManagementScope("root\CIMV2")
         scope.Connect()
 
         Dim query As New ObjectQuery("Select Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo, Name From Win32_Refrigeration")
@@ -329,7 +328,6 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub probe_scsi()
 
-        Dim wmprobe As String = "root\CIMV2"
         sen_diag = ""
         fno = 0
         tmnwmi = ""
@@ -341,7 +339,7 @@ Partial Public Class FrmMain
         Dim tmpLastErrorCode As Long
         Dim tmpStatusInfo As Integer
 
-        Dim scope As New ManagementScope(wmprobe)
+        Dim scope As New ManagementScope("root\CIMV2")
         scope.Connect()
 
         Dim query As New ObjectQuery("Select Availability, ConfigManagerErrorCode, ErrorDescription, LastErrorCode, Status, StatusInfo, Name From Win32_SCSIController")
